@@ -247,7 +247,7 @@ Public Class Activation
             If NtempSupports(i) > 0 Then
                 While j < NtempSupports(i)
 
-                    TempSupports_Y(k) = TempSupports(i, j)
+                    TempSupports_Y(k) = Variables.TempSupports(i, j)
                     k = k + 1
                     j = j + 1
                 End While
@@ -375,7 +375,7 @@ Public Class Activation
             If NtempSupports(i) > 0 Then
                 While j < NtempSupports(i)
 
-                    TempSupports_Y(k) = TempSupports(i, j)
+                    TempSupports_Y(k) = Variables.TempSupports(i, j)
                     k = k + 1
                     j = j + 1
                 End While

@@ -193,7 +193,7 @@ Public Class BraceForces
             ' For example, step 3 reads "CROSS-FRAME-FORCES-STEP3.txt" in Variables.Directory. A
             ' missing file throws into the outer Catch after the old series are already gone, so
             ' the chart is left without bay series.
-            Dim objReader As New IO.StreamReader(Variables.Directory & "\CROSS-FRAME-FORCES-STEP" & Convert.ToString(SteptoDisplay) & ".txt")
+            Dim objReader As New System.IO.StreamReader(Variables.Directory & "\CROSS-FRAME-FORCES-STEP" & Convert.ToString(SteptoDisplay) & ".txt")
 
             breaktoposition = "" 'Initialize this variable
             breaktoposition = objReader.ReadLine()

@@ -44,7 +44,7 @@ Public Class Supports
                     DataGridView2.Item(0, n).Value = n + 1
                 Next
                 For n = 0 To Nsupports(0) - 1 'Fill support arrays for first girder
-                    DataGridView2.Item(1, n).Value = Supports(0, n)
+                    DataGridView2.Item(1, n).Value = Variables.Supports(0, n)
                     DataGridView2.Item(2, n).Value = SupportsType(0, n)
                 Next
             Catch ex As Exception
@@ -155,8 +155,8 @@ Public Class Supports
             ' Each girder gets slots 0 to 100, while the clear and copy loops use 0 to 99.
             ReDim Nsupports(Ngirders - 1)
         End If
-        If Supports Is Nothing Then
-            ReDim Supports(Ngirders - 1, 100)
+        If Variables.Supports Is Nothing Then
+            ReDim Variables.Supports(Ngirders - 1, 100)
         End If
         If SupportsType Is Nothing Then
             ReDim SupportsType(Ngirders - 1, 100)
@@ -206,7 +206,7 @@ Public Class Supports
             'Fill "Supports" and "SupportsType" arrays with data, if such information already exists
             j = 0 : Try
                 Do Until j >= Nsupports(tabind)
-                    DataGridView2.Item(1, j).Value = Supports(tabind, j)
+                    DataGridView2.Item(1, j).Value = Variables.Supports(tabind, j)
                     DataGridView2.Item(2, j).Value = SupportsType(tabind, j)
                     j = j + 1
                 Loop
@@ -306,7 +306,7 @@ Public Class Supports
                 'Fill DataGridView2 with data, if such information exists
                 Do Until row >= Nsupports(index)
                     DataGridView2.Item(0, row).Value = row + 1
-                    DataGridView2.Item(1, row).Value = Supports(index, row)
+                    DataGridView2.Item(1, row).Value = Variables.Supports(index, row)
                     DataGridView2.Item(2, row).Value = SupportsType(index, row)
                     row = row + 1
                 Loop
@@ -343,7 +343,7 @@ Public Class Supports
                 ' copied, so each girder keeps its own count from DataGridView1. Copying every
                 ' slot relies on Button3 having zeroed girder 1's unused slots.
                 For m = 0 To 99
-                    Supports(k, m) = Supports(0, m)
+                    Variables.Supports(k, m) = Variables.Supports(0, m)
                     SupportsType(k, m) = SupportsType(0, m)
                 Next
             Next
@@ -424,13 +424,13 @@ Public Class Supports
                 'supports in girder source of the call
                 i = 0 : Do Until i >= 100
                     Try
-                        Supports(index, i) = 0.0
+                        Variables.Supports(index, i) = 0.0
                         SupportsType(index, i) = 0
                     Catch ex As Exception
                     End Try : i = i + 1 : Loop
                 'Save information in arrays "Supports" and "SupportsType"
                 i = 0 : Do Until i >= nsupp
-                    Supports(index, i) = DataGridView2.Item(1, i).Value : i = i + 1 : Loop
+                    Variables.Supports(index, i) = DataGridView2.Item(1, i).Value : i = i + 1 : Loop
                 i = 0 : Do Until i >= nsupp
                     SupportsType(index, i) = DataGridView2.Item(2, i).Value
                     i = i + 1

@@ -22,6 +22,7 @@ Module Variables
     Public SaveAssignation As Integer
     Public SaveElevation, SaveErection As Integer
     Public SaveStuds As Integer
+    Public SaveTangency As Integer
     Public SaveParameters As Integer
     Public SavePointLoads As Integer
     Public SaveCombinations As Integer
@@ -80,6 +81,7 @@ Module Variables
     ''' UBound before that throws, so sizing must happen before any read.
     ''' </summary>
     Public Lengths() As Double
+    Public Y_Tangent_Girder() As Double
     Public Spacing() As Double
     Public DeckElevation As Double
     Public DT As Double

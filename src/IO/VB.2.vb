@@ -50,7 +50,7 @@ Partial Module VB
                         For j As Integer = 0 To Nsupports(i) - 1
                             ' Convert.ToString and Format use the current culture's number
                             ' formatting.
-                            w.WriteLine("   " + Convert.ToString(Supports(i, j)))
+                            w.WriteLine("   " + Convert.ToString(Variables.Supports(i, j)))
                         Next
                     End If
                     w.WriteLine()
@@ -73,7 +73,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If Nkframes(i) > 0 Then
                 For j As Integer = 0 To Nkframes(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Kframes(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Kframes(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -175,7 +175,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If Ndiaphragms(i) > 0 Then
                 For j As Integer = 0 To Ndiaphragms(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Diaphragms(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Diaphragms(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -253,8 +253,8 @@ Partial Module VB
                 ' Each truss writes two lines, component 0 then component 1, so the count above is
                 ' entries, not lines.
                 For j As Integer = 0 To NlateralTrusses(i) - 1
-                    w.WriteLine("   " + Convert.ToString(LateralTrusses(i, j, 0)))
-                    w.WriteLine("   " + Convert.ToString(LateralTrusses(i, j, 1)))
+                    w.WriteLine("   " + Convert.ToString(Variables.LateralTrusses(i, j, 0)))
+                    w.WriteLine("   " + Convert.ToString(Variables.LateralTrusses(i, j, 1)))
                 Next
             End If
             w.WriteLine()
@@ -273,7 +273,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If Nstruts(i) > 0 Then
                 For j As Integer = 0 To Nstruts(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Struts(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Struts(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -292,7 +292,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If Nsplices(i) > 0 Then
                 For j As Integer = 0 To Nsplices(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Splices(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Splices(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -311,7 +311,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If Nstiffeners(i) > 0 Then
                 For j As Integer = 0 To Nstiffeners(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Stiffeners(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Stiffeners(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -349,7 +349,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If NtempSupports(i) > 0 Then
                 For j As Integer = 0 To NtempSupports(i) - 1
-                    w.WriteLine("   " + Convert.ToString(TempSupports(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.TempSupports(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -369,8 +369,8 @@ Partial Module VB
             If NdappedEnds(i) > 0 Then
                 ' There are two values per dapped end, component 0 then 1.
                 For j As Integer = 0 To NdappedEnds(i) - 1
-                    w.WriteLine("   " + Convert.ToString(DappedEnds(i, j, 0)))
-                    w.WriteLine("   " + Convert.ToString(DappedEnds(i, j, 1)))
+                    w.WriteLine("   " + Convert.ToString(Variables.DappedEnds(i, j, 0)))
+                    w.WriteLine("   " + Convert.ToString(Variables.DappedEnds(i, j, 1)))
                 Next
             End If
             w.WriteLine()
@@ -411,7 +411,7 @@ Partial Module VB
             w.WriteLine("   LOCATION")
             If NadditionalKeyPoints(i) > 0 Then
                 For j As Integer = 0 To NadditionalKeyPoints(i) - 1
-                    w.WriteLine("   " + Convert.ToString(AdditionalKeyPoints(i, j)))
+                    w.WriteLine("   " + Convert.ToString(Variables.AdditionalKeyPoints(i, j)))
                 Next
             End If
             w.WriteLine()
@@ -431,7 +431,7 @@ Partial Module VB
             If Nsprings(i) > 0 Then
                 ' Only component 0 of each spring is written.
                 For j As Integer = 0 To Nsprings(i) - 1
-                    w.WriteLine("   " + Convert.ToString(Springs(i, j, 0)))
+                    w.WriteLine("   " + Convert.ToString(Variables.Springs(i, j, 0)))
                 Next
             End If
             w.WriteLine()

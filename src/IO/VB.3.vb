@@ -47,12 +47,12 @@ Partial Module VB
                 ' counting loop above skips any other value.
                 Do While in_ < Nstiffeners(ai)
                     If StiffenersSide(ai, in_) = 1 Or StiffenersSide(ai, in_) = 2 Then
-                        Stiffeners_Y(ul) = Stiffeners(ai, in_)
+                        Stiffeners_Y(ul) = Variables.Stiffeners(ai, in_)
                         ul = ul + 1
                         in_ = in_ + 1
                     ElseIf StiffenersSide(ai, in_) = 3 Then
-                        Stiffeners_Y(ul) = Stiffeners(ai, in_)
-                        Stiffeners_Y(ul + 1) = Stiffeners(ai, in_)
+                        Stiffeners_Y(ul) = Variables.Stiffeners(ai, in_)
+                        Stiffeners_Y(ul + 1) = Variables.Stiffeners(ai, in_)
                         ul = ul + 2
                         in_ = in_ + 1
                     End If
@@ -289,7 +289,7 @@ Partial Module VB
             Do While ai < Ngirders
                 in_ = 0
                 Do While in_ < Ndiaphragms(ai)
-                    Diaphragms_Y(ul) = Diaphragms(ai, in_)
+                    Diaphragms_Y(ul) = Variables.Diaphragms(ai, in_)
                     ul = ul + 1
                     in_ = in_ + 1
                 Loop
@@ -414,7 +414,7 @@ Partial Module VB
                     in_ = 0
                     If Nsupports(ai) > 0 Then
                         Do While in_ < Nsupports(ai)
-                            Supports_Y(ul) = Supports(ai, in_)
+                            Supports_Y(ul) = Variables.Supports(ai, in_)
                             ul = ul + 1
                             in_ = in_ + 1
                         Loop
@@ -466,8 +466,8 @@ Partial Module VB
                 For in_ = 0 To NlateralTrusses(ai) - 1
                     ' Each lateral truss has a start (index 0) and an end (index 1) location,
                     ' copied as a pair into one row.
-                    Lateral_T_Y(ul, 0) = LateralTrusses(ai, in_, 0)
-                    Lateral_T_Y(ul, 1) = LateralTrusses(ai, in_, 1)
+                    Lateral_T_Y(ul, 0) = Variables.LateralTrusses(ai, in_, 0)
+                    Lateral_T_Y(ul, 1) = Variables.LateralTrusses(ai, in_, 1)
                     ul = ul + 1
                 Next
             Next
@@ -499,8 +499,8 @@ Partial Module VB
             ul = 0
             For ai = 0 To Ngirders - 1
                 For in_ = 0 To Nstruts(ai) - 1
-                    Struts_Y(ul) = Struts(ai, in_)
-                    Struts_Y(ul) = Struts(ai, in_)
+                    Struts_Y(ul) = Variables.Struts(ai, in_)
+                    Struts_Y(ul) = Variables.Struts(ai, in_)
                     ul = ul + 1
                 Next
             Next
@@ -532,7 +532,7 @@ Partial Module VB
                 in_ = 0
                 If NtempSupports(ai) > 0 Then
                     Do While in_ < NtempSupports(ai)
-                        TempSupports_Y(ul) = TempSupports(ai, in_)
+                        TempSupports_Y(ul) = Variables.TempSupports(ai, in_)
                         ul = ul + 1
                         in_ = in_ + 1
                     Loop
@@ -675,8 +675,8 @@ Partial Module VB
                 in_ = 0
                 If NuniformLoads(ai) > 0 Then
                     Do While in_ < NuniformLoads(ai)
-                        UniformLoads_Y(ul, 0) = UniformLoads(ai, in_, 0)
-                        UniformLoads_Y(ul, 1) = UniformLoads(ai, in_, 1)
+                        UniformLoads_Y(ul, 0) = Variables.UniformLoads(ai, in_, 0)
+                        UniformLoads_Y(ul, 1) = Variables.UniformLoads(ai, in_, 1)
                         ul = ul + 1
                         in_ = in_ + 1
                     Loop
@@ -776,7 +776,7 @@ Partial Module VB
 
             Try
                 basw.WriteLine("SKEW")
-                basw.WriteLine(Skew)
+                basw.WriteLine(Variables.Skew)
                 basw.WriteLine()
             Catch ex As Exception
             End Try
@@ -797,11 +797,11 @@ Partial Module VB
                 Next
                 basw.WriteLine()
             End If
-            If Not Spacing Is Nothing Then
+            If Not Variables.Spacing Is Nothing Then
                 basw.WriteLine("SPACING")
                 Dim ain As Integer
                 For ain = 0 To Ngirders - 1
-                    basw.WriteLine(Spacing(ain))
+                    basw.WriteLine(Variables.Spacing(ain))
                 Next
                 basw.WriteLine()
             End If
@@ -834,7 +834,7 @@ Partial Module VB
             ' Each per-girder section below is written only when its array exists and its
             ' flattened total is above zero. The total covers all girders, so girders with a count
             ' of 0 still get a block with an empty location list.
-            If Not Supports Is Nothing And NsupportsAll > 0 Then
+            If Not Variables.Supports Is Nothing And NsupportsAll > 0 Then
                 basw.WriteLine("SUPPORTS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -853,7 +853,7 @@ Partial Module VB
                         For con = 0 To Nsupports(ain) - 1
                             ' Convert.ToString on a Double uses the current culture, so the
                             ' decimal separator follows the machine's regional settings.
-                            basw.WriteLine("   " + Convert.ToString(Supports(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Supports(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
@@ -867,7 +867,7 @@ Partial Module VB
                     basw.WriteLine()
                 Next
             End If
-            If Not Kframes Is Nothing And NkframesAll > 0 Then
+            If Not Variables.Kframes Is Nothing And NkframesAll > 0 Then
                 basw.WriteLine("K-FRAMES")
                 basw.WriteLine()
                 basw.WriteLine("   number")
@@ -887,7 +887,7 @@ Partial Module VB
                     basw.WriteLine("   location")
                     Dim con As Integer
                     For con = 0 To Nkframes(ain) - 1
-                        basw.WriteLine("   " + Convert.ToString(Kframes(ain, con)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.Kframes(ain, con)))
                     Next
                     basw.WriteLine()
                     basw.WriteLine("   type")
@@ -998,7 +998,7 @@ Partial Module VB
             End If
 
 
-            If Not LateralTrusses Is Nothing And NlateralTrussesAll > 0 Then
+            If Not Variables.LateralTrusses Is Nothing And NlateralTrussesAll > 0 Then
                 basw.WriteLine("LATERAL TRUSSES")
                 basw.WriteLine()
                 basw.WriteLine("   number")
@@ -1017,12 +1017,12 @@ Partial Module VB
                     basw.WriteLine("   start location")
                     Dim con As Integer
                     For con = 0 To NlateralTrusses(ain) - 1
-                        basw.WriteLine("   " + Convert.ToString(LateralTrusses(ain, con, 0)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.LateralTrusses(ain, con, 0)))
                     Next
                     basw.WriteLine()
                     basw.WriteLine("   end location")
                     For con = 0 To NlateralTrusses(ain) - 1
-                        basw.WriteLine("   " + Convert.ToString(LateralTrusses(ain, con, 1)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.LateralTrusses(ain, con, 1)))
                     Next
                     basw.WriteLine()
                     basw.WriteLine("   orientation")
@@ -1036,7 +1036,7 @@ Partial Module VB
                 basw.WriteLine()
             End If
 
-            If Not Struts Is Nothing And NstrutsAll > 0 Then
+            If Not Variables.Struts Is Nothing And NstrutsAll > 0 Then
                 basw.WriteLine("STRUTS")
                 basw.WriteLine()
                 basw.WriteLine("   number")
@@ -1053,7 +1053,7 @@ Partial Module VB
                     basw.WriteLine("   location")
                     Dim con As Integer
                     For con = 0 To Nstruts(ain) - 1
-                        basw.WriteLine("   " + Convert.ToString(Struts(ain, con)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.Struts(ain, con)))
                     Next
                     basw.WriteLine()
                 Next
@@ -1061,7 +1061,7 @@ Partial Module VB
                 basw.WriteLine("   " + Convert.ToString(StrutsA))
                 basw.WriteLine()
             End If
-            If Not Splices Is Nothing And NsplicesAll > 0 Then
+            If Not Variables.Splices Is Nothing And NsplicesAll > 0 Then
                 basw.WriteLine("SPLICES")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1076,13 +1076,13 @@ Partial Module VB
                     If Nsplices(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To Nsplices(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(Splices(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Splices(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
                 Next
             End If
-            If Not Stiffeners Is Nothing And NstiffenersAll > 0 Then
+            If Not Variables.Stiffeners Is Nothing And NstiffenersAll > 0 Then
                 basw.WriteLine("STIFFENERS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1097,7 +1097,7 @@ Partial Module VB
                     If Nstiffeners(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To Nstiffeners(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(Stiffeners(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Stiffeners(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1177,7 +1177,7 @@ Partial Module VB
                 Next
 
             End If
-            If Not Diaphragms Is Nothing And NdiaphragmsAll > 0 Then
+            If Not Variables.Diaphragms Is Nothing And NdiaphragmsAll > 0 Then
                 basw.WriteLine("DIAPHRAGMS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1192,7 +1192,7 @@ Partial Module VB
                     If Ndiaphragms(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To Ndiaphragms(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(Diaphragms(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Diaphragms(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1237,7 +1237,7 @@ Partial Module VB
                     basw.WriteLine()
                 Next
             End If
-            If Not TempSupports Is Nothing And NtempSupportsAll > 0 Then
+            If Not Variables.TempSupports Is Nothing And NtempSupportsAll > 0 Then
                 basw.WriteLine("TEMPORARY SUPPORTS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1252,7 +1252,7 @@ Partial Module VB
                     If NtempSupports(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To NtempSupports(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(TempSupports(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.TempSupports(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1274,7 +1274,7 @@ Partial Module VB
                     basw.WriteLine()
                 Next
             End If
-            If Not DappedEnds Is Nothing And NdappedEndsAll > 0 Then
+            If Not Variables.DappedEnds Is Nothing And NdappedEndsAll > 0 Then
                 basw.WriteLine("DAPPED ENDS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1291,8 +1291,8 @@ Partial Module VB
                         For con = 0 To NdappedEnds(ain) - 1
                             ' Each dapped end is written as two consecutive values, index 0 then
                             ' index 1.
-                            basw.WriteLine("   " + Convert.ToString(DappedEnds(ain, con, 0)))
-                            basw.WriteLine("   " + Convert.ToString(DappedEnds(ain, con, 1)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.DappedEnds(ain, con, 0)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.DappedEnds(ain, con, 1)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1331,7 +1331,7 @@ Partial Module VB
                     basw.WriteLine()
                 Next
             End If
-            If Not AdditionalKeyPoints Is Nothing And NadditionalKeyPointsAll > 0 Then
+            If Not Variables.AdditionalKeyPoints Is Nothing And NadditionalKeyPointsAll > 0 Then
                 basw.WriteLine("ADDITIONAL KEY POINTS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1346,7 +1346,7 @@ Partial Module VB
                     If NadditionalKeyPoints(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To NadditionalKeyPoints(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(AdditionalKeyPoints(ain, con)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.AdditionalKeyPoints(ain, con)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1470,14 +1470,14 @@ Partial Module VB
                     For pin = 0 To Ncriticalpoints(con) - 2
                         ' Each segment has two elevation values, index 0 then index 1. Example: 4
                         ' segments write 8 lines for that girder.
-                        basw.WriteLine("   " + Convert.ToString(Elevation(con, pin, 0)))
-                        basw.WriteLine("   " + Convert.ToString(Elevation(con, pin, 1)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.Elevation(con, pin, 0)))
+                        basw.WriteLine("   " + Convert.ToString(Variables.Elevation(con, pin, 1)))
                     Next
                     basw.WriteLine()
                 Next
             End If
 
-            If Not PointLoads Is Nothing And NpointloadsAll > 0 Then
+            If Not Variables.PointLoads Is Nothing And NpointloadsAll > 0 Then
                 basw.WriteLine("POINT LOADS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1495,17 +1495,17 @@ Partial Module VB
                             ' Point loads, springs and general supports are each written as four
                             ' consecutive values per entry, indices 0 to 3. The "location and ..."
                             ' label appears once per girder, not once per entry.
-                            basw.WriteLine("   " + Convert.ToString(PointLoads(ain, con, 0)))
-                            basw.WriteLine("   " + Convert.ToString(PointLoads(ain, con, 1)))
-                            basw.WriteLine("   " + Convert.ToString(PointLoads(ain, con, 2)))
-                            basw.WriteLine("   " + Convert.ToString(PointLoads(ain, con, 3)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.PointLoads(ain, con, 0)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.PointLoads(ain, con, 1)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.PointLoads(ain, con, 2)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.PointLoads(ain, con, 3)))
                         Next
                     End If
                     basw.WriteLine()
                 Next
             End If
 
-            If Not Springs Is Nothing And NspringsAll > 0 Then
+            If Not Variables.Springs Is Nothing And NspringsAll > 0 Then
                 basw.WriteLine("SPRINGS")
                 basw.WriteLine()
 
@@ -1521,10 +1521,10 @@ Partial Module VB
                     If Nsprings(ain) > 0 Then
                         Dim con As Integer
                         For con = 0 To Nsprings(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(Springs(ain, con, 0)))
-                            basw.WriteLine("   " + Convert.ToString(Springs(ain, con, 1)))
-                            basw.WriteLine("   " + Convert.ToString(Springs(ain, con, 2)))
-                            basw.WriteLine("   " + Convert.ToString(Springs(ain, con, 3)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Springs(ain, con, 0)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Springs(ain, con, 1)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Springs(ain, con, 2)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.Springs(ain, con, 3)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1586,7 +1586,7 @@ Partial Module VB
             Next
             basw.WriteLine()
 
-            If Not UniformLoads Is Nothing And NuniformLoadsAll > 0 Then
+            If Not Variables.UniformLoads Is Nothing And NuniformLoadsAll > 0 Then
                 basw.WriteLine("UNIFORM LOADS")
                 basw.WriteLine()
                 Dim ain As Integer
@@ -1601,14 +1601,14 @@ Partial Module VB
                     basw.WriteLine("   start")
                     If NuniformLoads(ain) > 0 Then
                         For con = 0 To NuniformLoads(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(UniformLoads(ain, con, 0)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.UniformLoads(ain, con, 0)))
                         Next
                     End If
                     basw.WriteLine()
                     basw.WriteLine("   end")
                     If NuniformLoads(ain) > 0 Then
                         For con = 0 To NuniformLoads(ain) - 1
-                            basw.WriteLine("   " + Convert.ToString(UniformLoads(ain, con, 1)))
+                            basw.WriteLine("   " + Convert.ToString(Variables.UniformLoads(ain, con, 1)))
                         Next
                     End If
                     basw.WriteLine()
@@ -1714,7 +1714,7 @@ Partial Module VB
                 Next
             End If
 
-            If Not TempSupports Is Nothing And NtempSupportsAll > 0 Then
+            If Not Variables.TempSupports Is Nothing And NtempSupportsAll > 0 Then
                 basw.WriteLine("ACTIVATION OF TEMPORARY SUPPORTS")
                 ' The total count here is written bare, with no prefix. Rows cover only the
                 ' Nanalyses steps, not Npours, and columns follow the flattened temporary-support
@@ -1839,7 +1839,7 @@ Partial Module VB
                 basw.WriteLine("   " + Convert.ToString(Track_GL))
                 basw.WriteLine("   " + Convert.ToString(Track_Y))
                 basw.WriteLine("   " + Convert.ToString(Track_XS))
-                basw.WriteLine("   " + Convert.ToString(Track_DOF))
+                basw.WriteLine("   " + Convert.ToString(Variables.Track_DOF))
                 basw.WriteLine()
             End If
 

@@ -85,7 +85,7 @@ Partial Module VB
 
                 Case "SKEW"
 
-                    Skew = Reader.ReadLine()
+                    Variables.Skew = Reader.ReadLine()
                     Reader.ReadLine()
 
                 Case "NGIRDERS"
@@ -97,7 +97,7 @@ Partial Module VB
                     ' those sections loaded. Most per-item arrays take indices 0 to 100, so no
                     ' girder may list more than 101 of an item.
                     ReDim Lengths(0 To Ngirders - 1)
-                    ReDim Spacing(0 To Ngirders - 1)
+                    ReDim Variables.Spacing(0 To Ngirders - 1)
                     ReDim Ncriticalpoints(0 To Ngirders - 1)
                     ReDim Nsupports(0 To Ngirders - 1)
                     ReDim NtempSupports(0 To Ngirders - 1)
@@ -106,7 +106,7 @@ Partial Module VB
                     ReDim Nstiffeners(0 To Ngirders - 1)
                     ReDim NExtStiffeners(0 To Ngirders - 1)
                     ReDim Ndiaphragms(0 To Ngirders - 1)
-                    ReDim Diaphragms(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.Diaphragms(0 To Ngirders - 1, 0 To 100)
                     ReDim Diaphragms_Thickness(0 To Ngirders - 1, 0 To 100)
                     ' The external diaphragm arrays also have one row per bay between adjacent
                     ' girders, Ngirders - 1 rows in all.
@@ -119,17 +119,17 @@ Partial Module VB
                     ReDim NExtKframes(0 To Ngirders - 1)
                     ReDim Nlateral_trusses(0 To Ngirders - 1)
                     ReDim Nstruts(0 To Ngirders - 1)
-                    ReDim Supports(0 To Ngirders - 1, 0 To 100)
-                    ReDim TempSupports(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.Supports(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.TempSupports(0 To Ngirders - 1, 0 To 100)
                     ReDim TempSupportsShoreOrHold(0 To Ngirders - 1, 0 To 100)
                     ReDim TempSupportsMag(0 To Ngirders - 1, 0 To 100)
                     ReDim NdappedEnds(0 To Ngirders - 1)
-                    ReDim DappedEnds(0 To Ngirders - 1, 0 To 100, 0 To 1)
+                    ReDim Variables.DappedEnds(0 To Ngirders - 1, 0 To 100, 0 To 1)
                     ReDim Beta(0 To Ngirders - 1, 0 To 300)
                     ReDim SupportsType(0 To Ngirders - 1, 0 To 100)
-                    ReDim Splices(0 To Ngirders - 1, 0 To 100)
-                    ReDim AdditionalKeyPoints(0 To Ngirders - 1, 0 To 100)
-                    ReDim Stiffeners(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.Splices(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.AdditionalKeyPoints(0 To Ngirders - 1, 0 To 100)
+                    ReDim Variables.Stiffeners(0 To Ngirders - 1, 0 To 100)
                     ReDim StiffenersSide(0 To Ngirders - 1, 0 To 100)
                     ReDim StiffenersThickness(0 To Ngirders - 1, 0 To 100)
                     ReDim StiffenersWidth(0 To Ngirders - 1, 0 To 100)
@@ -141,13 +141,13 @@ Partial Module VB
                     ReDim NlateralTrusses(0 To Ngirders - 1)
                     ReDim LateralTrussesOrientation(0 To Ngirders - 1, 0 To 400)
                     ReDim NpointLoads(0 To Ngirders - 1)
-                    ReDim PointLoads(0 To Ngirders - 1, 0 To 100, 0 To 4)
+                    ReDim Variables.PointLoads(0 To Ngirders - 1, 0 To 100, 0 To 4)
                     ReDim Nsprings(0 To Ngirders - 1)
-                    ReDim Springs(0 To Ngirders - 1, 0 To 100, 0 To 4)
+                    ReDim Variables.Springs(0 To Ngirders - 1, 0 To 100, 0 To 4)
                     ReDim NaddSupports(0 To Ngirders - 1)
                     ReDim AddSupports(0 To Ngirders - 1, 0 To 100, 0 To 3)
                     ReDim NuniformLoads(0 To Ngirders - 1)
-                    ReDim UniformLoads(0 To Ngirders - 1, 0 To 100, 0 To 1)
+                    ReDim Variables.UniformLoads(0 To Ngirders - 1, 0 To 100, 0 To 1)
                     ReDim UniformLoads_XS(0 To Ngirders - 1, 0 To 100)
                     ReDim UniformLoads_Mag(0 To Ngirders - 1, 0 To 100)
 
@@ -165,7 +165,7 @@ Partial Module VB
                 Case "SPACING"
 
                     For i = 0 To Ngirders - 1
-                        Spacing(i) = Reader.ReadLine()
+                        Variables.Spacing(i) = Reader.ReadLine()
                     Next
 
                     Reader.ReadLine()
@@ -211,7 +211,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Nsupports(i) - 1
-                            Supports(i, j) = Reader.ReadLine()
+                            Variables.Supports(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -238,7 +238,7 @@ Partial Module VB
 
                     ' Each girder's list goes into columns 0 to NkframesAll, so no girder may hold
                     ' more than NkframesAll + 1 K-frames.
-                    ReDim Kframes(0 To Ngirders - 1, 0 To NkframesAll)
+                    ReDim Variables.Kframes(0 To Ngirders - 1, 0 To NkframesAll)
                     ReDim KframesType(0 To Ngirders - 1, 0 To NkframesAll)
                     ReDim ActivateKFGirder(0 To Ngirders - 1, 0 To NkframesAll)
 
@@ -257,7 +257,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Nkframes(i) - 1
-                            Kframes(i, j) = Convert.ToDouble(Reader.ReadLine())
+                            Variables.Kframes(i, j) = Convert.ToDouble(Reader.ReadLine())
                         Next
 
                         Reader.ReadLine()
@@ -433,7 +433,7 @@ Partial Module VB
 
                     ' Each girder holds at most NlateralTrussesAll + 1 trusses here, while their
                     ' orientations go into LateralTrussesOrientation, which stops at index 400.
-                    ReDim LateralTrusses(0 To Ngirders - 1, 0 To NlateralTrussesAll, 0 To 1)
+                    ReDim Variables.LateralTrusses(0 To Ngirders - 1, 0 To NlateralTrussesAll, 0 To 1)
 
                     Reader.ReadLine()
 
@@ -450,14 +450,14 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To NlateralTrusses(i) - 1
-                            LateralTrusses(i, j, 0) = Convert.ToDouble(Reader.ReadLine())
+                            Variables.LateralTrusses(i, j, 0) = Convert.ToDouble(Reader.ReadLine())
                         Next
 
                         Reader.ReadLine()
                         Reader.ReadLine()
 
                         For j = 0 To NlateralTrusses(i) - 1
-                            LateralTrusses(i, j, 1) = Reader.ReadLine()
+                            Variables.LateralTrusses(i, j, 1) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -487,7 +487,7 @@ Partial Module VB
                     NstrutsAll = Reader.ReadLine()
 
                     ' Each girder holds at most NstrutsAll + 1 struts.
-                    ReDim Struts(0 To Ngirders - 1, 0 To NstrutsAll)
+                    ReDim Variables.Struts(0 To Ngirders - 1, 0 To NstrutsAll)
 
                     Reader.ReadLine()
 
@@ -504,7 +504,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Nstruts(i) - 1
-                            Struts(i, j) = Convert.ToDouble(Reader.ReadLine())
+                            Variables.Struts(i, j) = Convert.ToDouble(Reader.ReadLine())
                         Next
 
                         Reader.ReadLine()
@@ -536,7 +536,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Nsplices(i) - 1
-                            Splices(i, j) = Reader.ReadLine()
+                            Variables.Splices(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -562,7 +562,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Nstiffeners(i) - 1
-                            Stiffeners(i, j) = Reader.ReadLine()
+                            Variables.Stiffeners(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -656,7 +656,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Ndiaphragms(i) - 1
-                            Diaphragms(i, j) = Reader.ReadLine()
+                            Variables.Diaphragms(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -722,7 +722,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To NtempSupports(i) - 1
-                            TempSupports(i, j) = Reader.ReadLine()
+                            Variables.TempSupports(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -762,8 +762,8 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To NdappedEnds(i) - 1
-                            DappedEnds(i, j, 0) = Reader.ReadLine()
-                            DappedEnds(i, j, 1) = Reader.ReadLine()
+                            Variables.DappedEnds(i, j, 0) = Reader.ReadLine()
+                            Variables.DappedEnds(i, j, 1) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -831,7 +831,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To NadditionalKeyPoints(i) - 1
-                            AdditionalKeyPoints(i, j) = Reader.ReadLine()
+                            Variables.AdditionalKeyPoints(i, j) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -852,7 +852,7 @@ Partial Module VB
                     ' exceed Ncritical_all.
                     ReDim Criticalpoints(0 To Ngirders - 1, 0 To Ncritical_all - 1)
                     ReDim Mesh(0 To Ngirders - 1, 0 To Ncritical_all - 2)
-                    ReDim Elevation(0 To Ngirders - 1, 0 To Ncritical_all - 2, 0 To 1)
+                    ReDim Variables.Elevation(0 To Ngirders - 1, 0 To Ncritical_all - 2, 0 To 1)
                     ReDim Segment_Xsection(0 To Ngirders - 1, 0 To Ncritical_all - 2)
                     ReDim StudsSpacing(0 To Ngirders - 1, 0 To Ncritical_all - 2)
                     ReDim NStudsPerRow(0 To Ngirders - 1, 0 To Ncritical_all - 2)
@@ -917,8 +917,8 @@ Partial Module VB
                         Reader.ReadLine()
 
                         For j = 0 To Ncriticalpoints(i) - 2
-                            Elevation(i, j, 0) = Reader.ReadLine()
-                            Elevation(i, j, 1) = Reader.ReadLine()
+                            Variables.Elevation(i, j, 0) = Reader.ReadLine()
+                            Variables.Elevation(i, j, 1) = Reader.ReadLine()
                         Next
 
                     Next
@@ -1063,10 +1063,10 @@ Partial Module VB
 
                         ' Four lines per load fill indices 0 to 3 of the last dimension.
                         For j = 0 To NpointLoads(i) - 1
-                            PointLoads(i, j, 0) = Reader.ReadLine()
-                            PointLoads(i, j, 1) = Reader.ReadLine()
-                            PointLoads(i, j, 2) = Reader.ReadLine()
-                            PointLoads(i, j, 3) = Reader.ReadLine()
+                            Variables.PointLoads(i, j, 0) = Reader.ReadLine()
+                            Variables.PointLoads(i, j, 1) = Reader.ReadLine()
+                            Variables.PointLoads(i, j, 2) = Reader.ReadLine()
+                            Variables.PointLoads(i, j, 3) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -1101,10 +1101,10 @@ Partial Module VB
 
                         For j = 0 To Nsprings(i) - 1
                             ' Four lines per spring fill indices 0 to 3 of the last dimension.
-                            Springs(i, j, 0) = Reader.ReadLine()
-                            Springs(i, j, 1) = Reader.ReadLine()
-                            Springs(i, j, 2) = Reader.ReadLine()
-                            Springs(i, j, 3) = Reader.ReadLine()
+                            Variables.Springs(i, j, 0) = Reader.ReadLine()
+                            Variables.Springs(i, j, 1) = Reader.ReadLine()
+                            Variables.Springs(i, j, 2) = Reader.ReadLine()
+                            Variables.Springs(i, j, 3) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -1223,14 +1223,14 @@ Partial Module VB
                         ' The four lists are read in separate passes, each holding
                         ' NuniformLoads(i) lines.
                         For j = 0 To NuniformLoads(i) - 1
-                            UniformLoads(i, j, 0) = Reader.ReadLine()
+                            Variables.UniformLoads(i, j, 0) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
                         Reader.ReadLine()
 
                         For j = 0 To NuniformLoads(i) - 1
-                            UniformLoads(i, j, 1) = Reader.ReadLine()
+                            Variables.UniformLoads(i, j, 1) = Reader.ReadLine()
                         Next
 
                         Reader.ReadLine()
@@ -1536,7 +1536,7 @@ Partial Module VB
 
                     Track_Y = Convert.ToDouble(Reader.ReadLine())
                     Track_XS = Convert.ToInt32(Reader.ReadLine())
-                    Track_DOF = Convert.ToInt32(Reader.ReadLine())
+                    Variables.Track_DOF = Convert.ToInt32(Reader.ReadLine())
 
                     Reader.ReadLine()
 

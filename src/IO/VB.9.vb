@@ -1011,5 +1011,7 @@ Partial Module VB
         file3.Close()
 
     End Sub
+    Sub WriteScaledGeometry()
+    End Sub
 End Module
 End Namespace

@@ -53,12 +53,12 @@ Partial Module VB
                             ' same order. Only then does index h refer to the same record in
                             ' Stiffeners_Y, Stiffeners_GL, Stiffeners_LR, STT and
                             ' Stiffeners_Width.
-                            Stiffeners_Y(h) = Stiffeners(i, j)
+                            Stiffeners_Y(h) = Variables.Stiffeners(i, j)
                             h += 1
                             j += 1
                         ElseIf StiffenersSide(i, j) = 3 Then
-                            Stiffeners_Y(h) = Stiffeners(i, j)
-                            Stiffeners_Y(h + 1) = Stiffeners(i, j)
+                            Stiffeners_Y(h) = Variables.Stiffeners(i, j)
+                            Stiffeners_Y(h + 1) = Variables.Stiffeners(i, j)
                             h += 2
                             j += 1
                         End If
@@ -295,7 +295,7 @@ Partial Module VB
                 Do While i < Ngirders
                     j = 0
                     Do While j < Ndiaphragms(i)
-                        Diaphragms_Y(h) = Diaphragms(i, j)
+                        Diaphragms_Y(h) = Variables.Diaphragms(i, j)
                         h += 1
                         j += 1
                     Loop
@@ -364,19 +364,19 @@ Partial Module VB
                                     ' Bay 0 takes its width from Spacing(1), bay 1 from Spacing(2)
                                     ' and bay 2 from Spacing(3). Each bay's inner radius is Radius
                                     ' plus the widths of the bays before it.
-                                    tempa = (Radius / (Radius + Spacing(1) / 2))
+                                    tempa = (Radius / (Radius + Variables.Spacing(1) / 2))
                                     ExtDiaphragms_Y(h, 0) = Round(ExtDiaphragms(i, j) * tempa, 3)
-                                    tempb = (Radius + Spacing(1)) / (Radius + Spacing(1) / 2)
+                                    tempb = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) / 2)
                                     ExtDiaphragms_Y(h, 1) = Round(ExtDiaphragms(i, j) * tempb, 3)
                                 ElseIf i = 1 Then
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtDiaphragms_Y(h, 0) = ExtDiaphragms(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtDiaphragms_Y(h, 1) = ExtDiaphragms(i, j) * tempb
                                 ElseIf i = 2 Then
-                                    tempa = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempa = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtDiaphragms_Y(h, 0) = ExtDiaphragms(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2) + Spacing(3)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtDiaphragms_Y(h, 1) = ExtDiaphragms(i, j) * tempb
                                 End If
                                 ExtDiaphragmsGirder(i, j, 0) = ExtDiaphragms_Y(h, 0)
@@ -400,19 +400,19 @@ Partial Module VB
                                     ' gets the outer ratio (greater than 1) and column 1 the inner
                                     ' ratio (less than 1). The other bays keep the same order as
                                     ' the left case.
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) / 2)
                                     ExtDiaphragms_Y(h, 0) = Round(ExtDiaphragms(i, j) * tempa, 3)
-                                    tempb = (Radius / (Radius + Spacing(1) / 2))
+                                    tempb = (Radius / (Radius + Variables.Spacing(1) / 2))
                                     ExtDiaphragms_Y(h, 1) = Round(ExtDiaphragms(i, j) * tempb, 3)
                                 ElseIf i = 1 Then
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtDiaphragms_Y(h, 0) = ExtDiaphragms(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtDiaphragms_Y(h, 1) = ExtDiaphragms(i, j) * tempb
                                 ElseIf i = 2 Then
-                                    tempa = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempa = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtDiaphragms_Y(h, 0) = ExtDiaphragms(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2) + Spacing(3)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtDiaphragms_Y(h, 1) = ExtDiaphragms(i, j) * tempb
                                 End If
                                 ExtDiaphragmsGirder(i, j, 0) = ExtDiaphragms_Y(h, 0)
@@ -497,7 +497,7 @@ Partial Module VB
                 Do While i < Ngirders
                     j = 0
                     Do While j < Nkframes(i)
-                        Kframes_Y(h) = Kframes(i, j)
+                        Kframes_Y(h) = Variables.Kframes(i, j)
                         h += 1
                         j += 1
                     Loop
@@ -624,19 +624,19 @@ Partial Module VB
                                 tempa = 0
                                 tempb = 0
                                 If i = 0 Then
-                                    tempa = (Radius / (Radius + Spacing(1) / 2))
+                                    tempa = (Radius / (Radius + Variables.Spacing(1) / 2))
                                     ExtKframes_Y(h, 0) = Round(ExtKframes(i, j) * tempa, 3)
-                                    tempb = (Radius + Spacing(1)) / (Radius + Spacing(1) / 2)
+                                    tempb = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) / 2)
                                     ExtKframes_Y(h, 1) = Round(ExtKframes(i, j) * tempb, 3)
                                 ElseIf i = 1 Then
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtKframes_Y(h, 0) = ExtKframes(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtKframes_Y(h, 1) = ExtKframes(i, j) * tempb
                                 ElseIf i = 2 Then
-                                    tempa = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempa = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtKframes_Y(h, 0) = ExtKframes(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2) + Spacing(3)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtKframes_Y(h, 1) = ExtKframes(i, j) * tempb
                                 End If
                                 ExtKframesGirder(i, j, 0) = ExtKframes_Y(h, 0)
@@ -656,19 +656,19 @@ Partial Module VB
                                 tempa = 0
                                 tempb = 0
                                 If i = 0 Then
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) / 2)
                                     ExtKframes_Y(h, 0) = Round(ExtKframes(i, j) * tempa, 3)
-                                    tempb = (Radius / (Radius + Spacing(1) / 2))
+                                    tempb = (Radius / (Radius + Variables.Spacing(1) / 2))
                                     ExtKframes_Y(h, 1) = Round(ExtKframes(i, j) * tempb, 3)
                                 ElseIf i = 1 Then
-                                    tempa = (Radius + Spacing(1)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempa = (Radius + Variables.Spacing(1)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtKframes_Y(h, 0) = ExtKframes(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) / 2)
                                     ExtKframes_Y(h, 1) = ExtKframes(i, j) * tempb
                                 ElseIf i = 2 Then
-                                    tempa = (Radius + Spacing(1) + Spacing(2)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempa = (Radius + Variables.Spacing(1) + Variables.Spacing(2)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtKframes_Y(h, 0) = ExtKframes(i, j) * tempa
-                                    tempb = (Radius + Spacing(1) + Spacing(2) + Spacing(3)) / (Radius + Spacing(1) + Spacing(2) + Spacing(3) / 2)
+                                    tempb = (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3)) / (Radius + Variables.Spacing(1) + Variables.Spacing(2) + Variables.Spacing(3) / 2)
                                     ExtKframes_Y(h, 1) = ExtKframes(i, j) * tempb
                                 End If
                                 ExtKframesGirder(i, j, 0) = ExtKframes_Y(h, 0)
@@ -759,7 +759,7 @@ Partial Module VB
                         j = 0
                         If Nsupports(i) > 0 Then
                             Do While j < Nsupports(i)
-                                Supports_Y(h) = Supports(i, j)
+                                Supports_Y(h) = Variables.Supports(i, j)
                                 h += 1
                                 j += 1
                             Loop
@@ -807,8 +807,8 @@ Partial Module VB
                 h = 0
                 For i = 0 To Ngirders - 1
                     For j = 0 To NlateralTrusses(i) - 1
-                        Lateral_T_Y(h, 0) = LateralTrusses(i, j, 0)
-                        Lateral_T_Y(h, 1) = LateralTrusses(i, j, 1)
+                        Lateral_T_Y(h, 0) = Variables.LateralTrusses(i, j, 0)
+                        Lateral_T_Y(h, 1) = Variables.LateralTrusses(i, j, 1)
                         h += 1
                     Next j
                 Next i
@@ -835,8 +835,8 @@ Partial Module VB
                 h = 0
                 For i = 0 To Ngirders - 1
                     For j = 0 To Nstruts(i) - 1
-                        Struts_Y(h) = Struts(i, j)
-                        Struts_Y(h) = Struts(i, j)
+                        Struts_Y(h) = Variables.Struts(i, j)
+                        Struts_Y(h) = Variables.Struts(i, j)
                         h += 1
                     Next j
                 Next i
@@ -867,7 +867,7 @@ Partial Module VB
                     j = 0
                     If NtempSupports(i) > 0 Then
                         Do While j < NtempSupports(i)
-                            TempSupports_Y(h) = TempSupports(i, j)
+                            TempSupports_Y(h) = Variables.TempSupports(i, j)
                             h += 1
                             j += 1
                         Loop
@@ -962,7 +962,7 @@ Partial Module VB
                     j = 0
                     If NpointLoads(i) > 0 Then
                         Do While j < NpointLoads(i)
-                            PointLoads_Y(h) = PointLoads(i, j, 0)
+                            PointLoads_Y(h) = Variables.PointLoads(i, j, 0)
                             h += 1
                             j += 1
                         Loop
@@ -978,7 +978,7 @@ Partial Module VB
                     j = 0
                     If NpointLoads(i) > 0 Then
                         Do While j < NpointLoads(i)
-                            PointLoads_XS(h) = PointLoads(i, j, 1)
+                            PointLoads_XS(h) = Variables.PointLoads(i, j, 1)
                             h += 1
                             j += 1
                         Loop
@@ -995,7 +995,7 @@ Partial Module VB
                     j = 0
                     If NpointLoads(i) > 0 Then
                         Do While j < NpointLoads(i)
-                            PointLoads_MAG(h) = PointLoads(i, j, 2)
+                            PointLoads_MAG(h) = Variables.PointLoads(i, j, 2)
                             h += 1
                             j += 1
                         Loop
@@ -1012,7 +1012,7 @@ Partial Module VB
                     j = 0
                     If NpointLoads(i) > 0 Then
                         Do While j < NpointLoads(i)
-                            PointLoads_DIR(h) = PointLoads(i, j, 3)
+                            PointLoads_DIR(h) = Variables.PointLoads(i, j, 3)
                             h += 1
                             j += 1
                         Loop
@@ -1102,8 +1102,8 @@ Partial Module VB
                     j = 0
                     If NuniformLoads(i) > 0 Then
                         Do While j < NuniformLoads(i)
-                            UniformLoads_Y(h, 0) = UniformLoads(i, j, 0)
-                            UniformLoads_Y(h, 1) = UniformLoads(i, j, 1)
+                            UniformLoads_Y(h, 0) = Variables.UniformLoads(i, j, 0)
+                            UniformLoads_Y(h, 1) = Variables.UniformLoads(i, j, 1)
                             h += 1
                             j += 1
                         Loop
@@ -1143,7 +1143,7 @@ Partial Module VB
                     j = 0
                     If Nsprings(i) > 0 Then
                         Do While j < Nsprings(i)
-                            Springs_Y(h) = Springs(i, j, 0)
+                            Springs_Y(h) = Variables.Springs(i, j, 0)
                             h += 1
                             j += 1
                         Loop
@@ -1159,7 +1159,7 @@ Partial Module VB
                     j = 0
                     If Nsprings(i) > 0 Then
                         Do While j < Nsprings(i)
-                            Springs_XS(h) = Springs(i, j, 1)
+                            Springs_XS(h) = Variables.Springs(i, j, 1)
                             h += 1
                             j += 1
                         Loop
@@ -1175,7 +1175,7 @@ Partial Module VB
                     j = 0
                     If Nsprings(i) > 0 Then
                         Do While j < Nsprings(i)
-                            Springs_MAG(h) = Springs(i, j, 2)
+                            Springs_MAG(h) = Variables.Springs(i, j, 2)
                             h += 1
                             j += 1
                         Loop
@@ -1191,7 +1191,7 @@ Partial Module VB
                     j = 0
                     If Nsprings(i) > 0 Then
                         Do While j < Nsprings(i)
-                            Springs_DIR(h) = Springs(i, j, 3)
+                            Springs_DIR(h) = Variables.Springs(i, j, 3)
                             h += 1
                             j += 1
                         Loop
@@ -1351,9 +1351,9 @@ Partial Module VB
         ' Skew is converted from degrees to radians, and its sign is flipped only for right
         ' curvature. A 30-degree skew writes 0.5236, or -0.5236 when the curve turns right.
         If CurvatureOrientation <> "Right" Then
-            OutputFile.WriteLine(Skew * PI / 180.0)
+            OutputFile.WriteLine(Variables.Skew * PI / 180.0)
         Else 'just negative for right
-            OutputFile.WriteLine(-Skew * PI / 180.0)
+            OutputFile.WriteLine(-Variables.Skew * PI / 180.0)
         End If
         OutputFile.WriteLine()
 
@@ -1371,7 +1371,7 @@ Partial Module VB
         Try
             If CurvatureOrientation <> "Right" Then
                 For i = 0 To (Ngirders - 1)
-                    OutputFile.WriteLine(Convert.ToString((Spacing(i) * 12)))
+                    OutputFile.WriteLine(Convert.ToString((Variables.Spacing(i) * 12)))
                 Next i
             Else 'Switch the order so it lines up in the program
                 ' For right curvature the first spacing stays in place and the rest are written in
@@ -1379,9 +1379,9 @@ Partial Module VB
                 ' Spacing(1). Each value goes out ×12.
                 For i = 0 To (Ngirders - 1)
                     If i = 0 Then
-                        OutputFile.WriteLine(Convert.ToString(Spacing(i) * 12)) 'Preserve First Space between girders 1 and 2
+                        OutputFile.WriteLine(Convert.ToString(Variables.Spacing(i) * 12)) 'Preserve First Space between girders 1 and 2
                     Else
-                        OutputFile.WriteLine(Convert.ToString(Spacing(Ngirders - 1 - (i - 1)) * 12)) 'The rest of the spaces switched so girder two is the first and the last is the last
+                        OutputFile.WriteLine(Convert.ToString(Variables.Spacing(Ngirders - 1 - (i - 1)) * 12)) 'The rest of the spaces switched so girder two is the first and the last is the last
                     End If
                 Next i
             End If
@@ -1773,9 +1773,9 @@ Partial Module VB
         For k = 0 To (Ngirders - 1)
             OutputFile.WriteLine("   girder # " & Convert.ToString(k + 1))
             For i = 0 To (Ncriticalpoints(k) - 2)
-                OutputFile.WriteLine("   " & Convert.ToString(Elevation(k, i, 0)))
+                OutputFile.WriteLine("   " & Convert.ToString(Variables.Elevation(k, i, 0)))
                 ' Each segment writes two elevation values, index 0 then index 1.
-                OutputFile.WriteLine("   " & Convert.ToString(Elevation(k, i, 1)))
+                OutputFile.WriteLine("   " & Convert.ToString(Variables.Elevation(k, i, 1)))
             Next i
             OutputFile.WriteLine()
         Next k
@@ -2213,7 +2213,7 @@ Partial Module VB
             OutputFile.WriteLine("   " & Convert.ToString(Track_GL))
             OutputFile.WriteLine("   " & Convert.ToString(Track_Y))
             OutputFile.WriteLine("   " & Convert.ToString(Track_XS))
-            OutputFile.WriteLine("   " & Convert.ToString(Track_DOF))
+            OutputFile.WriteLine("   " & Convert.ToString(Variables.Track_DOF))
             OutputFile.WriteLine()
         End If
         ' END closes the data and comes after every optional section.

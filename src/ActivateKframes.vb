@@ -1,0 +1,3 @@
+Public Class ActivateKframes
+
+End Class

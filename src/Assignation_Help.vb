@@ -1,0 +1,3 @@
+Public Class Assignation_Help
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ChartsDisplacements_Help1
+
+End Class

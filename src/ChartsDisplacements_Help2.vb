@@ -1,0 +1,3 @@
+Public Class ChartsDisplacements_Help2
+
+End Class

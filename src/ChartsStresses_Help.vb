@@ -1,0 +1,3 @@
+Public Class ChartsStresses_Help
+
+End Class

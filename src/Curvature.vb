@@ -1,0 +1,3 @@
+Public Class Curvature
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Deck
+
+End Class

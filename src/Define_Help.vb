@@ -1,0 +1,3 @@
+Public Class Define_Help
+
+End Class

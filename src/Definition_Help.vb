@@ -1,0 +1,3 @@
+Public Class Definition_Help
+
+End Class

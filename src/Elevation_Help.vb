@@ -1,0 +1,3 @@
+Public Class Elevation_Help
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ExternalDiaphragms
+
+End Class

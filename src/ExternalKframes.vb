@@ -1,0 +1,3 @@
+Public Class ExternalKframes
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ExternalStiffeners
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Kframes
+
+End Class

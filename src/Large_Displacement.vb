@@ -1,0 +1,3 @@
+Public Class Large_Displacement
+
+End Class

@@ -1,0 +1,3 @@
+Public Class PointLoads_Help
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Reactions
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Segments
+
+End Class

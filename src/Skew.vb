@@ -1,0 +1,3 @@
+Public Class Skew
+
+End Class

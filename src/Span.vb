@@ -1,0 +1,3 @@
+Public Class Span
+
+End Class

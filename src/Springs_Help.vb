@@ -1,0 +1,3 @@
+Public Class Springs_Help
+
+End Class

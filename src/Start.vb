@@ -1,0 +1,3 @@
+Public Class Start
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Stiffeners
+
+End Class

@@ -1,0 +1,3 @@
+Public Class UniformLoads
+
+End Class

@@ -1,0 +1,3 @@
+Public Class Xframes2
+
+End Class
