@@ -5,6 +5,10 @@ cd "$(dirname "$0")/.."
 bash scripts/setup.sh
 . scripts/display.sh
 log=$(mktemp)
+build_rc=0
+for stub in stubs/*/*.vbproj; do
+    dotnet build "$stub" -v q -nologo || build_rc=1
+done
 dotnet test tests/DORVETO.Tests.vbproj 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 [ -n "${XVFB_PID:-}" ] && kill "$XVFB_PID" 2>/dev/null
@@ -13,4 +17,4 @@ passed=$(echo "$summary" | sed -n 's/.*Passed: *\([0-9]*\).*/\1/p')
 failed=$(echo "$summary" | sed -n 's/.*Failed: *\([0-9]*\),.*/\1/p')
 if [ -z "$summary" ]; then passed=0; failed=1; fi
 echo "${passed:-0} passed, ${failed:-0} failed"
-[ "$rc" -eq 0 ] && [ "${failed:-1}" -eq 0 ]
+[ "$rc" -eq 0 ] && [ "$build_rc" -eq 0 ] && [ "${failed:-1}" -eq 0 ]
