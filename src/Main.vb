@@ -16,6 +16,7 @@ Public Class Main
         'STARTUP SPLASH SCREEN ************************************************************
         Try
             ' A failure to show the splash is swallowed, so it never stops the rest of startup.
+            StartOrOpen.MdiParent = Me
             StartOrOpen.Show()
         Catch ex As Exception
         End Try
