@@ -1,0 +1,34 @@
+Imports System.Reflection
+
+''' <summary>
+''' Drives a form the way a user does: shows it, then runs one of its event handlers. A message box
+''' that the handler opens is answered with its default button, and its text is returned, so a test
+''' sees what the user would have read.
+''' </summary>
+Public Module FormDriver
+
+    Public Function Press(form As Form, handler As String) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim closer As New Timer With {.Interval = 50}
+        AddHandler closer.Tick,
+            Sub()
+                For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If open.GetType().FullName.StartsWith("System.Windows.Forms.MessageBox") Then
+                        ' Mono's message box draws its text itself and keeps it in a private field.
+                        Dim field = open.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                        messages.Add(If(field Is Nothing, open.Text, CStr(field.GetValue(open))))
+                        open.Close()
+                    End If
+                Next
+            End Sub
+        closer.Start()
+        Try
+            Dim method = form.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            method.Invoke(form, New Object() {form, EventArgs.Empty})
+        Finally
+            closer.Stop()
+        End Try
+        Return messages
+    End Function
+
+End Module
