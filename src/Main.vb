@@ -805,12 +805,13 @@ Public Class Main
                 ' Only .fenritec files are listed.
                 newOpen.Filter = "UT Bridge Model (*.fenritec)|*.fenritec"
                 newOpen.ShowDialog()
-                ' On cancel FileName is empty. GetDirectoryName then throws, so ReadFile and the
+                ' On cancel FileName is empty. Substring then throws, so ReadFile and the
                 ' flags below are skipped and NewOrExisting stays 1.
                 FileName = newOpen.FileName
 
-                ' Directory holds the folder of the opened file, the same value Save As would set.
-                Directory = Path.GetDirectoryName(FileName)
+                ' Directory holds the folder of the opened file, the same value Save As would set:
+                ' the part before the last separator, a backslash as Save As writes it or a slash.
+                Directory = FileName.Substring(0, FileName.LastIndexOfAny("\/".ToCharArray()))
 
                 ReadFile(FileName)
                 ' These flags are set only after ReadFile returns. If reading fails, SavedBefore

@@ -437,7 +437,7 @@ Public Class StartOrOpen
             FileName = OpenFileDialog1.FileName
             ' Directory keeps the folder of the chosen file, e.g. C:\Models\girder.fenritec gives
             ' C:\Models.
-            Directory = System.IO.Path.GetDirectoryName(FileName)
+            Directory = FileName.Substring(0, FileName.LastIndexOfAny("\/".ToCharArray()))
 
             '-- Reads file
             IO.VB.ReadFile(FileName)
