@@ -32,7 +32,7 @@ Partial Public Class Viewer
     Dim perspective As Matrix4
     Dim theta As Double
 
-    Private Sub GlControl1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub GlControl1_Click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GlControl1.MouseClick
         ' The four modes are tested independently. If Pan and Zoom are both 1, one click toggles
         ' Variables.Click twice and leaves it where it was.
         If ActivePan = 1 Then 'If the Pan button has been selected
@@ -122,7 +122,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub GlControl1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub GlControl1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GlControl1.MouseMove
         If ActivePan = 1 Then
             If Variables.Click = 1 Then
                 ' Zero in both X and Y means no anchor yet. The anchor is taken once per drag and
@@ -190,43 +190,43 @@ Partial Public Class Viewer
     End Sub
 
     'The Rotation Buttons
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Up
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click 'Up
         rotateUp = rotateUp + 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Down
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click 'Down
         rotateUp = rotateUp - 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Rotate Right
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click 'Rotate Right
         rotateLeft = rotateLeft + 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Rotate Left
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click 'Rotate Left
         rotateLeft = rotateLeft - 10
         GlControl1.Invalidate()
     End Sub
 
     'The Pan Buttons
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Move up
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click 'Move up
         translateUp = translateUp + 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Move down
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click 'Move down
         translateUp = translateUp - 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Move right
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click 'Move right
         translateLeft = translateLeft + 10
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Move left
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click 'Move left
         translateLeft = translateLeft - 10
         GlControl1.Invalidate()
     End Sub
 
     'The ZoomIn/Out buttons (button is acting kind of like a mouse scroll)
-    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'ZoomIn
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click 'ZoomIn
         If perspectiveView = 1 Then
             ' OpenTK takes fieldOfView in radians and throws if it is above Pi. From 0.3, the
             ' sixth press reaches about 3.42. The empty Catch then keeps the old matrix, but
@@ -248,7 +248,7 @@ Partial Public Class Viewer
         End Try
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'ZoomOut
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click 'ZoomOut
         If perspectiveView = 1 Then
             fieldOfView = fieldOfView / 1.5
         Else
@@ -265,7 +265,7 @@ Partial Public Class Viewer
     End Sub
 
     'Default Views
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'FrontView  Camera set at positive z of first element
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click 'FrontView  Camera set at positive z of first element
         ' Exactly one view flag is 1 after any preset. The box zoom reads the two isometric flags.
         frontView = 1
         topView = 0
@@ -323,7 +323,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'TopView Camera positive y of first node (this should be the max y)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click 'TopView Camera positive y of first node (this should be the max y)
         frontView = 0
         topView = 1
         bottomView = 0
@@ -379,7 +379,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'BottomView Camera looking down the negative y
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click 'BottomView Camera looking down the negative y
         frontView = 0
         topView = 0
         bottomView = 1
@@ -426,7 +426,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) ' Left View Camera set at x = -length and pointed towards +x
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click ' Left View Camera set at x = -length and pointed towards +x
         frontView = 0
         topView = 0
         bottomView = 0
@@ -481,7 +481,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Right View Camera set at x = length and pointed towards -x
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click 'Right View Camera set at x = length and pointed towards -x
         frontView = 0
         topView = 0
         bottomView = 0
@@ -529,7 +529,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Axis facing Isometric Left View Camera set at x = length and pointed towards -x
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click 'Axis facing Isometric Left View Camera set at x = length and pointed towards -x
         frontView = 0
         topView = 0
         bottomView = 0
@@ -584,7 +584,7 @@ Partial Public Class Viewer
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 'Axis facing Isometric Right View Camera set at x = length and pointed towards -x
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click 'Axis facing Isometric Right View Camera set at x = length and pointed towards -x
         frontView = 0
         topView = 0
         bottomView = 0
@@ -637,7 +637,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         ' CheckedChanged fires on both check and uncheck, so this also runs when the button is
         ' cleared and always forces geometry mode.
         viewGeom = 1

@@ -14,7 +14,7 @@ Partial Public Class Viewer
     ''' This switches to the linear elastic displacement view and clears the other view flags.
     ''' Rainbow colouring is turned on.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         viewLinearElasticSln = 1
         viewGeom = 0
         viewMode = 0
@@ -70,7 +70,7 @@ Partial Public Class Viewer
 
     End Sub
 
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton3.CheckedChanged
         ' Any exception stops the handler silently before Invalidate. The flags set so far stay
         ' changed, but no redraw is requested.
         Try
@@ -124,7 +124,7 @@ Partial Public Class Viewer
 
     End Sub
 
-    Private Sub RadioButton10_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton10_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton10.CheckedChanged
         Try
             viewMode = 0
             viewModeDyn = 1
@@ -171,7 +171,7 @@ Partial Public Class Viewer
         End Try
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         viewMode = 0
         viewModeDyn = 0
         viewGeom = 0
@@ -250,7 +250,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub RadioButton7_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton7_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton7.CheckedChanged
         viewMode = 0
         viewModeDyn = 0
         viewGeom = 0
@@ -323,7 +323,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub RadioButton8_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton8_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton8.CheckedChanged
         viewMode = 0
         viewModeDyn = 0
         viewGeom = 0
@@ -396,7 +396,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub RadioButton9_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton9_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton9.CheckedChanged
         viewMode = 0
         viewModeDyn = 0
         viewGeom = 0
@@ -469,7 +469,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub RadioButton6_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton6_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton6.CheckedChanged
         viewMode = 0
         viewModeDyn = 0
         viewGeom = 0
@@ -519,7 +519,7 @@ Partial Public Class Viewer
     ''' The cross-frame view turns rainbow colouring off and hides every spinner and the text box.
     ''' It shows no min, max or factor.
     ''' </summary>
-    Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
         Try
         viewMode = 0
         viewModeDyn = 0
@@ -559,7 +559,7 @@ Partial Public Class Viewer
     ''' Values 1 to 3 pick Ux, Uy and Uz, each with its own min/max arrays. Value 4 picks the norm,
     ''' with viewX, viewY and viewZ all 0.
     ''' </summary>
-    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
         If NumericUpDown1.Value = 1 Then
             viewX = 1
             viewY = 0
@@ -612,7 +612,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumericUpDown2_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown2.ValueChanged
         ' Convert.ToInt32 rounds the Decimal to the nearest integer, using banker's rounding on a
         ' .5.
         analysis = Convert.ToInt32(NumericUpDown2.Value)

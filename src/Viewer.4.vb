@@ -15,7 +15,7 @@ Partial Public Class Viewer
     ''' Writes the data for the new load increment into whichever view is active. Only the first
     ''' view flag equal to 1 is handled.
     ''' </summary>
-    Private Sub NumericUpDown5_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumericUpDown5_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown5.ValueChanged
         loadIncr = NumericUpDown5.Value
 
         Label1224.Text = "Load increment #: " & Convert.ToString(loadIncr) & "/" & Convert.ToString(NloadIncrements)
@@ -90,25 +90,25 @@ Partial Public Class Viewer
     ''' <summary>
     ''' mode takes the spinner value and is used 1-based in the shape writers.
     ''' </summary>
-    Private Sub NumericUpDown3_ValueChanged(sender As Object, e As System.EventArgs)
+    Private Sub NumericUpDown3_ValueChanged(sender As Object, e As System.EventArgs) Handles NumericUpDown3.ValueChanged
         mode = NumericUpDown3.Value
         If viewMode = 1 Then WriteScaledModeShape()
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub NumericUpDown6_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumericUpDown6_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown6.ValueChanged
         modeDyn = NumericUpDown6.Value
         If viewModeDyn = 1 Then WriteScaledModeShapeDyn()
         GlControl1.Invalidate()
     End Sub
 
 
-    Private Sub Button15_Click(sender As Object, e As EventArgs)
+    Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
         perspectiveView = 1
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub Button21_Click(sender As Object, e As EventArgs)
+    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
         perspectiveView = 0
         GlControl1.Invalidate()
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class Viewer
     ''' <summary>
     ''' Toggles the axes flag and the black-background axis images together.
     ''' </summary>
-    Private Sub Button23_Click(sender As Object, e As EventArgs)
+    Private Sub Button23_Click(sender As Object, e As EventArgs) Handles Button23.Click
         If displayAxes = 0 Then
             displayAxes = 1
             PictureBox2.Show()
@@ -131,7 +131,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub Button24_Click(sender As Object, e As EventArgs)
+    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
         If displaySupports = 0 Then
             displaySupports = 1
         Else
@@ -144,7 +144,7 @@ Partial Public Class Viewer
     ''' Shrinks the support and spring symbols to 2/3, but only while supports are shown. One shrink
     ''' followed by one grow (3/2) restores the size up to floating-point rounding.
     ''' </summary>
-    Private Sub Button25_Click(sender As Object, e As EventArgs)
+    Private Sub Button25_Click(sender As Object, e As EventArgs) Handles Button25.Click
         If displaySupports = 1 Then
             hp = hp * 2 / 3
             sp = sp * 2 / 3
@@ -177,7 +177,7 @@ Partial Public Class Viewer
     ''' <summary>
     ''' Grows the support and spring symbols by 3/2 and is the inverse of Button25.
     ''' </summary>
-    Private Sub Button26_Click(sender As Object, e As EventArgs)
+    Private Sub Button26_Click(sender As Object, e As EventArgs) Handles Button26.Click
         If displaySupports = 1 Then
             hp = hp * 3 / 2
             sp = sp * 3 / 2
@@ -211,7 +211,7 @@ Partial Public Class Viewer
     ''' Divides the scale of the active shape by 1.25. For example, a scale of 10 becomes 8 and then
     ''' 6.4. Four presses here followed by four on Button28 return to the start value.
     ''' </summary>
-    Private Sub Button27_Click(sender As Object, e As EventArgs)
+    Private Sub Button27_Click(sender As Object, e As EventArgs) Handles Button27.Click
         Try
             If viewLinearElasticSln = 1 Then
                 scaleDeflectedShape = scaleDeflectedShape / 1.25
@@ -252,7 +252,7 @@ Partial Public Class Viewer
     ''' <summary>
     ''' Multiplies the scale of the active shape by 1.25 and is the inverse of Button27.
     ''' </summary>
-    Private Sub Button28_Click(sender As Object, e As EventArgs)
+    Private Sub Button28_Click(sender As Object, e As EventArgs) Handles Button28.Click
         Try
             If viewLinearElasticSln = 1 Then
                 scaleDeflectedShape = scaleDeflectedShape * 1.25
@@ -292,7 +292,7 @@ Partial Public Class Viewer
     ''' Inverts every overlay label to match the new background colour. It also swaps the axis
     ''' images: PictureBox2–4 are shown on black and PictureBox5–7 on white.
     ''' </summary>
-    Private Sub Button16_Click(sender As Object, e As EventArgs)
+    Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
         If blackBackground = 1 Then
             blackBackground = 0
             Label5.BackColor = Color.White
@@ -345,7 +345,7 @@ Partial Public Class Viewer
     ''' Flips the sign of the mode-shape scale, since the sign of an eigenvector is arbitrary. Only
     ''' the buckling and vibration mode views respond.
     ''' </summary>
-    Private Sub Button17_Click(sender As Object, e As EventArgs)
+    Private Sub Button17_Click(sender As Object, e As EventArgs) Handles Button17.Click
         Try
             If viewMode = 1 Then
                 scaleModeShape = scaleModeShape * -1
@@ -359,7 +359,7 @@ Partial Public Class Viewer
         End Try
     End Sub
 
-    Private Sub Button29_Click(sender As Object, e As EventArgs)
+    Private Sub Button29_Click(sender As Object, e As EventArgs) Handles Button29.Click
         Try
             If viewLabels = 1 Then
                 viewLabels = 0
@@ -371,7 +371,7 @@ Partial Public Class Viewer
         End Try
     End Sub
 
-    Private Sub Button30_Click(sender As Object, e As EventArgs)
+    Private Sub Button30_Click(sender As Object, e As EventArgs) Handles Button30.Click
         Try
             If viewRainbow = 1 Then
                 viewRainbow = 0
@@ -383,7 +383,7 @@ Partial Public Class Viewer
         End Try
     End Sub
 
-    Private Sub Button31_Click(sender As Object, e As EventArgs)
+    Private Sub Button31_Click(sender As Object, e As EventArgs) Handles Button31.Click
         Try
             ' Moves the window so the top-left corner of GlControl1 lands on screen pixel (0,0),
             ' which lets CopyFromScreen read the GL area from the screen origin. sizeX is one side

@@ -11,7 +11,7 @@ Partial Public Class Viewer
     ''' whose flag is 1 is updated. Any other value leaves the layer flags and labels as they were,
     ''' but the magnification text and redraw below still run.
     ''' </summary>
-    Private Sub NumericUpDown4_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NumericUpDown4_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown4.ValueChanged
         'displayed layer
         If viewVonMises = 1 Then
             ' Each case sets exactly one of the three layer flags to 1. The If chain inside it
@@ -274,7 +274,7 @@ Partial Public Class Viewer
     ''' <summary>
     ''' Toggles between 0 and 1. Any other starting value is treated as on and becomes 0.
     ''' </summary>
-    Private Sub Button33_Click(sender As Object, e As EventArgs)
+    Private Sub Button33_Click(sender As Object, e As EventArgs) Handles Button33.Click
         'plot point loads on / off
         If displayPointLoads = 0 Then
             displayPointLoads = 1
@@ -288,7 +288,7 @@ Partial Public Class Viewer
     ''' Point-load arrow sizes are only scaled while point loads are shown, so a hidden set keeps
     ''' its size.
     ''' </summary>
-    Private Sub Button34_Click(sender As Object, e As EventArgs)
+    Private Sub Button34_Click(sender As Object, e As EventArgs) Handles Button34.Click
         'increase point load arrow size
         If displayPointLoads = 1 Then
             ' Growing by 3/2 here and shrinking by 2/3 in Button32 are inverses, so equal numbers
@@ -326,7 +326,7 @@ Partial Public Class Viewer
             GlControl1.Invalidate()
         End If
     End Sub
-    Private Sub Button32_Click(sender As Object, e As EventArgs)
+    Private Sub Button32_Click(sender As Object, e As EventArgs) Handles Button32.Click
         'decrease point load arrow size
         If displayPointLoads = 1 Then
             ' This is the inverse of the 3/2 step in Button34.
@@ -360,14 +360,14 @@ Partial Public Class Viewer
         End If
     End Sub
 
-    Private Sub Button35_Click(sender As Object, e As EventArgs)
+    Private Sub Button35_Click(sender As Object, e As EventArgs) Handles Button35.Click
         'increase XF font
         If XFFontSize <> 24 Then
             XFFontSize = XFFontSize + 1
         End If
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button36_Click(sender As Object, e As EventArgs)
+    Private Sub Button36_Click(sender As Object, e As EventArgs) Handles Button36.Click
         'decrease XF font
         If XFFontSize <> 1 Then
             XFFontSize = XFFontSize - 1
@@ -375,7 +375,7 @@ Partial Public Class Viewer
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub Button39_Click(sender As Object, e As EventArgs)
+    Private Sub Button39_Click(sender As Object, e As EventArgs) Handles Button39.Click
         'view reactions
         If viewReactions = 0 Then
             viewReactions = 1
@@ -388,29 +388,29 @@ Partial Public Class Viewer
     ''' The reaction font size moves by one while its spacing scales by 3/2, e.g. spacing 6 becomes
     ''' 9. Button37 applies 2/3, bringing 9 back to 6. Neither handler limits the size.
     ''' </summary>
-    Private Sub Button38_Click(sender As Object, e As EventArgs)
+    Private Sub Button38_Click(sender As Object, e As EventArgs) Handles Button38.Click
         'increase R font
         RFontSize = RFontSize + 1
         RFontSpace = RFontSpace * 3 / 2
 
         GlControl1.Invalidate()
     End Sub
-    Private Sub Button37_Click(sender As Object, e As EventArgs)
+    Private Sub Button37_Click(sender As Object, e As EventArgs) Handles Button37.Click
         'decrease R font size
         RFontSize = RFontSize - 1
         RFontSpace = RFontSpace * 2 / 3
         GlControl1.Invalidate()
     End Sub
 
-    Private Sub Button40_Click(sender As Object, e As EventArgs)
+    Private Sub Button40_Click(sender As Object, e As EventArgs) Handles Button40.Click
         ' These use the VB default form instances. Showing a form that is already open reuses it,
         ' and one that was closed is created again.
         ChartsDisplacements.Show()
     End Sub
-    Private Sub Button41_Click(sender As Object, e As EventArgs)
+    Private Sub Button41_Click(sender As Object, e As EventArgs) Handles Button41.Click
         ChartsStresses.Show()
     End Sub
-    Private Sub Button42_Click(sender As Object, e As EventArgs)
+    Private Sub Button42_Click(sender As Object, e As EventArgs) Handles Button42.Click
         MomentShearDiagrams.Show()
     End Sub
 
@@ -419,7 +419,7 @@ Partial Public Class Viewer
     ''' other two off and resets their icons, and the red icon marks the active tool. Switching a
     ''' tool off does not turn on any other tool.
     ''' </summary>
-    Private Sub Button43_Click(sender As Object, e As EventArgs)
+    Private Sub Button43_Click(sender As Object, e As EventArgs) Handles Button43.Click
         'activate the pan function
         If ActivePan = 0 Then
             ActivePan = 1
@@ -433,7 +433,7 @@ Partial Public Class Viewer
             Button43.Image = My.Resources.Pan
         End If
     End Sub
-    Private Sub Button44_Click(sender As Object, e As EventArgs)
+    Private Sub Button44_Click(sender As Object, e As EventArgs) Handles Button44.Click
         'activate the progressive zoom function
         If ActiveZoom = 0 Then
             ActiveZoom = 1
@@ -447,7 +447,7 @@ Partial Public Class Viewer
             Button44.Image = My.Resources.ProgressiveZoom
         End If
     End Sub
-    Private Sub Button22_Click(sender As Object, e As EventArgs)
+    Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
         'activate the Zoom to Box function 
         If ZoomToBox = 0 Then
             ZoomToBox = 1
@@ -471,7 +471,7 @@ Partial Public Class Viewer
     ''' Rotation is toggled on its own. It does not clear pan or zoom and does not change any button
     ''' image.
     ''' </summary>
-    Private Sub Button45_Click(sender As Object, e As EventArgs)
+    Private Sub Button45_Click(sender As Object, e As EventArgs) Handles Button45.Click
         If ActiveRotation = 0 Then
             ActiveRotation = 1
         Else

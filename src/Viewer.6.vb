@@ -15,7 +15,7 @@ Partial Public Class Viewer
     ''' width keeps a 4:3 ratio. Labels are placed from the view's right and bottom edges so they
     ''' stay in its corners.
     ''' </summary>
-    Private Sub Viewer_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub Viewer_SizeChanged(sender As Object, e As EventArgs) Handles MyBase.SizeChanged
         If WindowState = FormWindowState.Maximized Then
             GlControl1.Location = New Point(5, 5)
             GlControl1.Height = Me.Height - 50                      '965
@@ -57,7 +57,7 @@ Partial Public Class Viewer
         End If
      
     End Sub
-    Private Sub Button46_Click(sender As Object, e As EventArgs)
+    Private Sub Button46_Click(sender As Object, e As EventArgs) Handles Button46.Click
         Track_DOF.Show()
     End Sub
 

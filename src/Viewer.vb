@@ -14,7 +14,7 @@ Partial Public Class Viewer
     ''' use 0-based indexes. The camera, output cleanup and mode/increment counts all depend on that
     ''' layout.
     ''' </summary>
-    Private Sub Viewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Viewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         'Updating GUI
