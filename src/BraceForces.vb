@@ -627,11 +627,11 @@ Public Class BraceForces
 
             Dim bounds As Rectangle = Chart1.Bounds
             Dim bitmap As Bitmap
-            bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format16bppRgb555)
+            bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g As Graphics = Graphics.FromImage(bitmap)
             g.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
 
-            bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format16bppRgb555)
+            bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             g = Graphics.FromImage(bitmap)
             g.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
             bitmap.Save(Variables.Directory & "\Chart-Brace-Forces-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", System.Drawing.Imaging.ImageFormat.Bmp)

@@ -230,10 +230,10 @@ Public Class ChartsDisplacements
             Dim ImageBitmap1 As Bitmap
             Dim Graphic1 As System.Drawing.Graphics
             Rectangle1 = Chart1.Bounds
-            ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format16bppRgb555)
+            ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Graphic1 = System.Drawing.Graphics.FromImage(ImageBitmap1)
             Graphic1.CopyFromScreen(0, 0, 0, 0, Rectangle1.Size, CopyPixelOperation.SourceCopy)
-            ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format16bppRgb555)
+            ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Graphic1 = DirectCast(System.Drawing.Graphics.FromImage(ImageBitmap1), System.Drawing.Graphics)
             Graphic1.CopyFromScreen(0, 0, 0, 0, Rectangle1.Size, CopyPixelOperation.SourceCopy)
             ' Saving the same step, component and location again overwrites the file.

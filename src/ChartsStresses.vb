@@ -964,11 +964,11 @@ Public Class ChartsStresses
 
             ' Only the chart's size matters here. The copy starts at screen (0, 0), where the move
             ' above placed the chart, so any window lying over that area ends up in the image.
-            Dim DrawingArea As New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format16bppRgb555)
+            Dim DrawingArea As New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim DrawingGraphics As Graphics = Graphics.FromImage(DrawingArea)
             DrawingGraphics.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
 
-            DrawingArea = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format16bppRgb555)
+            DrawingArea = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             DrawingGraphics = Graphics.FromImage(DrawingArea)
             DrawingGraphics.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
 

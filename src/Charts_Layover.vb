@@ -727,12 +727,12 @@ Button2.Click
 
             'The second step is to copy the chart exact size
             Dim ChartSize As Rectangle = Chart1.Bounds
-            ' The captured image is stored at 16 bits per pixel, 5 bits per channel.
-            Dim bp16 As New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format16bppRgb555)
+            ' The captured image is stored at 24 bits per pixel, 8 bits per channel.
+            Dim bp16 As New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g16 As Graphics = Graphics.FromImage(bp16)
             g16.CopyFromScreen(0, 0, 0, 0, ChartSize.Size, CopyPixelOperation.SourceCopy)
 
-            bp16 = New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format16bppRgb555)
+            bp16 = New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format24bppRgb)
             g16 = Graphics.FromImage(bp16)
             g16.CopyFromScreen(0, 0, 0, 0, ChartSize.Size, CopyPixelOperation.SourceCopy)
             bp16.Save(Directory + "\Chart-Layover-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", ImageFormat.Bmp)

@@ -467,10 +467,10 @@ Public Class LateralTForces
             ' in the image.
             Me.SetBounds(-frameHeight - Chart1.Location.X, -titlebarHeight - Chart1.Location.Y, Me.Width, Me.Height)
             Dim rct As Rectangle = Chart1.Bounds
-            Dim w As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format16bppRgb555)
+            Dim w As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g As Graphics = Graphics.FromImage(w)
             g.CopyFromScreen(0, 0, 0, 0, rct.Size, CopyPixelOperation.SourceCopy)
-            Dim b As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format16bppRgb555)
+            Dim b As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format24bppRgb)
             g = Graphics.FromImage(b)
             g.CopyFromScreen(0, 0, 0, 0, rct.Size, CopyPixelOperation.SourceCopy)
             b.Save(Variables.Directory + "\Chart-Brace-Forces-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", System.Drawing.Imaging.ImageFormat.Bmp)

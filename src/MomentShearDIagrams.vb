@@ -904,10 +904,10 @@ Public Class MomentShearDiagrams
 
             ' Only the size of Rectangle is used. The copy always starts at screen (0, 0), so it
             ' depends on the form having been moved above.
-            BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format16bppRgb555)
+            BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format24bppRgb)
             G = Graphics.FromImage(BMP)
             G.CopyFromScreen(0, 0, 0, 0, Rectangle.Size, CopyPixelOperation.SourceCopy)
-            BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format16bppRgb555)
+            BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format24bppRgb)
             G = Graphics.FromImage(BMP)
             G.CopyFromScreen(0, 0, 0, 0, Rectangle.Size, CopyPixelOperation.SourceCopy)
 

@@ -228,14 +228,14 @@ Public Class Track_DOF
             Dim pagesize As Rectangle = Chart1.Bounds
 
             'Create the bitmap image
-            bm = New Bitmap(pagesize.Width, pagesize.Height, System.Drawing.Imaging.PixelFormat.Format16bppRgb555)
+            bm = New Bitmap(pagesize.Width, pagesize.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Dim pic As Graphics = Graphics.FromImage(bm)
             ' The window was moved so the chart's top-left sits at screen 0,0. Copying that area
             ' captures only the chart, including anything drawn over it.
             pic.CopyFromScreen(0, 0, 0, 0, pagesize.Size, CopyPixelOperation.SourceCopy)
 
             'page two
-            bm = New Bitmap(pagesize.Width, pagesize.Height, System.Drawing.Imaging.PixelFormat.Format16bppRgb555)
+            bm = New Bitmap(pagesize.Width, pagesize.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
 
             pic = Graphics.FromImage(bm)
             pic.CopyFromScreen(0, 0, 0, 0, pagesize.Size, CopyPixelOperation.SourceCopy)

@@ -393,7 +393,7 @@ Partial Public Class Viewer
             Dim sizeY As Integer = Height - ClientSize.Height - sizeX
             SetBounds(0 - sizeX - GlControl1.Location.X, 0 - sizeY - GlControl1.Location.Y, Width, Height)
             Dim rect As System.Drawing.Rectangle = GlControl1.Bounds
-            Dim bmp As Bitmap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format16bppRgb555)
+            Dim bmp As Bitmap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim gfx As Graphics = Graphics.FromImage(bmp)
             If WindowState = FormWindowState.Normal Then
                 gfx.CopyFromScreen(0, 0, 0, 0, rect.Size, CopyPixelOperation.SourceCopy)
@@ -403,7 +403,7 @@ Partial Public Class Viewer
                 gfx.CopyFromScreen(5, 28, 0, 0, rect.Size, CopyPixelOperation.SourceCopy)
             End If
 
-            bmp = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format16bppRgb555)
+            bmp = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format24bppRgb)
             gfx = Graphics.FromImage(bmp)
             If WindowState = FormWindowState.Normal Then
                 gfx.CopyFromScreen(0, 0, 0, 0, rect.Size, CopyPixelOperation.SourceCopy)
