@@ -103,6 +103,9 @@ Public Class SegmentsTests
         NewModel()
         Dim form As New Segments()
         Dim messages = ShowSegments(form)
+        ' With no segments, Next does not go on to the mesh.
+        Assert.Equal({"Please create the segments first"}, Press(form, "Button4_Click"))
+        Assert.True(form.Visible)
         form.Close()
 
         ' The model is written in full before the generator is looked for.
