@@ -228,36 +228,56 @@ Module Model
         Return {a, zc, iz, iy, we, a0, j, zt, zb0, lw}
     End Function
 
-    ' Nodes of the cross-section path (2E+1 with E = 2 + NWeb + NBF + NWeb + 2 quadratic elements):
-    ' left top flange from its outer edge to the web top, left web, bottom flange, right web, right top flange.
-    ' Returns {x, z, part, thickness} per node; parts 0..4 in that order.
+    ' Nodes of a cross-section (2E+1 with E = 2 + NWeb + NBF + NWeb + 2 quadratic elements), in the order the
+    ' chart forms count them: left top flange from its exterior tip over the web node to its interior tip, left
+    ' web down to the bottom flange, bottom flange, right web up to below its top, right top flange from its
+    ' interior tip over the web node to its exterior tip. Returns {x, z, part, thickness} per node; parts 0..4 in
+    ' that order. Elem gives each element's two end nodes.
     Function PathNodes(p As Integer) As Double(,)
-        Dim pr = Props(p), tw = Pf(p, 6), bfw = Pf(p, 0), zt = pr(7), zb = pr(8), we = pr(4)
-        Dim pts(,) As Double = {{-tw / 2 - we, zt}, {-tw / 2, zt}, {-bfw / 2, zb}, {bfw / 2, zb}, {tw / 2, zt}, {tw / 2 + we, zt}}
-        Dim ne() = {2, NWeb, NBF, NWeb, 2}, th() = {Pf(p, 5), Pf(p, 3), Pf(p, 1), Pf(p, 3), Pf(p, 5)}
+        Dim pr = Props(p), tw = Pf(p, 6), bfw = Pf(p, 0), zt = pr(7), zb = pr(8), we = pr(4), wi = Pf(p, 4) - we
+        Dim th() = {Pf(p, 5), Pf(p, 3), Pf(p, 1), Pf(p, 3), Pf(p, 5)}
+        ' Straight runs {x from, z from, x to, z to, node steps, part}; each run starts after the last node written.
+        Dim runs(,) As Double = {{-tw / 2 - we, zt, -tw / 2, zt, 2, 0}, {-tw / 2, zt, -tw / 2 + wi, zt, 2, 0},
+            {-tw / 2, zt, -bfw / 2, zb, 2 * NWeb, 1}, {-bfw / 2, zb, bfw / 2, zb, 2 * NBF, 2},
+            {bfw / 2, zb, tw / 2, zt, 2 * NWeb - 1, 3}, {tw / 2 - wi, zt, tw / 2, zt, 2, 4}, {tw / 2, zt, tw / 2 + we, zt, 2, 4}}
         Dim nn = 1 + 2 * (4 + 2 * NWeb + NBF), r(nn - 1, 3) As Double, c = 0
-        r(0, 0) = pts(0, 0) : r(0, 1) = pts(0, 1) : r(0, 2) = 0 : r(0, 3) = th(0)
-        For pt = 0 To 4
-            For i = 1 To 2 * ne(pt)
+        r(0, 0) = runs(0, 0) : r(0, 1) = runs(0, 1) : r(0, 2) = 0 : r(0, 3) = th(0)
+        For ru = 0 To 6
+            ' The right web stops one node short of its top, and the right top flange starts at its interior tip.
+            Dim steps = CInt(runs(ru, 4)), full = If(ru = 4, 2 * NWeb, steps), first = If(ru = 5, 0, 1)
+            For i = first To steps
                 c += 1
-                Dim f = i / (2 * ne(pt))
-                r(c, 0) = pts(pt, 0) + f * (pts(pt + 1, 0) - pts(pt, 0))
-                r(c, 1) = pts(pt, 1) + f * (pts(pt + 1, 1) - pts(pt, 1))
-                r(c, 2) = pt : r(c, 3) = th(pt)
+                Dim f = i / full
+                r(c, 0) = runs(ru, 0) + f * (runs(ru, 2) - runs(ru, 0))
+                r(c, 1) = runs(ru, 1) + f * (runs(ru, 3) - runs(ru, 1))
+                r(c, 2) = runs(ru, 5) : r(c, 3) = th(CInt(runs(ru, 5)))
             Next
         Next
         Return r
     End Function
 
-    ' Path node of cross-section location 1..17 (1 = left top-flange edge, 3 = left web top, 7 and 11 = bottom
-    ' corners, 9 = bottom-flange centre, 15 = right web top, 17 = right top-flange edge), as the chart forms count them.
+    ' End nodes of element e of the section: the left web starts at the left web node (2) and the right web ends
+    ' at the right web node; every other element joins node 2e to node 2e + 2.
+    Function Elem(e As Integer) As Integer()
+        Dim ntr = 6 + 4 * NWeb + 2 * NBF
+        If e = 2 Then Return {2, 6}
+        If e = 2 + 2 * NWeb + NBF - 1 Then Return {2 * e, ntr}
+        If e = 2 + 2 * NWeb + NBF Then Return {2 * e, ntr}
+        If e = 3 + 2 * NWeb + NBF Then Return {ntr, ntr + 2}
+        Return {2 * e, 2 * e + 2}
+    End Function
+
+    ' Node of cross-section location 1..17 (1 and 17 exterior top-flange tips, 2 and 16 the web nodes of the top
+    ' flanges, 3 and 15 their interior tips, 7 and 11 the bottom corners, 9 the bottom-flange centre), at the
+    ' lines where the chart forms read them.
     Function XsNode(loc As Integer) As Integer
-        Dim ls() = {1, 3, 7, 11, 15, 17}, ns() = {0, 4, 4 + 2 * NWeb, 4 + 2 * NWeb + 2 * NBF, 4 + 4 * NWeb + 2 * NBF, 8 + 4 * NWeb + 2 * NBF}
         loc = Math.Max(1, Math.Min(17, loc))
-        For i = 0 To 4
-            If loc <= ls(i + 1) Then Return CInt(ns(i) + (ns(i + 1) - ns(i)) * (loc - ls(i)) / (ls(i + 1) - ls(i)))
-        Next
-        Return ns(5)
+        If NWeb = 8 AndAlso NBF = 8 Then
+            If loc <= 3 Then Return 2 * (loc - 1)
+            If loc <= 15 Then Return 4 + 4 * (loc - 3)
+            Return 52 + 2 * (loc - 15)
+        End If
+        Return 2 * (loc - 1)
     End Function
 
     Function ElevAt(k As Integer, j As Integer) As Double

@@ -28,7 +28,7 @@ Module Solver
             Dim np = Pf.GetLength(0)
             ReDim PathC(np - 1), PropC(np - 1)
             For p = 0 To np - 1 : PathC(p) = PathNodes(p) : PropC(p) = Props(p) : Next
-            NN = 1 + 2 * (4 + 2 * NWeb + NBF) : NTL = 4 : NBL = 4 + 2 * NWeb : NBC = NBL + NBF : NBR = NBL + 2 * NBF : NTR = NBR + 2 * NWeb
+            NN = 1 + 2 * (4 + 2 * NWeb + NBF) : NTL = 2 : NBL = 4 + 2 * NWeb : NBC = NBL + NBF : NBR = NBL + 2 * NBF : NTR = NBR + 2 * NWeb + 2
             Logs.Add(String.Format(Inv, "Girders {0}, {1}, erection steps {2}, pours {3}, mesh nodes per station {4}", NG, If(Curved, "curved R = " & Fmt(Rad) & " in", "straight"), Nan, Npo, NN))
             For k = 0 To NG - 1 : Logs.Add(String.Format(Inv, "Girder {0}: {1} key points, {2} stations, length {3} in", k + 1, KP(k).Length, StS(k).Length, Fmt(KP(k)(KP(k).Length - 1)))) : Next
             For st = 0 To NSt - 1 : RunStep(st) : Next
@@ -336,7 +336,9 @@ Module Solver
         Select Case part
             Case 0, 4
                 sg += Mlt(k)(j) * (Math.Abs(x) - tw / 2) * Math.Sign(x) / (Pf(p, 5) * Pf(p, 4) ^ 3 / 12)
-                txy = vs * (tw / 2 + pr(4) - Math.Abs(x)) * (pr(7) - pr(1)) / pr(2) * Math.Sign(x)
+                ' VQ/I grows from zero at each tip of the flange towards the web node.
+                Dim fromTip = If(Math.Abs(x) < tw / 2, Math.Abs(x) - tw / 2 + Pf(p, 4) - pr(4), tw / 2 + pr(4) - Math.Abs(x))
+                txy = vs * fromTip * (pr(7) - pr(1)) / pr(2) * Math.Sign(x)
             Case 2
                 sg += Mlb(k)(j) * x / (Pf(p, 1) * Pf(p, 0) ^ 3 / 12)
                 txy = -vs * x * (pr(1) - pr(8)) / pr(2) + q / Pf(p, 1)
@@ -415,7 +417,7 @@ Module Solver
                 For j = 0 To StS(k).Length - 2
                     If Not (Act(k)(j) AndAlso Act(k)(j + 1)) Then Continue For
                     For e = 0 To (NN - 1) \ 2 - 1
-                        Dim cs() = {j, 2 * e, j, 2 * e + 2, j + 1, 2 * e + 2, j + 1, 2 * e}
+                        Dim en = Elem(e), cs() = {j, en(0), j, en(1), j + 1, en(1), j + 1, en(0)}
                         For c = 0 To 3 : w.WriteLine("v " & V3(vec(k, cs(2 * c), cs(2 * c + 1)))) : Next
                     Next
                 Next
@@ -448,7 +450,7 @@ Module Solver
                 For j = 0 To StS(k).Length - 2
                     If Not (Act(k)(j) AndAlso Act(k)(j + 1)) Then Continue For
                     For e = 0 To (NN - 1) \ 2 - 1
-                        Dim cs() = {j, 2 * e, j, 2 * e + 2, j + 1, 2 * e + 2, j + 1, 2 * e}
+                        Dim en = Elem(e), cs() = {j, en(0), j, en(1), j + 1, en(1), j + 1, en(0)}
                         For c = 0 To 3
                             Dim b = Pick(kind, Stress(k, cs(2 * c), cs(2 * c + 1), -1)), t = Pick(kind, Stress(k, cs(2 * c), cs(2 * c + 1), 1))
                             w.WriteLine("v " & Fmt(b) & " " & Fmt(t) & " " & Fmt(If(Math.Abs(b) > Math.Abs(t), b, t)))
