@@ -56,7 +56,9 @@ Public Class Kframes
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
 
-                ' The K-frame grid shows girder 0 because tab 0 was just selected.
+                ' The K-frame grid shows girder 0 because tab 0 was just selected. Adding the
+                ' first tab already filled it through SelectedIndexChanged, so it starts empty.
+                DataGridView2.Rows.Clear()
                 For T = 0 To Nkframes(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, T).Value = T + 1

@@ -56,7 +56,9 @@ Public Class Xframes2
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
 
-                ' The X-frame grid shows girder 0 because tab 0 was just selected.
+                ' The X-frame grid shows girder 0 because tab 0 was just selected. Adding the
+                ' first tab already filled it through SelectedIndexChanged, so it starts empty.
+                DataGridView2.Rows.Clear()
                 For T = 0 To Nxframes(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, T).Value = T + 1
