@@ -193,14 +193,20 @@ Public Class Kframes
         If hasError1 = 0 Then
             Try
                 For j = 0 To Ngirders - 1
+                    ' K-frames added to a girder start as type 1.
+                    For i = Nkframes(j) To DataGridView1.Item(1, j).Value - 1
+                        If KframesType(j, i) = 0 Then
+                            KframesType(j, i) = 1
+                        End If
+                    Next
                     Nkframes(j) = DataGridView1.Item(1, j).Value
                 Next
             Catch ex As Exception
 
             End Try
             k = TabControl1.SelectedIndex
-            ' Rows are sized from the grid count for the selected girder. Stored K-frames fill
-            ' them up to the stored count, so any new rows stay empty.
+            ' Rows are sized from the grid count for the selected girder and filled from the
+            ' stored arrays, so added K-frames show location 0 and type 1.
             N = DataGridView1.Item(1, k).Value
             DataGridView2.Rows.Clear()
             For i = 1 To N

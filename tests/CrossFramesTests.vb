@@ -140,13 +140,14 @@ Public Class CrossFramesTests
         form.Show()
         form.DataGridView1.Item(1, 0).Value = "6"
         Assert.Empty(Press(form, "DataGridView1_CellEndEdit"))
+        ' The four added K-frames get their locations; their type starts as 1.
         For row = 2 To 5
             form.DataGridView2.Item(1, row).Value = CStr(row * 20)
-            form.DataGridView2.Item(2, row).Value = "1"
         Next
         Assert.Empty(Press(form, "Button4_Click"))
         Assert.Equal(8, NkframesAll)
         Assert.Equal(100.0, Variables.Kframes(0, 5))
+        Assert.Equal(1, KframesType(0, 5))
 
         IO.VB.SaveFile(file)
         IO.VB.ReadFile(file)
