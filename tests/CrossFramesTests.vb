@@ -95,9 +95,23 @@ Public Class CrossFramesTests
         IO.VB.SaveFile(file)
         Nxframes = Nothing : Xframes = Nothing : XframesType = Nothing : XTopChordA = 0
         Nkframes = Nothing : Variables.Kframes = Nothing : SaveXframes = 0 : SaveActivateXframes = 0
+        XBottomChordA = 0 : XTopChordASup = 0 : XBottomChordASup = 0 : XDiagonalChordASup = 0
         IO.VB.ReadFile(file)
         NewOrExisting = 2
+        ' Run writes the solver input of an opened model from the per-girder lists read back.
+        Dim input = Path.Combine(folder, "INPUT_PRO.in")
+        ReDim Ncriticalpoints(1)
+        IO.VB.InputFileMain(input)
+        Dim text = System.IO.File.ReadAllText(input).Replace(vbCrLf, vbLf)
         System.IO.Directory.Delete(folder, True)
+        Assert.Contains("X-FRAMES" & vbLf & vbLf & "   number" & vbLf & "   3" & vbLf & vbLf &
+                        "   location" & vbLf & "   480" & vbLf & "   960" & vbLf & "   738" & vbLf & vbLf &
+                        "   girder line" & vbLf & "   1" & vbLf & "   1" & vbLf & "   2" & vbLf & vbLf &
+                        "   type" & vbLf & "   1" & vbLf & "   1" & vbLf & "   2" & vbLf & vbLf &
+                        "   activation" & vbLf & "   0" & vbLf & "   0" & vbLf & "   0" & vbLf & vbLf &
+                        "   top chord area" & vbLf & "   4.75" & vbLf & "   4.75" & vbLf & vbLf &
+                        "   bottom chord area" & vbLf & "   4.75" & vbLf & "   4.75" & vbLf & vbLf &
+                        "   diagonal chord area" & vbLf & "   4.75" & vbLf & "   4.75" & vbLf, text)
 
         Assert.Equal(New Integer() {2, 1}, Nxframes)
         Assert.Equal(61.5, Xframes(1, 0))

@@ -284,6 +284,12 @@ Partial Module VB
                     Reader.ReadLine()
                     KDiagonalChordA = Reader.ReadLine()
                     Reader.ReadLine()
+                    ' Only these two areas are kept, so the bottom chord and "Sup" areas the solver
+                    ' input also lists take them, as the K-frame form sets them.
+                    KBottomChordA = KTopChordA
+                    KTopChordASup = KTopChordA
+                    KBottomChordASup = KTopChordA
+                    KDiagonalChordASup = KDiagonalChordA
 
                     SaveKframes = 1 'indicates that the variable does exist in the file
                     SaveActivateKframes = 1 'indicates that the variable does exist in the file
@@ -346,6 +352,10 @@ Partial Module VB
                     XDiagonalChordA = Reader.ReadLine()
 
                     Reader.ReadLine()
+                    XBottomChordA = XTopChordA
+                    XTopChordASup = XTopChordA
+                    XBottomChordASup = XTopChordA
+                    XDiagonalChordASup = XDiagonalChordA
 
                     SaveXframes = 1 'indicates that the variable does exist in the file
                     SaveActivateXframes = 1 'indicates that the variable does exist in the file
