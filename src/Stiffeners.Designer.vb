@@ -136,6 +136,7 @@ Partial Class Stiffeners
         'Column3
         '
         Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.Column3.FillWeight = 80.0!
         Me.Column3.HeaderText = "Stiffener number"
         Me.Column3.Name = "Column3"
         Me.Column3.ReadOnly = True
@@ -149,7 +150,8 @@ Partial Class Stiffeners
         'Column5
         '
         Me.Column5.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.Column5.HeaderText = "Web (1 left, 2 right, 3 both)"
+        Me.Column5.FillWeight = 150.0!
+        Me.Column5.HeaderText = "Web (1 L, 2 R, 3 both)"
         Me.Column5.Name = "Column5"
         '
         'Column6
