@@ -71,7 +71,10 @@ Public Class Stiffeners
             End Try
             ' With every count set to 2, this allocates the arrays, stores the counts and gives
             ' every new stiffener the default web and plate sizes.
-            Button2_Click(New Object, New EventArgs)
+            Try
+                Button2_Click(New Object, New EventArgs)
+            Catch ex As Exception
+            End Try
             Try
                 ' Default is one stiffener at each end of every girder, at 0 ft and at its length,
                 ' on both webs.
