@@ -25,9 +25,10 @@ Public Class Span
 
             End Try
         ElseIf NewOrExisting = 1 And SaveSpan = 0 Then
-            ' A new project starts every girder at 100 ft.
+            ' A new project starts every girder at 100 ft. The value is a Double, so the cell
+            ' takes a typed length with decimals.
             For i = 0 To Ngirders - 1
-                DataGridView1.Item(1, i).Value = 100
+                DataGridView1.Item(1, i).Value = 100.0
             Next
         End If
     End Sub
