@@ -44,7 +44,7 @@ Public Class Spacing
                 End Try
                 Try
                     For i = 1 To Ngirders - 1
-                        DataGridView1.Item(1, i - 1).Value = 10
+                        DataGridView1.Item(1, i - 1).Value = 10.0
                     Next
                 Catch ex As Exception
 
