@@ -27,6 +27,8 @@ Public Class ActivateExternalKframes
                 Next
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab already filled the grid through SelectedIndexChanged.
+                DataGridView1.Rows.Clear()
 
                 For i = 0 To NExtKframes(0) - 1
                     DataGridView1.Rows.Add(1)
@@ -63,6 +65,8 @@ Public Class ActivateExternalKframes
                 Next
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab already filled the grid through SelectedIndexChanged.
+                DataGridView1.Rows.Clear()
 
                 For i = 0 To NExtKframes(0) - 1
                     DataGridView1.Rows.Add(1)

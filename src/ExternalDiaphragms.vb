@@ -42,10 +42,11 @@ Public Class ExternalDiaphragms
     End Function
 
     ''' <summary>
-    ''' Longest station along the bay that still lands on both girders of the bay.
+    ''' Longest station along the bay that still lands on both girders of the bay, to 3 decimals
+    ''' like the mapped stations (140 ft and 142 ft girders at radii 700 ft and 710 ft give 141).
     ''' </summary>
     Private Function BayLength(ByVal bay As Integer) As Double
-        Return Math.Min(Lengths(bay) / SideRatio(bay, 0), Lengths(bay + 1) / SideRatio(bay, 1))
+        Return Math.Round(Math.Min(Lengths(bay) / SideRatio(bay, 0), Lengths(bay + 1) / SideRatio(bay, 1)), 3)
     End Function
 
     Private Sub ExternalDiaphragms_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -92,7 +93,7 @@ Public Class ExternalDiaphragms
             Try
                 ' Default is one external diaphragm at each end of bay 1, 0.4375 in thick.
                 DataGridView2.Item(1, 0).Value = 0.0F
-                DataGridView2.Item(1, 1).Value = Math.Round(BayLength(0), 3)
+                DataGridView2.Item(1, 1).Value = BayLength(0)
                 DataGridView2.Item(2, 0).Value = 0.4375F
                 DataGridView2.Item(2, 1).Value = 0.4375F
             Catch ex As Exception
@@ -433,7 +434,7 @@ Public Class ExternalDiaphragms
         Else
             CheckRows()
             If hasError2 > 0 Then
-                MessageBox.Show("The external diaphragms must be located between the ends of the bay, from 0 to " & Convert.ToString(Math.Round(BayLength(TabControl1.SelectedIndex), 3)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("The external diaphragms must be located between the ends of the bay, from 0 to " & Convert.ToString(BayLength(TabControl1.SelectedIndex)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             If hasError3 > 0 Then
                 MessageBox.Show("The thickness of the external diaphragms must be strictly positive", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -43,10 +43,11 @@ Public Class ExternalKframes
     End Function
 
     ''' <summary>
-    ''' Longest station along the bay that still lands on both girders of the bay.
+    ''' Longest station along the bay that still lands on both girders of the bay, to 3 decimals
+    ''' like the mapped stations (140 ft and 142 ft girders at radii 700 ft and 710 ft give 141).
     ''' </summary>
     Private Function BayLength(ByVal bay As Integer) As Double
-        Return Math.Min(Lengths(bay) / SideRatio(bay, 0), Lengths(bay + 1) / SideRatio(bay, 1))
+        Return Math.Round(Math.Min(Lengths(bay) / SideRatio(bay, 0), Lengths(bay + 1) / SideRatio(bay, 1)), 3)
     End Function
 
     Private Sub ExternalKframes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -486,7 +487,7 @@ Public Class ExternalKframes
         Else
             CheckEntries()
             If hasError2 > 0 Then
-                MessageBox.Show("The external K-frames must be located between the ends of the bay, from 0 to " & Convert.ToString(Math.Round(BayLength(TabControl1.SelectedIndex), 3)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("The external K-frames must be located between the ends of the bay, from 0 to " & Convert.ToString(BayLength(TabControl1.SelectedIndex)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             If hasError3 > 0 Then
                 MessageBox.Show("The type of an external K-frame must be 1 (intermediate) or 2 (at a support)", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -426,7 +426,7 @@ Partial Module VB
                     Try
                         ' With no curvature every factor is 1, so both ends take the station
                         ' exactly as entered.
-                        ReDim ExtDiaphragms_Y(Ngirders - 1, NExtdiaphragmsAll)
+                        ReDim ExtDiaphragms_Y(NExtdiaphragmsAll - 1, 1)
                         ReDim ExtDiaphragmsGirder(Ngirders - 1, NExtdiaphragmsAll, 1)
                         h = 0
                         For i = 0 To Ngirders - 2
@@ -680,7 +680,7 @@ Partial Module VB
                     End Try
                 ElseIf IsCurved = 0 Then
                     Try
-                        ReDim ExtKframes_Y(Ngirders - 1, NExtKframesAll)
+                        ReDim ExtKframes_Y(NExtKframesAll - 1, 1)
                         ReDim ExtKframesGirder(Ngirders - 1, NExtKframesAll, 1)
                         h = 0
                         For i = 0 To Ngirders - 2
