@@ -134,7 +134,7 @@ Partial Class ExternalDiaphragms
         'Column3
         '
         Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.Column3.HeaderText = "External diaphragm number"
+        Me.Column3.HeaderText = "Diaphragm number"
         Me.Column3.Name = "Column3"
         Me.Column3.ReadOnly = True
         '
@@ -190,7 +190,7 @@ Partial Class ExternalDiaphragms
         'Column2
         '
         Me.Column2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.Column2.HeaderText = "Number of external diaphragms"
+        Me.Column2.HeaderText = "Number of diaphragms"
         Me.Column2.Name = "Column2"
         '
         'ExternalDiaphragms

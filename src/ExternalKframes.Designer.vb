@@ -112,7 +112,7 @@ Partial Class ExternalKframes
         Me.Label7.Location = New System.Drawing.Point(500, 140)
         Me.Label7.Name = "Label7"
         Me.Label7.TabIndex = 28
-        Me.Label7.Text = "Type: 1 = intermediate K-frame, 2 = K-frame at a support"
+        Me.Label7.Text = "Type: 1 = intermediate, 2 = at a support"
         '
         'TextBox1
         '
@@ -245,7 +245,7 @@ Partial Class ExternalKframes
         'Column3
         '
         Me.Column3.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.Column3.HeaderText = "External K-frame number"
+        Me.Column3.HeaderText = "K-frame number"
         Me.Column3.Name = "Column3"
         Me.Column3.ReadOnly = True
         '
