@@ -62,10 +62,12 @@ Public Class ExternalBracingTests
         Assert.Equal(0.625, ExtDTT(2))
         Assert.Equal(New Integer() {1, 2}, ExtKframes_Type)
         Assert.Equal(New Integer() {0, 0}, ExtKframes_GL)
-
-        ' Save As, then Open.
         Dim folder = Path.Combine(Path.GetTempPath(), "dorveto-" & Guid.NewGuid().ToString("N"))
         System.IO.Directory.CreateDirectory(folder)
+        Dim newModelInput = Path.Combine(folder, "NEW.in")
+        IO.VB.InputFileMain(newModelInput)
+
+        ' Save As, then Open.
         Dim file = Path.Combine(folder, "Model.fenritec")
         IO.VB.SaveFile(file)
         ExtDiaphragms = Nothing : ExtKframes = Nothing : NExtdiaphragms = Nothing : NExtKframes = Nothing
@@ -106,6 +108,12 @@ Public Class ExternalBracingTests
         Dim d = lines.IndexOf("EXTERNAL-DIAPHRAGMS")
         Assert.Equal("3", lines(d + 4))
         Assert.Equal("0.625", lines(lines.IndexOf("thickness", d) + 3))
+        ' The new model's input, written from the lists the forms built, has the same sections.
+        Dim before = System.IO.File.ReadAllLines(newModelInput).Select(Function(l) l.Trim()).ToList()
+        Dim b = before.IndexOf("EXTERNAL-DIAPHRAGMS")
+        Assert.Equal(lines.Skip(d).Take(k - d).ToArray(), before.Skip(b).Take(before.IndexOf("EXTERNAL-K-FRAMES") - b).ToArray())
+        b = before.IndexOf("EXTERNAL-K-FRAMES")
+        Assert.Equal(lines.Skip(k).Take(30).ToArray(), before.Skip(b).Take(30).ToArray())
     End Sub
 
     <Fact>
