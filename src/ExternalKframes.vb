@@ -111,8 +111,12 @@ Public Class ExternalKframes
                 DataGridView2.Item(2, 1).Value = 1
             Catch ex As Exception
             End Try
-            ' This stores bay 1's defaults and copies them to every other bay.
-            Button6_Click(New Object, New EventArgs)
+            ' This stores bay 1's defaults and copies them to every other bay. A single-girder
+            ' model has no bay, so nothing is stored.
+            Try
+                Button6_Click(New Object, New EventArgs)
+            Catch ex As Exception
+            End Try
         End If
     End Sub
 

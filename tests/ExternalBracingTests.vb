@@ -197,4 +197,18 @@ Public Class ExternalBracingTests
         Assert.Equal(New String() {"activation", "1", "3", "1"}, lines.Skip(lines.IndexOf("activation", k)).Take(4).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub OnARightCurvedBridgeGirderOneIsTheOuterSideOfTheBay()
+        NewCurvedTwoGirderModel()
+        CurvatureOrientation = "Right"
+        Lengths(0) = 142.0 : Lengths(1) = 140.0
+        Dim form As New ExternalKframes()
+        form.Show()
+        form.Close()
+        ' The default frames sit at the third points of the 141 ft bay centre line.
+        Assert.Equal(Math.Round(47 * CSng(710 / 705), 3), ExtKframes_Y(0, 0))
+        Assert.Equal(Math.Round(47 * CSng(700 / 705), 3), ExtKframes_Y(0, 1))
+        Assert.Equal(ExtKframes_Y(1, 0), ExtKframesGirder(0, 1, 0))
+    End Sub
+
 End Class
