@@ -8,6 +8,11 @@ Public Class ExternalDiaphragms
     Dim hasError1, hasError2, hasError3 As Integer
 
     ''' <summary>
+    ''' Length of the selected bay found by the last check, for its message.
+    ''' </summary>
+    Dim bayLimit As Double
+
+    ''' <summary>
     ''' External diaphragms sit between adjacent girders: bay b joins girder b and girder b + 1, so
     ''' there are Ngirders - 1 bays, one row in grid 1 and one tab per bay.
     ''' </summary>
@@ -268,9 +273,13 @@ Public Class ExternalDiaphragms
         Dim j As Integer
         hasError2 = 0
         hasError3 = 0
+        bayLimit = 0
+        ' A model without a bay (one girder) has no tab selected and nothing to check.
+        If bay < 0 Then Return
         Try
+            bayLimit = BayLength(bay)
             For j = 0 To DataGridView1.Item(1, bay).Value - 1
-                If Not (DataGridView2.Item(1, j).Value >= 0 And DataGridView2.Item(1, j).Value <= BayLength(bay)) Then
+                If Not (DataGridView2.Item(1, j).Value >= 0 And DataGridView2.Item(1, j).Value <= bayLimit) Then
                     hasError2 = hasError2 + 1
                 End If
             Next
@@ -438,7 +447,7 @@ Public Class ExternalDiaphragms
         Else
             CheckRows()
             If hasError2 > 0 Then
-                MessageBox.Show("The external diaphragms must be located between the ends of the bay, from 0 to " & Convert.ToString(BayLength(TabControl1.SelectedIndex)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("The external diaphragms must be located between the ends of the bay, from 0 to " & Convert.ToString(bayLimit) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             If hasError3 > 0 Then
                 MessageBox.Show("The thickness of the external diaphragms must be strictly positive", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -7,6 +7,11 @@ Public Class ExternalKframes
     Dim hasError1, hasError2, hasError3, hasError4 As Integer
 
     ''' <summary>
+    ''' Length of the selected bay found by the last check, for its message.
+    ''' </summary>
+    Dim bayLimit As Double
+
+    ''' <summary>
     ''' External K-frames sit between adjacent girders: bay b joins girder b and girder b + 1, so
     ''' there are Ngirders - 1 bays, one row in grid 1 and one tab per bay. NExtKframes keeps one
     ''' entry per girder (the last one stays 0), as SaveFile, InputFileMain and
@@ -301,9 +306,22 @@ Public Class ExternalKframes
         hasError2 = 0
         hasError3 = 0
         hasError4 = 0
+        bayLimit = 0
+        For Each box As TextBox In New TextBox() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6}
+            Try
+                If Not (Convert.ToDouble(box.Text) > 0) Then
+                    hasError4 = hasError4 + 1
+                End If
+            Catch ex As Exception
+                hasError4 = hasError4 + 1
+            End Try
+        Next
+        ' A model without a bay (one girder) has no tab selected and no frame to check.
+        If bay < 0 Then Return
         Try
+            bayLimit = BayLength(bay)
             For j = 0 To DataGridView1.Item(1, bay).Value - 1
-                If Not (DataGridView2.Item(1, j).Value >= 0 And DataGridView2.Item(1, j).Value <= BayLength(bay)) Then
+                If Not (DataGridView2.Item(1, j).Value >= 0 And DataGridView2.Item(1, j).Value <= bayLimit) Then
                     hasError2 = hasError2 + 1
                 End If
             Next
@@ -319,15 +337,6 @@ Public Class ExternalKframes
         Catch ex As Exception
             hasError3 = hasError3 + 1
         End Try
-        For Each box As TextBox In New TextBox() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6}
-            Try
-                If Not (Convert.ToDouble(box.Text) > 0) Then
-                    hasError4 = hasError4 + 1
-                End If
-            Catch ex As Exception
-                hasError4 = hasError4 + 1
-            End Try
-        Next
     End Sub
 
     ''' <summary>
@@ -491,7 +500,7 @@ Public Class ExternalKframes
         Else
             CheckEntries()
             If hasError2 > 0 Then
-                MessageBox.Show("The external K-frames must be located between the ends of the bay, from 0 to " & Convert.ToString(BayLength(TabControl1.SelectedIndex)) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("The external K-frames must be located between the ends of the bay, from 0 to " & Convert.ToString(bayLimit) & " ft along its centre line", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
             If hasError3 > 0 Then
                 MessageBox.Show("The type of an external K-frame must be 1 (intermediate) or 2 (at a support)", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
