@@ -61,4 +61,120 @@ Partial Public Class Viewer
         Track_DOF.Show()
     End Sub
 
+    ''' <summary>
+    ''' Draws one frame: the camera the view buttons computed (the ortho box or the perspective,
+    ''' then the pan and rotate values and lookat), then the scaled file of the view whose flag is 1
+    ''' for the current step. Each Write* routine has written that file before asking for the
+    ''' repaint.
+    ''' </summary>
+    Private Sub GlControl1_Paint(sender As Object, e As PaintEventArgs) Handles GlControl1.Paint
+        Dim step1 As String = "-STEP" & Convert.ToString(analysis) & ".txt"
+
+        GlControl1.MakeCurrent()
+        GL.Viewport(0, 0, GlControl1.Width, GlControl1.Height)
+        If blackBackground = 1 Then
+            GL.ClearColor(Color.Black)
+        Else
+            GL.ClearColor(Color.White)
+        End If
+        GL.Clear(ClearBufferMask.ColorBufferBit Or ClearBufferMask.DepthBufferBit)
+        GL.Enable(EnableCap.DepthTest)
+
+        GL.MatrixMode(MatrixMode.Projection)
+        If perspectiveView = 1 Then
+            GL.LoadMatrix(perspective)
+        Else
+            GL.LoadIdentity()
+            GL.Ortho(ortho(0), ortho(1), ortho(2), ortho(3), -51000, 51000)
+        End If
+
+        ' Pan moves the picture on screen; rotation turns the model about the target, which sits
+        ' at the camera distance straight ahead of the eye.
+        Dim distance As Single = (New Vector3(camera(0) - target(0), camera(1) - target(1), camera(2) - target(2))).Length
+        GL.MatrixMode(MatrixMode.Modelview)
+        GL.LoadIdentity()
+        GL.Translate(-translateLeft, translateUp, -distance)
+        GL.Rotate(rotateUp, 1, 0, 0)
+        GL.Rotate(rotateLeft, 0, 1, 0)
+        GL.Translate(0, 0, distance)
+        GL.MultMatrix(lookat)
+
+        If viewRainbow = 1 Then
+            PictureBox1.Show()
+        Else
+            PictureBox1.Hide()
+        End If
+
+        ' A file that is missing or cut short leaves the frame empty instead of stopping the viewer.
+        Try
+            If viewGeom = 1 Then
+                IO.VB.ReadGEOMFile(Directory & "\GEOMETRY_scaled" & step1)
+            ElseIf viewLinearElasticSln = 1 Then
+                If viewX = 1 Then
+                    IO.VB.ReadLINFile(Directory & "\LINEAR_ELASTIC_SLN_x_scaled" & step1)
+                ElseIf viewY = 1 Then
+                    IO.VB.ReadLINFile(Directory & "\LINEAR_ELASTIC_SLN_y_scaled" & step1)
+                ElseIf viewZ = 1 Then
+                    IO.VB.ReadLINFile(Directory & "\LINEAR_ELASTIC_SLN_z_scaled" & step1)
+                Else
+                    IO.VB.ReadLINFile(Directory & "\LINEAR_ELASTIC_SLN_scaled" & step1)
+                End If
+            ElseIf viewNLSln = 1 Then
+                Dim incr1 As String = "-STEP" & Convert.ToString(analysis) & "-INCR" & Convert.ToString(loadIncr) & ".txt"
+                If viewX = 1 Then
+                    IO.VB.ReadNLFile(Directory & "\NL_SLN_x_scaled" & incr1)
+                ElseIf viewY = 1 Then
+                    IO.VB.ReadNLFile(Directory & "\NL_SLN_y_scaled" & incr1)
+                ElseIf viewZ = 1 Then
+                    IO.VB.ReadNLFile(Directory & "\NL_SLN_z_scaled" & incr1)
+                Else
+                    IO.VB.ReadNLFile(Directory & "\NL_SLN_scaled" & incr1)
+                End If
+            ElseIf viewMode = 1 Then
+                IO.VB.ReadMODEFile(Directory & "\MODE" & Convert.ToString(mode) & "_scaled" & step1)
+            ElseIf viewModeDyn = 1 Then
+                IO.VB.ReadMODEDYNFile(Directory & "\DYN_MODE" & Convert.ToString(modeDyn) & "_scaled" & step1)
+            ElseIf viewVonMises = 1 Then
+                If viewVMBotFace = 1 Then
+                    IO.VB.ReadVMFile(Directory & "\VM_scaled_bottom" & step1)
+                ElseIf viewVMTopFace = 1 Then
+                    IO.VB.ReadVMFile(Directory & "\VM_scaled_top" & step1)
+                Else
+                    IO.VB.ReadVMFile(Directory & "\VM_scaled_envelope" & step1)
+                End If
+            ElseIf viewSyy = 1 Then
+                If viewSyyBotFace = 1 Then
+                    IO.VB.ReadSyyFile(Directory & "\SIGYY_scaled_bottom" & step1)
+                ElseIf viewSyyTopFace = 1 Then
+                    IO.VB.ReadSyyFile(Directory & "\SIGYY_scaled_top" & step1)
+                Else
+                    IO.VB.ReadSyyFile(Directory & "\SIGYY_scaled_envelope" & step1)
+                End If
+            ElseIf viewSxy = 1 Then
+                If viewSxyBotFace = 1 Then
+                    IO.VB.ReadSxyFile(Directory & "\SIGXY_scaled_bottom" & step1)
+                ElseIf viewSxyTopFace = 1 Then
+                    IO.VB.ReadSxyFile(Directory & "\SIGXY_scaled_top" & step1)
+                Else
+                    IO.VB.ReadSxyFile(Directory & "\SIGXY_scaled_envelope" & step1)
+                End If
+            ElseIf viewSyz = 1 Then
+                If viewSyzBotFace = 1 Then
+                    IO.VB.ReadSyzFile(Directory & "\SIGYZ_scaled_bottom" & step1)
+                ElseIf viewSyzTopFace = 1 Then
+                    IO.VB.ReadSyzFile(Directory & "\SIGYZ_scaled_top" & step1)
+                Else
+                    IO.VB.ReadSyzFile(Directory & "\SIGYZ_scaled_envelope" & step1)
+                End If
+            ElseIf viewXFForces = 1 Then
+                ' The members of the step over its undeformed mesh.
+                IO.VB.ReadGEOMFile(Directory & "\GEOMETRY" & step1)
+                IO.VB.ReadXFForces()
+            End If
+        Catch ex As Exception
+        End Try
+
+        GlControl1.SwapBuffers()
+    End Sub
+
 End Class

@@ -1011,7 +1011,91 @@ Partial Module VB
         file3.Close()
 
     End Sub
+    ''' <summary>
+    ''' Reads the geometry file for step `analysis` and writes GEOMETRY_scaled-STEP&lt;analysis&gt;.txt,
+    ''' the file ReadGEOMFile draws: every v/vst/t/l/lt record at its undeformed position, tag kept,
+    ''' then the support pyramids (s3 triangles and s4 bases, sized by hp and sp) of each sx record,
+    ''' then " END". As in the solution files, each sx record is followed by five lines: the support
+    ''' point, the three flags (0 draws the pyramid for that direction), and the vectors d2, d3 and
+    ''' vert; token 0 of these lines is skipped.
+    ''' </summary>
     Sub WriteScaledGeometry()
+
+        Dim line1 As String
+        Dim aword1() As String
+        Dim i, j, k As Integer
+        ' Rows 0, 1 and 2 hold d2, d3 and vert. The pyramid for flag k has its base at P - hp * row
+        ' k, spanned by rows k + 1 and k + 2 (wrapping), as in the solution writers.
+        Dim dirs(2, 2), p(2) As Single
+        Dim nd(2) As Integer
+        ' Base corners in the order (-,-), (-,+), (+,+), (+,-): each triangle pairs P with one base
+        ' edge and the s4 quad walks round the base.
+        Dim sgn1() As Integer = {-1, -1, 1, 1}
+        Dim sgn2() As Integer = {-1, 1, 1, -1}
+        Dim corner(3, 2) As Single
+        Dim file1 As System.IO.StreamReader
+        file1 = New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
+        Dim file2 As System.IO.StreamWriter
+        ' Overwritten on every call, like the other scaled files.
+        file2 = New System.IO.StreamWriter(Directory & "\GEOMETRY_scaled-STEP" & Convert.ToString(analysis) & ".txt")
+        ' The pyramids follow every element record in the output, so they are kept until the end.
+        Dim supports As New System.Text.StringBuilder
+
+        line1 = file1.ReadLine()
+        ' The same " END" rule as the other readers: no blank line may come before it.
+        While line1 <> " END"
+            aword1 = line1.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+
+            If aword1(0) = "v" Or aword1(0) = "vst" Or aword1(0) = "t" Or aword1(0) = "l" Or aword1(0) = "lt" Then
+                ' The tag is kept, so stiffener plates (vst) keep their own colour.
+                file2.WriteLine(aword1(0) + "    " + Format(Convert.ToSingle(aword1(1)), "######0.###") + "    " + Format(Convert.ToSingle(aword1(2)), "######0.###") + "    " + Format(Convert.ToSingle(aword1(3)), "######0.###"))
+
+            ElseIf aword1(0) = "sx" Then
+                ' The five lines after an sx record: P, the flags, then d2, d3 and vert.
+                aword1 = file1.ReadLine().Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+                For j = 0 To 2
+                    p(j) = Convert.ToSingle(aword1(j + 1))
+                Next
+                aword1 = file1.ReadLine().Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+                For j = 0 To 2
+                    nd(j) = Convert.ToInt32(aword1(j + 1))
+                Next
+                For k = 0 To 2
+                    aword1 = file1.ReadLine().Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
+                    For j = 0 To 2
+                        dirs(k, j) = Convert.ToSingle(aword1(j + 1))
+                    Next
+                Next
+
+                For k = 0 To 2
+                    If nd(k) = 0 Then
+                        For i = 0 To 3
+                            For j = 0 To 2
+                                corner(i, j) = p(j) - hp * dirs(k, j) + sgn1(i) * (sp / 2) * dirs((k + 1) Mod 3, j) + sgn2(i) * (sp / 2) * dirs((k + 2) Mod 3, j)
+                            Next
+                        Next
+                        For i = 0 To 3
+                            supports.AppendLine("s3   " + Format(p(0), "######0.###") + "    " + Format(p(1), "######0.###") + "    " + Format(p(2), "######0.###"))
+                            supports.AppendLine("s3   " + Format(corner(i, 0), "######0.###") + "   " + Format(corner(i, 1), "######0.###") + "   " + Format(corner(i, 2), "######0.###"))
+                            supports.AppendLine("s3   " + Format(corner((i + 1) Mod 4, 0), "######0.###") + "   " + Format(corner((i + 1) Mod 4, 1), "######0.###") + "   " + Format(corner((i + 1) Mod 4, 2), "######0.###"))
+                        Next
+                        For i = 0 To 3
+                            supports.AppendLine("s4   " + Format(corner(i, 0), "######0.###") + "   " + Format(corner(i, 1), "######0.###") + "   " + Format(corner(i, 2), "######0.###"))
+                        Next
+                    End If
+                Next
+
+            End If
+
+            line1 = file1.ReadLine()
+        End While
+
+        file1.Close()
+
+        file2.Write(supports.ToString())
+        file2.WriteLine(" END")
+        file2.Close()
+
     End Sub
 End Module
 End Namespace
