@@ -244,6 +244,8 @@ Partial Public Class Viewer
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
 
+        ' Stresses are drawn on the deflected shape, whose scaled file the stress writers read.
+        WriteScaledLinearElasticSln()
         ' The layer flags chosen above decide what this writes, so it has to run after them.
         WriteVonMisesStress()
 
@@ -318,6 +320,7 @@ Partial Public Class Viewer
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
 
+        WriteScaledLinearElasticSln()
         WriteSyyStress()
 
         GlControl1.Invalidate()
@@ -391,6 +394,7 @@ Partial Public Class Viewer
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
 
+        WriteScaledLinearElasticSln()
         WriteSxyStress()
 
         GlControl1.Invalidate()
@@ -464,6 +468,7 @@ Partial Public Class Viewer
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
 
+        WriteScaledLinearElasticSln()
         WriteSyzStress()
 
         GlControl1.Invalidate()
@@ -509,7 +514,8 @@ Partial Public Class Viewer
         Label1224.Text = "Load increment #: " & Convert.ToString(loadIncr) & "/" & Convert.ToString(NloadIncrements)
         Label1224.Show()
 
-        WriteScaledNLSln()
+        ' Steps run without large displacement have no increment files to scale.
+        If nLoadIncr(analysis - 1) > 0 Then WriteScaledNLSln()
 
         GlControl1.Invalidate()
 
@@ -655,12 +661,16 @@ Partial Public Class Viewer
                 Label6.Text = ""
             End If
         ElseIf viewVonMises = 1 Then
+            WriteScaledLinearElasticSln()
             WriteVonMisesStress()
         ElseIf viewSyy = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSyyStress()
         ElseIf viewSxy = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSxyStress()
         ElseIf viewSyz = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSyzStress()
         ElseIf viewXFForces = 1 Then
             ' Cross-frame forces are loaded for the new analysis. The cross-frame view handler
@@ -678,6 +688,13 @@ Partial Public Class Viewer
         End Try
         Try
             NumericUpDown6.Maximum = nEigenvaluesDyn(analysis - 1)
+        Catch ex As Exception
+        End Try
+        ' The load-increment spinner follows the step as at load: its change rewrites the
+        ' increment of the active view.
+        Try
+            NumericUpDown5.Maximum = nLoadIncr(analysis - 1)
+            NumericUpDown5.Value = 1
         Catch ex As Exception
         End Try
 

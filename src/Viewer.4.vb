@@ -35,7 +35,7 @@ Partial Public Class Viewer
             WriteScaledGeometry()
         ElseIf viewLinearElasticSln = 1 Then
             WriteScaledLinearElasticSln()
-        ElseIf viewNLSln = 1 Then
+        ElseIf viewNLSln = 1 And loadIncr > 0 Then
             WriteScaledNLSln()
         ElseIf viewMode = 1 Then
             ' Changing the load increment resets the buckling mode to 1. lambda is zero-based, so
@@ -64,12 +64,16 @@ Partial Public Class Viewer
             Else : Label6.Text = ""
             End If
         ElseIf viewVonMises = 1 Then
+            WriteScaledLinearElasticSln()
             WriteVonMisesStress()
         ElseIf viewSyy = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSyyStress()
         ElseIf viewSxy = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSxyStress()
         ElseIf viewSyz = 1 Then
+            WriteScaledLinearElasticSln()
             WriteSyzStress()
         ElseIf viewXFForces = 1 Then
             ReadXFForces()
@@ -387,10 +391,10 @@ Partial Public Class Viewer
         Try
             ' Moves the window so the top-left corner of GlControl1 lands on screen pixel (0,0),
             ' which lets CopyFromScreen read the GL area from the screen origin. sizeX is one side
-            ' border and sizeY is the title bar plus the top border. For a window of 816x639 with
-            ' a 800x600 client area, sizeX = 8 and sizeY = 31.
-            Dim sizeX As Integer = CInt((Width - ClientSize.Width) / 2)
-            Dim sizeY As Integer = Height - ClientSize.Height - sizeX
+            ' border and sizeY is the title bar plus the top border, as drawn on screen: 8 and 31
+            ' with a usual frame, 0 and 0 with no window manager.
+            Dim sizeX As Integer = PointToScreen(Point.Empty).X - Left
+            Dim sizeY As Integer = PointToScreen(Point.Empty).Y - Top
             SetBounds(0 - sizeX - GlControl1.Location.X, 0 - sizeY - GlControl1.Location.Y, Width, Height)
             Dim rect As System.Drawing.Rectangle = GlControl1.Bounds
             Dim bmp As Bitmap = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format24bppRgb)
