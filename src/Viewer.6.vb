@@ -175,6 +175,46 @@ Partial Public Class Viewer
         End Try
 
         GlControl1.SwapBuffers()
+
+        ' Values written over the picture at their points: the support reactions while Reactions
+        ' is on, and the member forces in the cross-frame view while Labels is on.
+        If viewReactions = 1 Or (viewXFForces = 1 And viewLabels = 1) Then
+            Dim mv(15), pr(15) As Single
+            GL.GetFloat(GetPName.ModelviewMatrix, mv)
+            GL.GetFloat(GetPName.ProjectionMatrix, pr)
+            Dim toClip As Matrix4 = New Matrix4(mv(0), mv(1), mv(2), mv(3), mv(4), mv(5), mv(6), mv(7), mv(8), mv(9), mv(10), mv(11), mv(12), mv(13), mv(14), mv(15)) *
+                New Matrix4(pr(0), pr(1), pr(2), pr(3), pr(4), pr(5), pr(6), pr(7), pr(8), pr(9), pr(10), pr(11), pr(12), pr(13), pr(14), pr(15))
+            Dim textBrush As Brush = Brushes.White
+            If blackBackground = 0 Then textBrush = Brushes.Black
+            Dim at As PointF
+            If viewReactions = 1 Then
+                ' Variables.Reactions(i, 3..6) are Rx, Ry, Rz (kips) and Mz (kip-in), one line each.
+                Dim names() As String = {"Rx = ", "Ry = ", "Rz = ", "Mz = "}
+                Dim rFont As New Font("Microsoft Sans Serif", Math.Max(2, 2 * RFontSize))
+                For i As Integer = 0 To Nreactions - 1
+                    at = ScreenPoint(toClip, Variables.Reactions(i, 0), Variables.Reactions(i, 1), Variables.Reactions(i, 2))
+                    For j As Integer = 0 To 3
+                        e.Graphics.DrawString(names(j) & Format(Variables.Reactions(i, 3 + j), "##0.00"), rFont, textBrush, at.X, at.Y + j * RFontSpace)
+                    Next
+                Next
+            End If
+            If viewXFForces = 1 And viewLabels = 1 Then
+                ' The axial force (kips) at the middle of each member.
+                Dim xfFont As New Font("Microsoft Sans Serif", Math.Max(2, 2 * XFFontSize + 2))
+                For i As Integer = 0 To Nbraces - 1
+                    at = ScreenPoint(toClip, (XFForces(i, 2) + XFForces(i, 5)) / 2, (XFForces(i, 3) + XFForces(i, 6)) / 2, (XFForces(i, 4) + XFForces(i, 7)) / 2)
+                    e.Graphics.DrawString(Format(XFForces(i, 8), "##0.00"), xfFont, textBrush, at.X, at.Y)
+                Next
+            End If
+        End If
     End Sub
+
+    ''' <summary>
+    ''' Pixel position in GlControl1 of a model point, through the matrices of the frame drawn.
+    ''' </summary>
+    Private Function ScreenPoint(toClip As Matrix4, x As Single, y As Single, z As Single) As PointF
+        Dim clip As Vector4 = Vector4.Transform(New Vector4(x, y, z, 1), toClip)
+        Return New PointF((clip.X / clip.W + 1) / 2 * GlControl1.Width, (1 - clip.Y / clip.W) / 2 * GlControl1.Height)
+    End Function
 
 End Class
