@@ -4,6 +4,7 @@
 ''' they open, and the model file and solver input that hold them.
 ''' </summary>
 Public Class CrossFramesTests
+    Inherits ModelTest
 
     ''' <summary>
     ''' A new model with two girders of 120 and 123 ft, interior K- and X-frames switched on and no

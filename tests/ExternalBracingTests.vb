@@ -4,6 +4,7 @@
 ''' InputFileMain and the activation form take it.
 ''' </summary>
 Public Class ExternalBracingTests
+    Inherits ModelTest
 
     ''' <summary>
     ''' A new two-girder model (arrays sized by the girder-count form's Load) curved to the left:
@@ -22,6 +23,11 @@ Public Class ExternalBracingTests
         HasExtDiaphragms = 0 : HasExtKframes = 0 : HasExtStiffeners = 0
         ExtDiaphragms_Thickness = Nothing : ExtKframesType = Nothing : ActivateExtKFGirder = Nothing
         NExtDElts = 4
+        ' The girder ends as the only key points, as Create segments gives them for this model.
+        Ncritical_all = 2 : Ncriticalpoints = {2, 2}
+        ReDim Criticalpoints(1, 300)
+        Criticalpoints(0, 1) = "140" : Criticalpoints(1, 1) = "142"
+        ReDim Mesh(1, 0), Segment_Xsection(1, 0), Variables.Elevation(1, 0, 1), StudsSpacing(1, 0), NStudsPerRow(1, 0), StudDiameter(1, 0)
     End Sub
 
     Private Shared Sub Type(grid As DataGridView, col As Integer, row As Integer, text As String)

@@ -16,7 +16,10 @@ Public Module FormDriver
                     If open.GetType().FullName.StartsWith("System.Windows.Forms.MessageBox") Then
                         ' Mono's message box draws its text itself and keeps it in a private field.
                         Dim field = open.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                        messages.Add(If(field Is Nothing, open.Text, CStr(field.GetValue(open))))
+                        Dim text = If(field Is Nothing, open.Text, CStr(field.GetValue(open)))
+                        ' The notice that an external program is missing from C:\Temp speaks of the
+                        ' test machine, not of the form: it is answered and not returned.
+                        If Not text.EndsWith("was correctly copied to C:\Temp\") Then messages.Add(text)
                         open.Close()
                     End If
                 Next
@@ -32,3 +35,20 @@ Public Module FormDriver
     End Function
 
 End Module
+
+''' <summary>
+''' Every test starts as the program does: no form open and every model value at its default, so no
+''' test sees what another left behind.
+''' </summary>
+Public MustInherit Class ModelTest
+
+    Protected Sub New()
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            open.Dispose()
+        Next
+        For Each field In GetType(Variables).GetFields(BindingFlags.Static Or BindingFlags.Public)
+            field.SetValue(Nothing, If(field.FieldType.IsValueType, Activator.CreateInstance(field.FieldType), Nothing))
+        Next
+    End Sub
+
+End Class

@@ -4,6 +4,7 @@
 ''' entry with a message and keeps the model as it was.
 ''' </summary>
 Public Class GeometryFormsTests
+    Inherits ModelTest
 
     Private Shared Sub CloseAllForms()
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()

@@ -3,6 +3,7 @@
 ''' calling form stays open with the entries it had.
 ''' </summary>
 Public Class HelpWindowsTests
+    Inherits ModelTest
 
     ''' <summary>
     ''' What the user sees of a form: every control's text and every grid cell.

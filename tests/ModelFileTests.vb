@@ -3,6 +3,7 @@
 ''' IO.VB.ReadFile, gives the same values; InputFileMain writes the solver input from it.
 ''' </summary>
 Public Class ModelFileTests
+    Inherits ModelTest
 
     Private Shared Function NewTwoGirderModel() As String
         ' A new two-girder model: the girder-count form sizes every per-girder array on load.

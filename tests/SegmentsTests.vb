@@ -5,6 +5,7 @@
 ''' name the program reads.
 ''' </summary>
 Public Class SegmentsTests
+    Inherits ModelTest
 
     Const InputName As String = "C:\Temp\INPUT_KEYPOINTS.in"
     Const OutputName As String = "C:\Temp\KEY_POINTS.dat"

@@ -3,6 +3,7 @@
 ''' SaveFile and ReadFile, written by InputFileMain, and wrong entries refused with a message.
 ''' </summary>
 Public Class StiffenersTests
+    Inherits ModelTest
 
     Private Const SolverInput As String = "C:\Temp\INPUT_PRO.in"
 

@@ -4,6 +4,7 @@
 ''' and its components, the stress layers drawn on it, a buckling mode and a load increment.
 ''' </summary>
 Public Class ViewerFilesTests
+    Inherits ModelTest
 
     ' A 10 x 20 plate (four corners), a line along its edge, and the solver's support record:
     ' sx, then the support point, the three flags (0 draws the pyramid) and the vectors d2, d3, vert.
