@@ -219,10 +219,10 @@ Public Class ChartsDisplacements
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
             Dim leftOffset, topOffset As Integer
-            ' Border and title-bar sizes; with 841 and 825 the border is 8, and 477 - 438 - 8
-            ' gives 31.
-            leftOffset = (Me.Width - Me.ClientSize.Width) / 2
-            topOffset = (Me.Height - Me.ClientSize.Height) - leftOffset
+            ' Border and title-bar sizes as drawn on screen: 8 and 31 with a usual frame, 0 and 0
+            ' with no window manager.
+            leftOffset = PointToScreen(Point.Empty).X - Left
+            topOffset = PointToScreen(Point.Empty).Y - Top
             ' CopyFromScreen copies from screen origin, so the form is moved until the chart's
             ' corner lands there; the chart must be visible and uncovered.
             Me.SetBounds(0 - leftOffset - Chart1.Location.X, 0 - topOffset - Chart1.Location.Y, Me.Width, Me.Height)

@@ -936,11 +936,10 @@ Public Class ChartsStresses
 
         Try
 
-            ' The form's size is fixed at 836 x 477 with an 820 x 438 client area. That gives
-            ' borderWidth (836 - 820) / 2 = 8 and borderHeight 477 - 438 - 8 = 31, which covers
-            ' the title bar and top border.
-            Dim borderWidth As Integer = (Me.Width - Me.ClientSize.Width) / 2
-            Dim borderHeight As Integer = Me.Height - Me.ClientSize.Height - borderWidth
+            ' borderWidth is the side border and borderHeight the title bar and top border, as
+            ' drawn on screen: 8 and 31 with a usual frame, 0 and 0 with no window manager.
+            Dim borderWidth As Integer = PointToScreen(Point.Empty).X - Left
+            Dim borderHeight As Integer = PointToScreen(Point.Empty).Y - Top
 
             If DisplayVM = 1 Then
                 ' Chart2, Chart3 and Chart4 share the location (11, 12), so Chart2's location

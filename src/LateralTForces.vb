@@ -457,10 +457,10 @@ Public Class LateralTForces
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
         Try
-            ' With the designer sizes, outer 1145x477 and client 1129x438 give a border of
-            ' (1145-1129)/2 = 8 and a title bar of 477-438-8 = 31.
-            Dim frameHeight As Integer = (Me.Width - Me.ClientSize.Width) / 2
-            Dim titlebarHeight As Integer = Me.Height - Me.ClientSize.Height - frameHeight
+            ' The border and title bar as drawn on screen: 8 and 31 with a usual frame, 0 and 0
+            ' with no window manager.
+            Dim frameHeight As Integer = PointToScreen(Point.Empty).X - Left
+            Dim titlebarHeight As Integer = PointToScreen(Point.Empty).Y - Top
 
             ' Moves the form so the chart's top-left corner sits at screen (0,0). CopyFromScreen
             ' then copies screen pixels from that origin, so anything lying over the chart ends up

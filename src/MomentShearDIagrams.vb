@@ -870,11 +870,11 @@ Public Class MomentShearDiagrams
 
         Try
 
-            ' Border width on each side. With the fixed 818 x 477 form and 802 x 438 client area:
-            ' (818 - 802) / 2 = 8.
-            ClientLenght = ((Me.Width - Me.ClientSize.Width) / 2)
-            ' Title bar height plus top border: 477 - 438 - 8 = 31.
-            ClientHeight = Me.Height - Me.ClientSize.Height - ClientLenght
+            ' Border width on each side as drawn on screen: 8 with a usual frame, 0 with no window
+            ' manager.
+            ClientLenght = PointToScreen(Point.Empty).X - Left
+            ' Title bar height plus top border: 31 with a usual frame.
+            ClientHeight = PointToScreen(Point.Empty).Y - Top
 
             If DisplayMoment = 1 Then
                 ' For Chart1 at (12, 12), the form's left edge goes to -8 - 12 = -20 and its top

@@ -217,8 +217,8 @@ Public Class Track_DOF
             Dim titleHeight As Integer
 
             'Calculate the border width
-            borderWidth = (Me.Width - Me.ClientSize.Width) / 2
-            titleHeight = Me.Height - Me.ClientSize.Height - borderWidth
+            borderWidth = PointToScreen(Drawing.Point.Empty).X - Left
+            titleHeight = PointToScreen(Drawing.Point.Empty).Y - Top
 
             'Set the bounds of the window
             Me.SetBounds(0 - borderWidth - Me.Chart1.Location.X, 0 - titleHeight - Me.Chart1.Location.Y, Me.Width, Me.Height)

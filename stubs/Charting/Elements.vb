@@ -183,7 +183,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Class
 
     Public Class DataPoint
-        Friend XValue, YValue As Double
+        Public Property XValue As Double
+        Public Property YValues As Double() = {0}
+
+        Friend ReadOnly Property YValue As Double
+            Get
+                Return YValues(0)
+            End Get
+        End Property
         Public Property MarkerStyle As MarkerStyle = MarkerStyle.None
         Public Property MarkerSize As Integer = 5
     End Class
@@ -198,7 +205,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
 
         Public Sub AddXY(xValue As Double, yValue As Double)
-            Add(New DataPoint() With {.XValue = xValue, .YValue = yValue})
+            Add(New DataPoint() With {.XValue = xValue, .YValues = {yValue}})
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As DataPoint)
