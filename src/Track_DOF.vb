@@ -34,6 +34,12 @@ Public Class Track_DOF
         ' Any failure, such as a missing file, a line with fewer than eight fields or an
         ' unparsable number, lands in the empty catch below. The chart then stays hidden, because
         ' it is only shown at the end.
+        ' A new read replaces the points of the last one, so another step is not drawn on top of it.
+        Chart1.Hide()
+        Try
+            Chart1.Series("DOF " & DOF_tracked).Points.Clear()
+        Catch ex As Exception
+        End Try
         Try 'Variables for plot setting
             Dim lower As Double = 0
             Dim upper As Double = 0
@@ -254,9 +260,10 @@ Public Class Track_DOF
     'Update values on which chart shows
     Private Sub NumericUpDown1_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown1.ValueChanged
 
-        ' This only stores the step. Nothing here rereads the file, but the export file name uses
-        ' the new value.
+        ' The Refresh button is hidden, so the chart is read again here for the new step; the
+        ' export file name uses it too.
         SteptoDisplay = NumericUpDown1.Value 'update the displayed step automatically upon value change
+        Button1_Click(sender, e)
 
     End Sub
 
