@@ -1,6 +1,7 @@
 ' Stand-in for the chart elements of System.Windows.Forms.DataVisualization.Charting (chart areas and
 ' their axes, legends, series and their data points, the name-indexed collections and the enums),
-' which Mono ships unimplemented. Only the members that the program's chart forms use are here.
+' which Mono ships unimplemented. Only the members that the program's chart forms use are here, and
+' a point's XValue and YValues, which the tests read.
 ' Chart.vb draws them.
 
 Namespace System.Windows.Forms.DataVisualization.Charting
