@@ -652,7 +652,8 @@ Public Class Erection_Sequence
 
     End Sub
     Private Sub NumericUpDown1_Validated(sender As Object, e As EventArgs) Handles NumericUpDown1.Validated
-        Button1_Click(New Object(), New EventArgs())
+        ' Closing the form can validate every control (Mono does), so only a changed count rebuilds.
+        If Nanalyses <> NumericUpDown1.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     ''' <summary>
     ''' Any key, including the arrows, rebuilds everything and clears the stored positions.
@@ -661,7 +662,7 @@ Public Class Erection_Sequence
         Button1_Click(New Object(), New EventArgs())
     End Sub
     Private Sub NumericUpDown2_Validated(sender As Object, e As EventArgs) Handles NumericUpDown2.Validated
-        Button1_Click(New Object(), New EventArgs())
+        If NdroppedInMembers <> NumericUpDown2.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     Private Sub NumericUpDown2_KeyUp(sender As Object, e As EventArgs) Handles NumericUpDown2.KeyUp
         Button1_Click(New Object(), New EventArgs())
