@@ -17,6 +17,10 @@ Public Class Run
 
                 End Try
             Next
+            ' Without drive letters (Mono) a name such as Directory & "\LOG.txt" is a file beside the folder, not in it.
+            For Each foundFiles As String In System.IO.Directory.GetFiles(System.IO.Path.GetDirectoryName(Directory))
+                If foundFiles.StartsWith(Directory & "\") Then My.Computer.FileSystem.DeleteFile(foundFiles)
+            Next
         Catch ex As Exception
 
         End Try
