@@ -126,7 +126,7 @@ Public Class RunTests
         NewTwoSpanModel()
         Variables.Directory = Path.Combine(Path.GetTempPath(), "run-" & Guid.NewGuid().ToString("N"))
         System.IO.Directory.CreateDirectory(Variables.Directory)
-        FileName = Variables.Directory & "\Model.fenritec"
+        FileName = Variables.Directory & "\Model"
         SavedBefore = 1
         ' A result of an earlier run of this model, and the modes a solver run with buckling leaves.
         File.WriteAllText(Variables.Directory & "\MODE3-STEP1.txt", "old")
