@@ -35,6 +35,9 @@ Public Class ActivateKframes
 
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab selects it, and its SelectedIndexChanged may already have
+                ' filled the rows; they are filled once, below.
+                DataGridView1.Rows.Clear()
 
                 Dim nx As Integer
 
@@ -81,6 +84,9 @@ Public Class ActivateKframes
 
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab selects it, and its SelectedIndexChanged may already have
+                ' filled the rows; they are filled once, below.
+                DataGridView1.Rows.Clear()
 
                 Dim nx As Integer
 

@@ -44,6 +44,9 @@ Public Class UniformLoads
                 Next
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab selects it, and its SelectedIndexChanged may already have
+                ' filled the rows; they are filled once, below.
+                DataGridView2.Rows.Clear()
 
                 Dim k As Integer
                 ' Only girder 0's rows are restored here, since tab 0 is selected. Other girders

@@ -1,0 +1,257 @@
+''' <summary>
+''' K-frame activation steps and uniform loads entered through their forms reach the model file and
+''' the solver input; the large displacement form stores its settings; the reactions form lists a
+''' step's reactions file. Wrong entries are refused with a message.
+''' </summary>
+Public Class ActivationAndLoadsTests
+    Implements IDisposable
+
+    ''' <summary>
+    ''' The model lives in Module Variables, so each test closes the forms it opened and takes its
+    ''' K-frames, steps and loads out again: a model another test saves stays as that test built it.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            open.Close()
+        Next
+        HasKframes = 0 : NkframesAll = 0 : IsErectionAnalysis = 0 : Nanalyses = 0
+        HasUniformLoads = 0 : NuniformLoadsAll = 0 : NuniformLoads = Nothing : Variables.UniformLoads = Nothing
+        SaveCombinations = 0 : Coefficients = Nothing : ActivateLoad = Nothing
+        IsLargeDisplacementAnalysis = 0 : LD = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A two-girder model (200 and 201.5 ft, three supports each) from the girder-count form, with
+    ''' three erection steps, two K-frames on girder 1 and one on girder 2 as ReadFile leaves them
+    ''' after Open, and every later form of the wizard switched off.
+    ''' </summary>
+    Private Shared Function NewModel() As String
+        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
+        Dim spacingForm As New Spacing()
+        spacingForm.Show()
+        spacingForm.Close()
+        Variables.Spacing(1) = 9.5
+        Lengths(0) = 200.0 : Lengths(1) = 201.5
+        HasSupports = 1
+        Nsupports(0) = 3 : Nsupports(1) = 3 : NsupportsAll = 6
+        For g = 0 To 1
+            Variables.Supports(g, 0) = 0.0 : Variables.Supports(g, 1) = 100.0 : Variables.Supports(g, 2) = Lengths(g)
+            For s = 0 To 2
+                SupportsType(g, s) = 1
+            Next
+        Next
+
+        IsErectionAnalysis = 1 : Nanalyses = 3 : Npours = 0 : NdroppedInMembers = 0
+        ReDim Starts(Nanalyses, Ngirders, NdroppedInMembers)
+        ReDim Ends(Nanalyses, Ngirders, NdroppedInMembers)
+        HasKframes = 1 : NkframesAll = 3
+        Nkframes(0) = 2 : Nkframes(1) = 1
+        ReDim Variables.Kframes(1, NkframesAll) : ReDim KframesType(1, NkframesAll) : ReDim ActivateKFGirder(1, NkframesAll)
+        Variables.Kframes(0, 0) = 50.0 : Variables.Kframes(0, 1) = 150.0 : Variables.Kframes(1, 0) = 75.0
+        For Each f In {New Integer() {0, 0}, New Integer() {0, 1}, New Integer() {1, 0}}
+            KframesType(f(0), f(1)) = 1 : ActivateKFGirder(f(0), f(1)) = 1
+        Next
+        KTopChordA = 5.0 : KDiagonalChordA = 4.0
+        SaveActivateKframes = 0 : ResetActivationKF = 0
+
+        HasXframes = 0 : HasExtKframes = 0 : HasSprings = 0 : HasPointLoads = 0 : HasWindLoad = 0
+        HasThermalLoads = 0 : IsPlacementAnalysis = 0 : IsBucklingAnalysis = 0
+        IsModalDynamicAnalysis = 0 : IsLargeDisplacementAnalysis = 0
+        NpointLoads(0) = 0 : NpointLoads(1) = 0 : NWindLoads = 0 : NThermalLoads = 0
+        SaveCombinations = 0 : Coefficients = Nothing : ActivateLoad = Nothing
+        HasUniformLoads = 1 : SaveUniformLoads = 0 : NuniformLoads = Nothing : NuniformLoadsAll = 0
+        Variables.UniformLoads = Nothing : UniformLoads_XS = Nothing : UniformLoads_Mag = Nothing
+
+        Dim folder = Path.Combine(Path.GetTempPath(), "dorveto-" & Guid.NewGuid().ToString("N"))
+        System.IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Private Shared Function Grid(form As Form, name As String) As DataGridView
+        Return CType(form.Controls(name), DataGridView)
+    End Function
+
+    Private Shared Function IsOpen(typeName As String) As Boolean
+        Return Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = typeName)
+    End Function
+
+    <Fact>
+    Public Sub KframeStepsSetPerGirderReachTheModelFileAndTheSolverList()
+        Dim folder = NewModel()
+        NewOrExisting = 2
+        Dim form As New ActivateKframes()
+        form.Show()
+        Dim steps = Grid(form, "DataGridView1")
+        Assert.Equal(2, steps.RowCount)
+        Assert.Equal(150.0, steps.Item(1, 1).Value)
+
+        steps.Item(2, 1).Value = "2"
+        FormDriver.Press(form, "DataGridView1_CellEndEdit")
+        CType(form.Controls("TabControl1"), TabControl).SelectedIndex = 1
+        Assert.Equal(75.0, steps.Item(1, 0).Value)
+        steps.Item(2, 0).Value = "3"
+        Assert.Empty(FormDriver.Press(form, "Button2_Click"))
+
+        ' Next flattens girder by girder and leads on to the uniform loads, the next form switched on.
+        Assert.Equal(New Integer() {1, 2, 3}, ActivateKF)
+        Assert.True(IsOpen("UniformLoads"))
+
+        Dim file = Path.Combine(folder, "Model.fenritec")
+        IO.VB.SaveFile(file)
+        ActivateKFGirder = Nothing : Nkframes = Nothing
+        IO.VB.ReadFile(file)
+        Assert.Equal(2, ActivateKFGirder(0, 1))
+        Assert.Equal(3, ActivateKFGirder(1, 0))
+        Assert.Equal(1, SaveActivateKframes)
+    End Sub
+
+    <Fact>
+    Public Sub KframeStepBeyondTheSequenceIsRefusedAndTheFormStays()
+        NewModel()
+        Dim form As New ActivateKframes()
+        form.Show()
+        Grid(form, "DataGridView1").Item(2, 0).Value = "4"
+
+        Dim messages = FormDriver.Press(form, "Button2_Click")
+
+        Assert.Equal({"Please enter a step number between 0 and N, where N is the overall number of steps along the erection sequence"}, messages)
+        Assert.True(form.Visible)
+        Assert.False(IsOpen("Run"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangedSequenceResetsKframeStepsToTheFirstStepErectingThem()
+        NewModel()
+        NewOrExisting = 2
+        ActivateKFGirder(0, 1) = 3
+        ' Girder 1 is erected up to 100 ft in step 1 and whole in step 2; girder 2 whole in step 1.
+        Starts(0, 0, 0) = 0 : Ends(0, 0, 0) = 100.0 : Starts(1, 0, 0) = 0 : Ends(1, 0, 0) = 200.0
+        Starts(0, 1, 0) = 0 : Ends(0, 1, 0) = 201.5
+        ResetActivationKF = 1
+
+        Dim form As New ActivateKframes()
+        form.Show()
+
+        Assert.Equal(1, ActivateKFGirder(0, 0))
+        Assert.Equal(2, ActivateKFGirder(0, 1))
+        Assert.Equal(1, ActivateKFGirder(1, 0))
+        Assert.Equal(2, Grid(form, "DataGridView1").Item(2, 1).Value)
+        Assert.Equal(0, ResetActivationKF)
+    End Sub
+
+    <Fact>
+    Public Sub UniformLoadsEnteredPerGirderReachTheModelFileAndTheSolverLists()
+        Dim folder = NewModel()
+        Dim form As New UniformLoads()
+        form.Show()
+        Dim counts = Grid(form, "DataGridView1")
+        Dim loads = Grid(form, "DataGridView2")
+        ' The default is one load over the whole girder on the top flanges.
+        Assert.Equal({"0", "200", "1", "-0.05"}, Enumerable.Range(1, 4).Select(Function(c) Convert.ToString(loads.Item(c, 0).Value)))
+
+        counts.Item(1, 0).Value = "2"
+        FormDriver.Press(form, "DataGridView1_CellEndEdit")
+        Assert.Equal(2, loads.RowCount)
+        loads.Item(1, 1).Value = "50" : loads.Item(2, 1).Value = "120" : loads.Item(3, 1).Value = "2" : loads.Item(4, 1).Value = "-0.2"
+        FormDriver.Press(form, "DataGridView2_CellEndEdit")
+        Assert.Empty(FormDriver.Press(form, "Button6_Click"))
+
+        ' With no thermal loads, Next leads to the combinations, which size their rows by the loads.
+        Assert.True(IsOpen("Combinations"))
+        Assert.Equal(3, NuniformLoadsAll)
+        Assert.Equal(1, HasUniformLoads)
+        Assert.Equal(New Integer() {1, 1, 2}, UniformLoads_GL_G)
+        Assert.Equal(New Integer() {1, 2, 1}, UniformLoads_XS_G)
+        Assert.Equal(New Double() {-0.05, -0.2, -0.05}, UniformLoads_Mag_G)
+        Assert.Equal(120.0, UniformLoads_Y(1, 1))
+        Assert.Equal(201.5, UniformLoads_Y(2, 1))
+
+        Dim file = Path.Combine(folder, "Model.fenritec")
+        IO.VB.SaveFile(file)
+        NuniformLoads = Nothing : Variables.UniformLoads = Nothing : NuniformLoadsAll = 0 : SaveUniformLoads = 0
+        IO.VB.ReadFile(file)
+        Assert.Equal(2, NuniformLoads(0))
+        Assert.Equal(50.0, Variables.UniformLoads(0, 1, 0))
+        Assert.Equal(2, UniformLoads_XS(0, 1))
+        Assert.Equal(-0.2, UniformLoads_Mag(0, 1))
+        Assert.Equal(3, NuniformLoadsAll)
+    End Sub
+
+    <Theory>
+    <InlineData("1", "0", "250", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>
+    <InlineData("1", "120", "50", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>
+    <InlineData("1", "0", "200", "3", "-0.05", "The flange must be either '1' (top flanges) or '2' (bottom flange)")>
+    <InlineData("1", "0", "200", "1", "0", "The uniform loads magnitude must be strictly positive or negative")>
+    <InlineData("1.5", "0", "200", "1", "-0.05", "Please enter positive whole numbers of uniform loads")>
+    Public Sub WrongUniformLoadIsRefusedWithAMessage(count As String, start As String, [end] As String, flange As String, magnitude As String, expected As String)
+        NewModel()
+        Dim form As New UniformLoads()
+        form.Show()
+        Dim loads = Grid(form, "DataGridView2")
+        loads.Item(1, 0).Value = start : loads.Item(2, 0).Value = [end] : loads.Item(3, 0).Value = flange : loads.Item(4, 0).Value = magnitude
+        Grid(form, "DataGridView1").Item(1, 0).Value = count
+
+        Assert.Equal({expected}, FormDriver.Press(form, "Button6_Click"))
+        Assert.True(form.Visible)
+        Assert.Equal(0, SaveUniformLoads)
+    End Sub
+
+    <Fact>
+    Public Sub LoadsNeverEnteredOnAnotherGirderAreRefused()
+        NewModel()
+        Dim form As New UniformLoads()
+        form.Show()
+        ' Girder 2 gets a second load in the counts, but its row is never filled in.
+        Grid(form, "DataGridView1").Item(1, 1).Value = "2"
+
+        Assert.Equal({"The uniform loads must start and end between the ends of the girder, and end after they start"}, FormDriver.Press(form, "Button6_Click"))
+        Assert.Equal(1, CType(form.Controls("TabControl1"), TabControl).SelectedIndex)
+        Assert.True(form.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub LargeDisplacementSettingsAreStoredAndAZeroToleranceRefused()
+        NewModel()
+        IsLargeDisplacementAnalysis = 1 : SaveLargeDisplacement = 0 : LD = Nothing
+        Dim form As New Large_Displacement()
+        form.Show()
+        Dim box = CType(form.Controls("TextBox1"), TextBox)
+        box.Text = "0"
+        Assert.Equal({"Please enter a strictly positive tolerance"}, FormDriver.Press(form, "Button5_Click"))
+        Assert.Equal(0, SaveLargeDisplacement)
+
+        box.Text = "0.0005"
+        Grid(form, "DataGridView1").Item(1, 0).Value = "0"
+        CType(form.Controls("NumericUpDown3"), NumericUpDown).Value = 2
+        CType(form.Controls("TextBox2"), TextBox).Text = "100.75"
+        Assert.Empty(FormDriver.Press(form, "Button5_Click"))
+
+        Assert.Equal(New Integer() {0, 1, 1}, LD)
+        Assert.Equal(0.0005, Tolerance)
+        Assert.Equal(10, NloadIncrements)
+        Assert.Equal(2, Track_GL)
+        Assert.Equal(100.75, Track_Y)
+        Assert.Equal(1, SaveLargeDisplacement)
+        Assert.True(IsOpen("Run"))
+    End Sub
+
+    <Fact>
+    Public Sub ReactionsFormListsTheStepReactions()
+        Dim folder = NewModel()
+        Variables.Directory = folder
+        Variables.analysis = 2
+        System.IO.File.WriteAllText(folder & "\REACTIONS-STEP2.txt",
+            "r 0.0 0.0 0.0 1 0.5 -1.5 120.25 0.0" & vbCrLf & "r 10.0 2400.0 0.0 2 0.0 0.0 98.5 3.0" & vbCrLf & " END" & vbCrLf)
+
+        Dim form As New Reactions()
+        form.Show()
+
+        Dim list = Grid(form, "DataGridView1")
+        Assert.Equal(2, list.RowCount)
+        Assert.Equal(2400.0F, CSng(list.Item(2, 1).Value))
+        Assert.Equal(120.25F, CSng(list.Item(6, 0).Value))
+        Assert.Equal(3.0F, CSng(list.Item(7, 1).Value))
+        Assert.Equal("Construction step: 2", form.Controls("Label1").Text)
+    End Sub
+
+End Class
