@@ -104,7 +104,7 @@ Partial Class UniformLoads
         'Column6
         '
         Me.Column6.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.Column6.HeaderText = "Flange (1 = top, 2 = bottom)"
+        Me.Column6.HeaderText = "Top flange (1 = left, 2 = right)"
         Me.Column6.Name = "Column6"
         '
         'Column7

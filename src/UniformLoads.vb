@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Uniform loads per girder: each load runs from a start to an end location along the girder (ft),
-''' acts on the top flanges (1) or the bottom flange (2) and has a magnitude in ksf, which the
-''' solver input receives divided by 144.
+''' acts on the left (1) or right (2) top flange, the only flanges the combinations form names for
+''' uniform loads, and has a magnitude in ksf, which the solver input receives divided by 144.
 ''' </summary>
 Public Class UniformLoads
 
@@ -87,11 +87,11 @@ Public Class UniformLoads
             End Try
 
             Try
-                ' The default load of every girder covers its whole length on the top flanges with
-                ' -0.05 ksf (downward). Girder 0's is shown; the others show when their tab is
-                ' selected, and Next stores them all.
+                ' The default load of every girder covers its whole length on the left top flange
+                ' with -0.05 ksf (downward). Girder 0's is shown; the others show when their tab is
+                ' selected. The stored counts stay as they are until a save, so a visit without
+                ' one adds no load to the model.
                 For g As Integer = 0 To Ngirders - 1
-                    NuniformLoads(g) = 1
                     Variables.UniformLoads(g, 0, 0) = 0.0
                     Variables.UniformLoads(g, 0, 1) = Lengths(g)
                     UniformLoads_XS(g, 0) = 1
@@ -168,9 +168,8 @@ Public Class UniformLoads
 
         'Fill in the stored uniform loads..
         Try
-            ' If the stored count exceeds the rows just created, the access throws and the fill
-            ' stops at the last row.
-            Do While k < NuniformLoads(i)
+            ' Every row shows its stored slot: a saved load, a default not saved yet, or zeros.
+            Do While k < nUniform
                 DataGridView2.Item(1, k).Value = Variables.UniformLoads(i, k, 0)
                 DataGridView2.Item(2, k).Value = Variables.UniformLoads(i, k, 1)
                 DataGridView2.Item(3, k).Value = UniformLoads_XS(i, k)
@@ -232,7 +231,7 @@ Public Class UniformLoads
             hasError2 = hasError2 + 1
         End Try
         If hasError2 > 0 Then
-            Return "The flange must be either '1' (top flanges) or '2' (bottom flange)"
+            Return "The flange must be either '1' (left top flange) or '2' (right top flange)"
         End If
 
         Try
@@ -275,14 +274,17 @@ Public Class UniformLoads
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
-        ' Rows are rebuilt from the stored NuniformLoads, which changes only when a save succeeds.
+        ' Rows are rebuilt from the stored loads, as many as DataGridView1 gives the girder (the
+        ' stored count when a count there is not valid).
         DataGridView2.Rows.Clear()
 
         Dim i As Integer = TabControl1.SelectedIndex
         Dim k As Integer
         Try
-            ' A girder with zero stored loads leaves DataGridView2 empty.
-            For k = 0 To NuniformLoads(i) - 1
+            Dim n As Integer = NuniformLoads(i)
+            If CountsAreValid() Then n = DataGridView1.Item(1, i).Value
+            ' A girder with zero loads leaves DataGridView2 empty.
+            For k = 0 To n - 1
                 DataGridView2.Rows.Add(1)
                 DataGridView2.Item(0, k).Value = k + 1
                 DataGridView2.Item(1, k).Value = Variables.UniformLoads(i, k, 0)

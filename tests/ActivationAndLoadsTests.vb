@@ -146,7 +146,7 @@ Public Class ActivationAndLoadsTests
         form.Show()
         Dim counts = Grid(form, "DataGridView1")
         Dim loads = Grid(form, "DataGridView2")
-        ' The default is one load over the whole girder on the top flanges.
+        ' The default is one load over the whole girder on the left top flange.
         Assert.Equal({"0", "200", "1", "-0.05"}, Enumerable.Range(1, 4).Select(Function(c) Convert.ToString(loads.Item(c, 0).Value)))
 
         counts.Item(1, 0).Value = "2"
@@ -180,7 +180,7 @@ Public Class ActivationAndLoadsTests
     <Theory>
     <InlineData("1", "0", "250", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>
     <InlineData("1", "120", "50", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>
-    <InlineData("1", "0", "200", "3", "-0.05", "The flange must be either '1' (top flanges) or '2' (bottom flange)")>
+    <InlineData("1", "0", "200", "3", "-0.05", "The flange must be either '1' (left top flange) or '2' (right top flange)")>
     <InlineData("1", "0", "200", "1", "0", "The uniform loads magnitude must be strictly positive or negative")>
     <InlineData("1.5", "0", "200", "1", "-0.05", "Please enter positive whole numbers of uniform loads")>
     Public Sub WrongUniformLoadIsRefusedWithAMessage(count As String, start As String, [end] As String, flange As String, magnitude As String, expected As String)
