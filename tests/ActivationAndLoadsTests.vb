@@ -75,8 +75,17 @@ Public Class ActivationAndLoadsTests
         Return Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = typeName)
     End Function
 
+    ''' <summary>
+    ''' The non-blank lines of the solver input from the line fromKey up to, not including, toKey.
+    ''' </summary>
+    Private Shared Function Section(input As String, fromKey As String, toKey As String) As String()
+        Dim lines = System.IO.File.ReadAllLines(input).Where(Function(l) l.Trim() <> "").ToList()
+        Dim first = lines.IndexOf(fromKey)
+        Return lines.Skip(first).Take(lines.IndexOf(toKey, first) - first).ToArray()
+    End Function
+
     <Fact>
-    Public Sub KframeStepsSetPerGirderReachTheModelFileAndTheSolverList()
+    Public Sub KframeStepsSetPerGirderReachTheModelFileAndTheSolverInput()
         Dim folder = NewModel()
         NewOrExisting = 2
         Dim form As New ActivateKframes()
@@ -103,6 +112,12 @@ Public Class ActivationAndLoadsTests
         Assert.Equal(2, ActivateKFGirder(0, 1))
         Assert.Equal(3, ActivateKFGirder(1, 0))
         Assert.Equal(1, SaveActivateKframes)
+
+        ' The solver input written after Open lists one step per K-frame, girder by girder.
+        Dim input = Path.Combine(folder, "INPUT_PRO.in")
+        IO.VB.InputFileMain(input)
+        Dim kframes = Section(input, "K-FRAMES", "X-FRAMES")
+        Assert.Equal({"   activation", "   1", "   2", "   3", "   top chord area"}, kframes.Skip(Array.IndexOf(kframes, "   activation")).Take(5))
     End Sub
 
     <Fact>
@@ -140,7 +155,7 @@ Public Class ActivationAndLoadsTests
     End Sub
 
     <Fact>
-    Public Sub UniformLoadsEnteredPerGirderReachTheModelFileAndTheSolverLists()
+    Public Sub UniformLoadsEnteredPerGirderReachTheModelFileAndTheSolverInput()
         Dim folder = NewModel()
         Dim form As New UniformLoads()
         form.Show()
@@ -175,6 +190,16 @@ Public Class ActivationAndLoadsTests
         Assert.Equal(2, UniformLoads_XS(0, 1))
         Assert.Equal(-0.2, UniformLoads_Mag(0, 1))
         Assert.Equal(3, NuniformLoadsAll)
+
+        ' The solver input written after Open holds the loads in inches and the magnitudes over 144.
+        NewOrExisting = 2
+        Dim input = Path.Combine(folder, "INPUT_PRO.in")
+        IO.VB.InputFileMain(input)
+        Assert.Equal({"UNIFORM LOADS", "   overall number of uniform loads", "   3",
+                      "   start", "   0", "   600", "   0", "   end", "   2400", "   1440", "   2418",
+                      "   girder number", "   1", "   1", "   2", "   flange", "   1", "   2", "   1",
+                      "   magnitude", "   " & Convert.ToString(-0.05 / 144), "   " & Convert.ToString(-0.2 / 144), "   " & Convert.ToString(-0.05 / 144)},
+                     Section(input, "UNIFORM LOADS", "SPRINGS"))
     End Sub
 
     <Theory>
