@@ -4,21 +4,7 @@
 ''' step's reactions file. Wrong entries are refused with a message.
 ''' </summary>
 Public Class ActivationAndLoadsTests
-    Implements IDisposable
-
-    ''' <summary>
-    ''' The model lives in Module Variables, so each test closes the forms it opened and takes its
-    ''' K-frames, steps and loads out again: a model another test saves stays as that test built it.
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            open.Close()
-        Next
-        HasKframes = 0 : NkframesAll = 0 : IsErectionAnalysis = 0 : Nanalyses = 0
-        HasUniformLoads = 0 : NuniformLoadsAll = 0 : NuniformLoads = Nothing : Variables.UniformLoads = Nothing
-        SaveCombinations = 0 : Coefficients = Nothing : ActivateLoad = Nothing
-        IsLargeDisplacementAnalysis = 0 : LD = Nothing
-    End Sub
+    Inherits ModelTest
 
     ''' <summary>
     ''' A two-girder model (200 and 201.5 ft, three supports each) from the girder-count form, with
@@ -26,10 +12,7 @@ Public Class ActivationAndLoadsTests
     ''' after Open, and every later form of the wizard switched off.
     ''' </summary>
     Private Shared Function NewModel() As String
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         Variables.Spacing(1) = 9.5
         Lengths(0) = 200.0 : Lengths(1) = 201.5
         HasSupports = 1

@@ -12,10 +12,7 @@ Public Class ExternalBracingTests
     ''' at 705 ft and a bay station s lies at s·700/705 on girder 1 and s·710/705 on girder 2.
     ''' </summary>
     Private Shared Sub NewCurvedTwoGirderModel()
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         Variables.Spacing(1) = 10.0
         IsCurved = 1 : Radius = 700.0 : CurvatureOrientation = "Left"
         Lengths(0) = 140.0 : Lengths(1) = 142.0

@@ -51,4 +51,14 @@ Public MustInherit Class ModelTest
         Next
     End Sub
 
+    ''' <summary>
+    ''' A new model of two girders: the girder-count form sizes every per-girder array on load.
+    ''' </summary>
+    Protected Shared Sub StartTwoGirderModel()
+        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
+        Dim spacingForm As New Spacing()
+        spacingForm.Show()
+        spacingForm.Close()
+    End Sub
+
 End Class

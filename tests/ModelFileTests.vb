@@ -6,11 +6,7 @@ Public Class ModelFileTests
     Inherits ModelTest
 
     Private Shared Function NewTwoGirderModel() As String
-        ' A new two-girder model: the girder-count form sizes every per-girder array on load.
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         ProjectName = "Two spans"
         Designer = "Tester"
         HasSupports = 1

@@ -14,10 +14,7 @@ Public Class RunTests
     ''' form's Load then lists the loads and its Save stores the combination of the user's grid.
     ''' </summary>
     Private Shared Sub NewTwoSpanModel()
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         Variables.Spacing(1) = 10.0
         HasSupports = 1 : IsErectionAnalysis = 1 : HasPointLoads = 1
         E = 29000 : Nu = 0.3 : GammaS = 490

@@ -15,10 +15,7 @@ Public Class SegmentsTests
     ''' additional supports ever entered (their count arrays are Nothing).
     ''' </summary>
     Private Shared Sub NewModel()
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         Lengths(0) = 200.0 : Lengths(1) = 201.5
         HasSupports = 1 : HasSplices = 1 : HasStiffeners = 1 : HasExtDiaphragms = 0 : Npours = 0
         For g = 0 To 1

@@ -12,10 +12,7 @@ Public Class StiffenersTests
     ''' other reference points, so Next from a stiffener form goes to the segments step.
     ''' </summary>
     Private Shared Sub NewTwoGirderModel()
-        NewOrExisting = 1 : SaveSpacing = 0 : HasMultipleGirders = 1
-        Dim spacingForm As New Spacing()
-        spacingForm.Show()
-        spacingForm.Close()
+        StartTwoGirderModel()
         Lengths(0) = 120.0 : Lengths(1) = 118.0
         SaveStiffeners = 0 : SaveExtStiffeners = 0 : StiffenersWidth = Nothing : ExtStiffenersWidth = Nothing
         HasSupports = 0 : HasSplices = 0 : HasStiffeners = 0 : HasDiaphragms = 0 : HasKframes = 0
