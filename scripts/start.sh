@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Starts the program under Mono: builds it if needed, prepares the working folder, puts the
+# Starts the program under Mono: builds it (incrementally), prepares the working folder, puts the
 # stand-in solver and segment generator (stubs/) at the Windows paths the code names, and uses
 # the user's display, or Xvfb where there is none.
 set -eu
@@ -7,7 +7,7 @@ here=$(cd "$(dirname "$0")/.." && pwd)
 cd "$here"
 bash scripts/setup.sh
 exe=src/bin/Debug/net48/DORVETO.exe
-[ -e "$exe" ] || dotnet build src/DORVETO.vbproj -v q -nologo
+for project in src/DORVETO.vbproj stubs/Segments stubs/Solver; do dotnet build "$project" -v q -nologo; done
 work=${DORVETO_WORK:-$HOME/DORVETO}
 mkdir -p "$work"
 # Under Mono a path such as C:\Temp\X.exe is one file of that literal name in the working folder;
@@ -18,11 +18,7 @@ grep -ho '"C:\\[^"]*\.exe"' src/*.vb | tr -d '"' | sort -u | while IFS= read -r 
         *) stub=stubs/Solver ;;
     esac
     [ -d "$stub" ] || continue
-    built=$(ls "$stub"/bin/Debug/net48/*.exe 2>/dev/null | head -n 1)
-    if [ -z "$built" ]; then
-        dotnet build "$stub" -v q -nologo >/dev/null
-        built=$(ls "$stub"/bin/Debug/net48/*.exe | head -n 1)
-    fi
+    built=$(ls "$stub"/bin/Debug/net48/*.exe | head -n 1)
     cp "$built" "$work/$path"
     root="/$(echo "${path#C:\\}" | tr '\\' '/')"
     mkdir -p "$(dirname "$root")" && cp "$built" "$root"
