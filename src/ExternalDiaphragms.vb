@@ -347,12 +347,12 @@ Public Class ExternalDiaphragms
     End Sub
 
     ''' <summary>
-    ''' Builds the lists InputFileMain writes for a new model (it rebuilds them itself only after
-    ''' Open): ExtDiaphragms_Y(n, 0/1) is the station of diaphragm n on the first/second girder of
+    ''' Builds the lists the key-point and solver inputs read, for a new model and after Open
+    ''' (ReadFile): ExtDiaphragms_Y(n, 0/1) is the station of diaphragm n on the first/second girder of
     ''' its bay, ExtDiaphragmsGirder(bay, j, 0/1) the same per bay for the key points,
     ''' ExtDiaphragms_GL(n) the 0-based bay and ExtDTT(n) the thickness.
     ''' </summary>
-    Private Sub BuildSolverLists()
+    Friend Sub BuildSolverLists()
         Try
             Dim i, j, h As Integer
             ReDim ExtDiaphragms_Y(NExtdiaphragmsAll - 1, 1)

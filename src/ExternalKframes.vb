@@ -398,12 +398,12 @@ Public Class ExternalKframes
     End Sub
 
     ''' <summary>
-    ''' Builds the lists InputFileMain writes for a new model (it rebuilds them itself only after
-    ''' Open): ExtKframes_Y(n, 0/1) is the station of frame n on the first/second girder of its bay,
+    ''' Builds the lists the key-point and solver inputs read, for a new model and after Open
+    ''' (ReadFile): ExtKframes_Y(n, 0/1) is the station of frame n on the first/second girder of its bay,
     ''' ExtKframesGirder(bay, j, 0/1) the same per bay for the key points, ExtKframes_GL(n) the
     ''' 0-based bay, ExtKframes_Type(n) the type and ActivateExtKF(n) the activation step.
     ''' </summary>
-    Private Sub BuildSolverLists()
+    Friend Sub BuildSolverLists()
         Try
             Dim i, j, h As Integer
             ReDim ExtKframes_Y(NExtKframesAll - 1, 1)

@@ -32,7 +32,7 @@ Public Class ExternalBracingTests
     End Sub
 
     <Fact>
-    Public Sub FramesEnteredOnTheFormsComeBackAfterSaveAndOpenAndReachTheSolverInput()
+    Public Sub FramesEnteredOnTheFormsComeBackAfterSaveAndOpenAndReachTheKeyPointAndSolverInputs()
         NewCurvedTwoGirderModel()
 
         Dim diaphragms As New ExternalDiaphragms()
@@ -70,13 +70,20 @@ Public Class ExternalBracingTests
         Dim newModelInput = Path.Combine(folder, "NEW.in")
         IO.VB.InputFileMain(newModelInput)
 
-        ' Save As, then Open.
+        Nkframes = {0, 0} : Nxframes = {0, 0} : NlateralTrusses = {0, 0} : Nstruts = {0, 0} : Nsplices = {0, 0} : Nstiffeners = {0, 0}
+        NExtStiffeners = {0, 0} : NtempSupports = {0, 0} : NdappedEnds = {0, 0} : NadditionalKeyPoints = {0, 0} : Nsprings = {0, 0} : NaddSupports = {0, 0}
+        IO.VB.WriteKeyPointsInputFile(Path.Combine(folder, "NEW_KEYPOINTS.in"))
+
+        ' Save As, then Open, then Create segments' key-point input.
         Dim file = Path.Combine(folder, "Model.fenritec")
         IO.VB.SaveFile(file)
         ExtDiaphragms = Nothing : ExtKframes = Nothing : NExtdiaphragms = Nothing : NExtKframes = Nothing
+        ExtDiaphragmsGirder = Nothing : ExtKframesGirder = Nothing : NExtdiaphragmsAll = 0
         SaveExtDiaphragms = 0 : SaveExtKframes = 0 : ExtKDiagonalChordASup = 0
         IO.VB.ReadFile(file)
         NewOrExisting = 2
+        IO.VB.WriteKeyPointsInputFile(Path.Combine(folder, "KEYPOINTS.in"))
+        Assert.Equal(System.IO.File.ReadAllLines(Path.Combine(folder, "NEW_KEYPOINTS.in")), System.IO.File.ReadAllLines(Path.Combine(folder, "KEYPOINTS.in")))
 
         Dim reopened As New ExternalDiaphragms()
         reopened.Show()

@@ -685,6 +685,7 @@ Partial Module VB
                 Case "EXTERNAL-DIAPHRAGMS"
 
                     Reader.ReadLine()
+                    NExtdiaphragmsAll = 0
 
                     For i = 0 To Ngirders - 2
 
@@ -694,6 +695,7 @@ Partial Module VB
                         Reader.ReadLine()
 
                         NExtdiaphragms(i) = Reader.ReadLine()
+                        NExtdiaphragmsAll += NExtdiaphragms(i)
 
                         Reader.ReadLine()
                         Reader.ReadLine()
@@ -1557,6 +1559,8 @@ Partial Module VB
         Loop Until Keyword = "END"
 
         Reader.Close()
+        Call New ExternalKframes().BuildSolverLists()
+        Call New ExternalDiaphragms().BuildSolverLists()
 
     End Sub
 End Module
