@@ -99,6 +99,7 @@ Public Class Deck_Placement
             Try
                 ' Builds the pour-time rows from NumericUpDown1's value at this moment and resizes
                 ' TimeOfPour. Exceptions are swallowed so the defaults below are still tried.
+                NumericUpDown1.Value = 3
                 Button6_Click(New Object(), New EventArgs)
             Catch ex As Exception
 
@@ -106,7 +107,6 @@ Public Class Deck_Placement
 
             'Number of pours
             Try
-                NumericUpDown1.Value = 3
                 DataGridView2.Item(1, 0).Value = 0
                 DataGridView2.Item(1, 1).Value = 6
                 DataGridView2.Item(1, 2).Value = 12
@@ -856,9 +856,13 @@ Public Class Deck_Placement
 
     Private Sub NumericUpDown1_Validated(sender As Object, e As EventArgs) Handles NumericUpDown1.Validated
         ' Validated fires when focus leaves the up-down, not on each arrow click. Button6_Click
-        ' resizes the time grid first so that Button1_Click checks the new row count.
-        Button6_Click(New Object(), New EventArgs)
-        Button1_Click(New Object(), New EventArgs)
+        ' resizes the time grid first so that Button1_Click checks the new row count. Mono also
+        ' validates it when the form closes and when a grid ends an edit, so only a changed count
+        ' rebuilds.
+        If Npours <> NumericUpDown1.Value Then
+            Button6_Click(New Object(), New EventArgs)
+            Button1_Click(New Object(), New EventArgs)
+        End If
     End Sub
 
     ''' <summary>

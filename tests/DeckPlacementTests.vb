@@ -1,0 +1,42 @@
+''' <summary>
+''' The deck placement form on a new two-girder model, driven through its own handlers.
+''' </summary>
+Public Class DeckPlacementTests
+    Inherits ModelTest
+
+    ''' <summary>
+    ''' Two pours, at 0 and 8 h, over the first and second half of each 200 ft girder: Next closes
+    ''' the form, which Mono validates on close, and the reopened form shows the same pours.
+    ''' </summary>
+    <Fact>
+    Public Sub PoursEnteredAreKeptAfterNextAndClose()
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        CType(form.Controls("NumericUpDown1"), NumericUpDown).Value = 2
+        Press(form, "NumericUpDown1_Validated")
+        CType(form.Controls("DataGridView2"), DataGridView).Item(1, 1).Value = 8.0
+        Press(form, "DataGridView2_CellEndEdit")
+        Dim girders = CType(form.Controls("DataGridView1"), DataGridView)
+        For p = 0 To 1
+            CType(form.Controls("TabControl1"), TabControl).SelectedIndex = p
+            For g = 0 To 1
+                girders.Item(1, g).Value = 100.0 * p
+                girders.Item(2, g).Value = 100.0 * (p + 1)
+            Next
+            Press(form, "DataGridView1_CellEndEdit")
+        Next
+        Press(form, "Button4_Click")
+        Assert.True(form.IsDisposed)
+
+        Dim again As New Deck_Placement()
+        again.Show()
+        Assert.Equal(2D, CType(again.Controls("NumericUpDown1"), NumericUpDown).Value)
+        Assert.Equal(8.0, CDbl(CType(again.Controls("DataGridView2"), DataGridView).Item(1, 1).Value))
+        Assert.Equal({0.0, 100.0, 100.0, 200.0}, {Pour(1, 0, 0), Pour(1, 0, 1), Pour(1, 1, 0), Pour(1, 1, 1)})
+        again.Close()
+        Assert.Equal(2, Npours)
+    End Sub
+
+End Class
