@@ -14,13 +14,13 @@ Public Class DeckPlacementTests
         Lengths(0) = 200.0 : Lengths(1) = 200.0
         Dim form As New Deck_Placement()
         form.Show()
-        CType(form.Controls("NumericUpDown1"), NumericUpDown).Value = 2
+        form.NumericUpDown1.Value = 2
         Press(form, "NumericUpDown1_Validated")
-        CType(form.Controls("DataGridView2"), DataGridView).Item(1, 1).Value = 8.0
+        form.DataGridView2.Item(1, 1).Value = 8.0
         Press(form, "DataGridView2_CellEndEdit")
-        Dim girders = CType(form.Controls("DataGridView1"), DataGridView)
+        Dim girders = form.DataGridView1
         For p = 0 To 1
-            CType(form.Controls("TabControl1"), TabControl).SelectedIndex = p
+            form.TabControl1.SelectedIndex = p
             For g = 0 To 1
                 girders.Item(1, g).Value = 100.0 * p
                 girders.Item(2, g).Value = 100.0 * (p + 1)
@@ -32,8 +32,8 @@ Public Class DeckPlacementTests
 
         Dim again As New Deck_Placement()
         again.Show()
-        Assert.Equal(2D, CType(again.Controls("NumericUpDown1"), NumericUpDown).Value)
-        Assert.Equal(8.0, CDbl(CType(again.Controls("DataGridView2"), DataGridView).Item(1, 1).Value))
+        Assert.Equal(2D, again.NumericUpDown1.Value)
+        Assert.Equal(8.0, CDbl(again.DataGridView2.Item(1, 1).Value))
         Assert.Equal({0.0, 100.0, 100.0, 200.0}, {Pour(1, 0, 0), Pour(1, 0, 1), Pour(1, 1, 0), Pour(1, 1, 1)})
         again.Close()
         Assert.Equal(2, Npours)
