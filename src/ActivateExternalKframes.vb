@@ -91,6 +91,7 @@ Public Class ActivateExternalKframes
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         ' The grid is rebuilt from ActivateExtKFGirder on every tab change. Edits must be stored
         ' before the switch, which is why CellEndEdit and MouseHover call Button1_Click.
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim i As Integer
         Dim indexer As Integer = TabControl1.SelectedIndex

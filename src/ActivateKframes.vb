@@ -120,6 +120,7 @@ Public Class ActivateKframes
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim i_tabs As Integer
         i_tabs = TabControl1.SelectedIndex

@@ -216,6 +216,7 @@ Public Class AdditionalKeyPoints
         Dim y As Integer
 
         'CLEAR THE DATAGRID VIEW
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         TabNomber = TabControl1.SelectedIndex

@@ -231,6 +231,7 @@ Public Class Additional_Supports
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         ' Clear the tables before filling the data with the new tab information
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim ptab As Integer = TabControl1.SelectedIndex

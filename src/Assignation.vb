@@ -112,6 +112,7 @@ Public Class Assignation
     ''' SelectedIndex is -1 when no tab is selected, and girder 0 is shown instead.
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim s As Integer = TabControl1.SelectedIndex
         If s < 0 Then s = 0

@@ -148,6 +148,7 @@ Public Class Create
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         'Data grid view
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim tab = TabControl1.SelectedIndex
         Dim row = 0

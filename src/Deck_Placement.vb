@@ -236,6 +236,7 @@ Public Class Deck_Placement
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
         'Clear DataGridView1
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
 
         'Export data 

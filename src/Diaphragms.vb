@@ -213,6 +213,7 @@ Public Class Diaphragms
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()  'reinicio de la tabla de diafragmas
 
         Dim ordenNdiaphg As Integer

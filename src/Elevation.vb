@@ -173,6 +173,7 @@ Public Class Elevation
     ''' stored by an edit or hover is lost.
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim i, k, tabclick As Integer
         tabclick = TabControl1.SelectedIndex

@@ -261,6 +261,7 @@ Public Class Erection_Sequence
 
 
         ' Only rows are cleared. The dropped-in columns stay.
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         TabActual = TabControl1.SelectedIndex
 

@@ -216,6 +216,7 @@ Public Class ExternalDiaphragms
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         Dim bay As Integer
         bay = TabControl1.SelectedIndex

@@ -228,6 +228,7 @@ Public Class ExternalStiffeners
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim ordenNstiff As Integer

@@ -249,6 +249,7 @@ Public Class Kframes
 
         ' The grid is rebuilt from Nkframes, Kframes and KframesType for the newly selected
         ' girder, so unsaved edits on the previous tab are lost here.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         m = TabControl1.SelectedIndex
         i = 0

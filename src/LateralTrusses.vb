@@ -338,6 +338,7 @@ Public Class LateralTrusses
 
         ' The grid is cleared and refilled from the arrays for the newly selected girder, so
         ' anything not yet stored is dropped here.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         SelectedGirder = TabControl1.SelectedIndex

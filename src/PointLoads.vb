@@ -220,6 +220,7 @@ Public Class PointLoads
 
         ' Rows are rebuilt from the stored NpointLoads, which changes only when a save succeeds. A
         ' count typed in DataGridView1 but not saved does not show here.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim j As Integer

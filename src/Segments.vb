@@ -183,6 +183,7 @@ Public Class Segments
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         'Data grid view
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
         Dim tab = TabControl1.SelectedIndex
         ' SelectedIndex is -1 when there are no tabs, so girder 0 is used.

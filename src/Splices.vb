@@ -227,6 +227,7 @@ Public Class Splices
 
         ' Rebuilt entirely from Nsplices and Variables.Splices. Grid contents for the previous tab
         ' are discarded.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         Dim s As Integer = TabControl1.SelectedIndex
         Dim k, kk As Integer

@@ -261,6 +261,7 @@ Public Class Springs
 
         ' The grid is rebuilt from stored data only. A girder with no saved springs shows an empty
         ' table.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim k As Integer

@@ -218,6 +218,7 @@ Public Class Struts
 
         ' The grid is rebuilt from Nstruts and Struts for the newly selected girder, so unsaved
         ' edits on the previous tab are lost here.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         m = TabControl1.SelectedIndex
         i = 0

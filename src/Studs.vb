@@ -176,6 +176,7 @@ Public Class Studs
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
         ' Rebuilds the grid for the newly selected girder from its stored values.
+        DataGridView1.CancelEdit()
         DataGridView1.Rows.Clear()
 
         Dim index As Integer = TabControl1.SelectedIndex

@@ -285,6 +285,7 @@ Public Class Supports
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         'This procedure updates the information available in datagridview2, as a function
         'of the selected index
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         'Update tabs
         Dim row As Integer

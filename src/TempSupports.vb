@@ -234,6 +234,7 @@ Public Class TempSupports
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim trow As Integer

@@ -276,6 +276,7 @@ Public Class UniformLoads
 
         ' Rows are rebuilt from the stored loads, as many as DataGridView1 gives the girder (the
         ' stored count when a count there is not valid).
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
         Dim i As Integer = TabControl1.SelectedIndex

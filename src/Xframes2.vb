@@ -249,6 +249,7 @@ Public Class Xframes2
 
         ' The grid is rebuilt from Nxframes, Xframes and XframesType for the newly selected
         ' girder, so unsaved edits on the previous tab are lost here.
+        DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
         m = TabControl1.SelectedIndex
         i = 0

@@ -138,6 +138,28 @@ Public Class ActivationAndLoadsTests
     End Sub
 
     <Fact>
+    Public Sub StepLeftInEditIsDroppedOnATabChange()
+        NewModel()
+        NewOrExisting = 2
+        Dim form As New ActivateKframes()
+        form.Show()
+        Dim steps = Grid(form, "DataGridView1")
+        Dim tabs = CType(form.Controls("TabControl1"), TabControl)
+        ' Mono refuses an emptied step and keeps the cell in edit.
+        steps.CurrentCell = steps.Item(2, 0)
+        steps.BeginEdit(True)
+        steps.EditingControl.Text = ""
+        Assert.False(steps.EndEdit())
+
+        tabs.SelectedIndex = 1
+        steps.CurrentCell = steps.Item(1, 0)
+        tabs.SelectedIndex = 0
+
+        Assert.Equal(1, steps.Item(2, 0).Value)
+        Assert.Equal(1, ActivateKFGirder(0, 0))
+    End Sub
+
+    <Fact>
     Public Sub UniformLoadsEnteredPerGirderReachTheModelFileAndTheSolverInput()
         Dim folder = NewModel()
         Dim form As New UniformLoads()
