@@ -27,6 +27,9 @@ Partial Public Class Viewer
         viewSxy = 0
         viewSyz = 0
 
+        ' The scaled buffer is written after the flags are set and before the labels, which show
+        ' the maximum it reads.
+        WriteScaledLinearElasticSln()
 
         Label5.Text = "Linear elastic analysis - Displacements"
         Label6.Text = "||U||"
@@ -59,10 +62,6 @@ Partial Public Class Viewer
         Label1224.Hide()
         Label1002.Hide()
         TextBox1.Hide()
-
-        ' The scaled buffer is written after the flags and labels are set, and before the redraw
-        ' request.
-        WriteScaledLinearElasticSln()
 
         ' Invalidate only schedules a repaint. The flags and written data above must already be in
         ' place when the control paints.
@@ -110,10 +109,10 @@ Partial Public Class Viewer
             ' The Maximum assignment after an analysis change can leave Minimum at 0, so Minimum
             ' is restored to 1 before a mode is shown.
             NumericUpDown3.Minimum = 1
+            WriteScaledModeShape()
             ' "##0.000" shows λ = 2.5 as "2.500". The factor comes from lambda for the current
             ' analysis and mode.
             Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
-            WriteScaledModeShape()
         Else
             Label6.Text = ""
         End If
@@ -158,10 +157,10 @@ Partial Public Class Viewer
             ' Otherwise Label6 is blanked.
             If nEigenvaluesDyn(analysis - 1) > 0 Then
                 NumericUpDown6.Minimum = 1
+                WriteScaledModeShapeDyn()
                 ' The dynamic mode value comes from lambdaDyn, indexed by modeDyn - 1, which makes
                 ' modeDyn 1-based as well.
                 Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
-                WriteScaledModeShapeDyn()
             Else
                 Label6.Text = ""
             End If
@@ -222,6 +221,11 @@ Partial Public Class Viewer
         End If
         TextBox1.Hide()
 
+        ' Stresses are drawn on the deflected shape, whose scaled file the stress writers read.
+        WriteScaledLinearElasticSln()
+        ' The layer flags chosen above decide what this writes, so it has to run after them.
+        WriteVonMisesStress()
+
         Try
             If viewVMBotFace = 1 Then
                 Label7.Text = "Max: " & Format(vmBottomMax(analysis - 1), "###0.000") & " ksi"
@@ -243,11 +247,6 @@ Partial Public Class Viewer
         NumericUpDown4.Show()
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
-
-        ' Stresses are drawn on the deflected shape, whose scaled file the stress writers read.
-        WriteScaledLinearElasticSln()
-        ' The layer flags chosen above decide what this writes, so it has to run after them.
-        WriteVonMisesStress()
 
         GlControl1.Invalidate()
     End Sub
@@ -298,6 +297,9 @@ Partial Public Class Viewer
         End If
         TextBox1.Hide()
 
+        WriteScaledLinearElasticSln()
+        WriteSyyStress()
+
         Try
             If viewSyyBotFace = 1 Then
                 Label7.Text = "Max: " & Format(syyBottomMax(analysis - 1), "###0.000") & " ksi"
@@ -319,9 +321,6 @@ Partial Public Class Viewer
         NumericUpDown4.Show()
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
-
-        WriteScaledLinearElasticSln()
-        WriteSyyStress()
 
         GlControl1.Invalidate()
     End Sub
@@ -372,6 +371,9 @@ Partial Public Class Viewer
         End If
         TextBox1.Hide()
 
+        WriteScaledLinearElasticSln()
+        WriteSxyStress()
+
         Try
             If viewSxyBotFace = 1 Then
                 Label7.Text = "Max: " & Format(sxyBottomMax(analysis - 1), "###0.000") & " ksi"
@@ -393,9 +395,6 @@ Partial Public Class Viewer
         NumericUpDown4.Show()
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
-
-        WriteScaledLinearElasticSln()
-        WriteSxyStress()
 
         GlControl1.Invalidate()
     End Sub
@@ -446,6 +445,9 @@ Partial Public Class Viewer
         End If
         TextBox1.Hide()
 
+        WriteScaledLinearElasticSln()
+        WriteSyzStress()
+
         Try
             If viewSyzBotFace = 1 Then
                 Label7.Text = "Max: " & Format(syzBottomMax(analysis - 1), "###0.000") & " ksi"
@@ -467,9 +469,6 @@ Partial Public Class Viewer
         NumericUpDown4.Show()
         NumericUpDown5.Hide()
         NumericUpDown6.Hide()
-
-        WriteScaledLinearElasticSln()
-        WriteSyzStress()
 
         GlControl1.Invalidate()
     End Sub
@@ -642,8 +641,8 @@ Partial Public Class Viewer
                 ' in this analysis. Lambda is indexed by mode - 1, so mode is 1-based.
                 mode = 1
                 NumericUpDown3.Value = 1
-                Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
                 WriteScaledModeShape()
+                Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
             Else
                 Label6.Text = ""
             End If
@@ -655,8 +654,8 @@ Partial Public Class Viewer
                 NumericUpDown6.Maximum = nEigenvaluesDyn(analysis - 1)
                 modeDyn = 1
                 NumericUpDown6.Value = 1
-                Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
                 WriteScaledModeShapeDyn()
+                Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
             Else
                 Label6.Text = ""
             End If

@@ -48,8 +48,8 @@ Partial Public Class Viewer
                 NumericUpDown3.Maximum = nEigenvalues(analysis - 1)
                 mode = 1
                 NumericUpDown3.Value = 1
-                Label6.Text = "λ = " + Format(lambda(analysis - 1, mode - 1), "##0.000")
                 WriteScaledModeShape()
+                Label6.Text = "λ = " + Format(lambda(analysis - 1, mode - 1), "##0.000")
             Else : Label6.Text = ""
             End If
         ElseIf viewModeDyn = 1 Then
@@ -59,8 +59,8 @@ Partial Public Class Viewer
                 NumericUpDown6.Maximum = nEigenvaluesDyn(analysis - 1)
                 modeDyn = 1
                 NumericUpDown6.Value = 1
-                Label6.Text = "f = " + Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
                 WriteScaledModeShapeDyn()
+                Label6.Text = "f = " + Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
             Else : Label6.Text = ""
             End If
         ElseIf viewVonMises = 1 Then
@@ -97,12 +97,14 @@ Partial Public Class Viewer
     Private Sub NumericUpDown3_ValueChanged(sender As Object, e As System.EventArgs) Handles NumericUpDown3.ValueChanged
         mode = NumericUpDown3.Value
         If viewMode = 1 Then WriteScaledModeShape()
+        If viewMode = 1 Then Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
         GlControl1.Invalidate()
     End Sub
 
     Private Sub NumericUpDown6_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown6.ValueChanged
         modeDyn = NumericUpDown6.Value
         If viewModeDyn = 1 Then WriteScaledModeShapeDyn()
+        If viewModeDyn = 1 Then Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
         GlControl1.Invalidate()
     End Sub
 

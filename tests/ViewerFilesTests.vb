@@ -162,6 +162,19 @@ Public Class ViewerFilesTests
     End Sub
 
     <Fact>
+    Public Sub BucklingViewShowsTheEigenvalueOfTheModeFileItReads()
+        NewResults()
+        nEigenvalues = {1}
+        WriteResult("GEOMETRY-STEP1.txt", PlateAndSupport)
+        WriteResult("MODE1-STEP1.txt", {"2.5", "mode 1"}.Concat(PlateDisplacements).ToArray())
+        Dim viewer As New Viewer()
+
+        Press(viewer, "RadioButton3_CheckedChanged")
+
+        Assert.Equal("λ = 2.500", viewer.Controls.Find("Label6", True)(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub LoadIncrementIsScaledIntoItsOwnFile()
         NewResults()
         loadIncr = 2

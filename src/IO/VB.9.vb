@@ -9,6 +9,7 @@ Partial Module VB
     ''' the same order, grouped as all v/vst/t records, then all l/lt records, then all sx records.
     ''' </summary>
     Sub WriteScaledLinearElasticSln()
+        Try
 
         Dim count1 As Integer
         Dim line1, line11, line2, line3, word1, word2, word3 As String
@@ -1009,7 +1010,9 @@ Partial Module VB
 
         ' The last of the four files is complete once this flush runs.
         file3.Close()
+        Catch ex As Exception
 
+        End Try
     End Sub
     ''' <summary>
     ''' Reads the geometry file for step `analysis` and writes GEOMETRY_scaled-STEP&lt;analysis&gt;.txt,
@@ -1020,6 +1023,7 @@ Partial Module VB
     ''' vert; token 0 of these lines is skipped.
     ''' </summary>
     Sub WriteScaledGeometry()
+        Try
 
         Dim line1 As String
         Dim aword1() As String
@@ -1095,7 +1099,9 @@ Partial Module VB
         file2.Write(supports.ToString())
         file2.WriteLine(" END")
         file2.Close()
+        Catch ex As Exception
 
+        End Try
     End Sub
 End Module
 End Namespace

@@ -55,6 +55,15 @@ Namespace Global.OpenTK
             MyBase.OnHandleCreated(e)
         End Sub
 
+        ' Mono's X11 driver restacks a form's children when it shows the form, but passes over the
+        ' windows not mapped at that moment (hidden controls, labels with no text yet). Those keep
+        ' the stacking of their creation, under this window, which is created after them because
+        ' the designer adds it last, behind every sibling; so it is lowered beneath them.
+        Protected Overrides Sub OnParentVisibleChanged(e As EventArgs)
+            MyBase.OnParentVisibleChanged(e)
+            If Not Configuration.RunningOnWindows Then Type.GetType("System.Windows.Forms.XplatUI, System.Windows.Forms").GetMethod("SetZOrder", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, New Object() {Handle, IntPtr.Zero, False, True})
+        End Sub
+
         Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
             MyBase.OnHandleDestroyed(e)
             DestroyContext()
