@@ -490,13 +490,6 @@ Partial Public Class Viewer
         Label5.Text = "Linear elastic analysis - Displacements"
         Label6.Text = "||U||"
 
-        Try
-            Label7.Text = "Max: " & Format(uvmax(analysis - 1), "###0.000") & " in"
-            Label8.Text = "Min: " & Convert.ToString(0.0F) & " in"
-
-        Catch ex As Exception
-        End Try
-
         Label16.Text = "Magnification factor: " & Format(scaleDeflectedShape, "####0.0")
 
         TextBox1.Hide()
@@ -515,6 +508,13 @@ Partial Public Class Viewer
 
         ' Steps run without large displacement have no increment files to scale.
         If nLoadIncr(analysis - 1) > 0 Then WriteScaledNLSln()
+
+        Try
+            Label7.Text = "Max: " & Format(uvmax(analysis - 1), "###0.000") & " in"
+            Label8.Text = "Min: " & Convert.ToString(0.0F) & " in"
+
+        Catch ex As Exception
+        End Try
 
         GlControl1.Invalidate()
 
