@@ -17,7 +17,6 @@ grep -ho '"C:\\[^"]*\.exe"' src/*.vb | tr -d '"' | sort -u | while IFS= read -r 
         *Segments.exe) stub=stubs/Segments ;;
         *) stub=stubs/Solver ;;
     esac
-    [ -d "$stub" ] || continue
     built=$(ls "$stub"/bin/Debug/net48/*.exe | head -n 1)
     cp "$built" "$work/$path"
     root="/$(echo "${path#C:\\}" | tr '\\' '/')"

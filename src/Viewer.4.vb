@@ -96,15 +96,19 @@ Partial Public Class Viewer
     ''' </summary>
     Private Sub NumericUpDown3_ValueChanged(sender As Object, e As System.EventArgs) Handles NumericUpDown3.ValueChanged
         mode = NumericUpDown3.Value
-        If viewMode = 1 Then WriteScaledModeShape()
-        If viewMode = 1 Then Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
+        If viewMode = 1 Then
+            WriteScaledModeShape()
+            Label6.Text = "λ = " & Format(lambda(analysis - 1, mode - 1), "##0.000")
+        End If
         GlControl1.Invalidate()
     End Sub
 
     Private Sub NumericUpDown6_ValueChanged(sender As Object, e As EventArgs) Handles NumericUpDown6.ValueChanged
         modeDyn = NumericUpDown6.Value
-        If viewModeDyn = 1 Then WriteScaledModeShapeDyn()
-        If viewModeDyn = 1 Then Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
+        If viewModeDyn = 1 Then
+            WriteScaledModeShapeDyn()
+            Label6.Text = "f = " & Format(lambdaDyn(analysis - 1, modeDyn - 1), "##0.000")
+        End If
         GlControl1.Invalidate()
     End Sub
 
