@@ -22,11 +22,6 @@ Public Class Create
         If SaveMesh > 0 Then
             'Reading values from variables
             Try
-                ' NumericUpDown throws if a stored count lies outside 4 to 8. The Catch then skips
-                ' the tab rebuild below as well.
-                NumericUpDown1.Value = NWebElts
-                NumericUpDown2.Value = NBFElts
-                NumericUpDown3.Value = NExtDElts
                 Dim TabControl1_tbPg As New TabPage
                 TabControl1.TabPages.Clear()
                 For i = 1 To Ngirders
@@ -36,6 +31,12 @@ Public Class Create
                 'All tabs selected by default: 0
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' NumericUpDown throws if a stored count lies outside 4 to 8, such as the 0 of a
+                ' model saved before its mesh was set. The tabs are built by then, and the
+                ' up-downs keep their 4.
+                NumericUpDown1.Value = NWebElts
+                NumericUpDown2.Value = NBFElts
+                NumericUpDown3.Value = NExtDElts
             Catch Ex As Exception 'Do nothing
             End Try
 

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' A model entered through the girder-count form, saved with IO.VB.SaveFile and read back with
-''' IO.VB.ReadFile, gives the same values; InputFileMain writes the solver input from it.
+''' IO.VB.ReadFile, gives the same values and the Mesh form a tab per girder; InputFileMain writes
+''' the solver input from it.
 ''' </summary>
 Public Class ModelFileTests
     Inherits ModelTest
@@ -46,6 +47,24 @@ Public Class ModelFileTests
         Assert.Equal(3, Nsupports(1))
         Assert.Equal(100.0, Variables.Supports(1, 1))
         Assert.Equal(201.5, Variables.Supports(1, 2))
+    End Sub
+
+    <Fact>
+    Public Sub ModelSavedBeforeItsMeshOpensTheMeshFormWithATabPerGirder()
+        Dim file = Path.Combine(NewTwoGirderModel(), "Model.fenritec")
+        Ncritical_all = 3 : Ncriticalpoints = {2, 3} : ReDim Mesh(1, 1), Variables.Elevation(1, 1, 1)
+        Criticalpoints = New String(,) {{"0.000", "200.000", ""}, {"0.000", "100.000", "201.500"}}
+        IO.VB.SaveFile(file)
+        IO.VB.ReadFile(file)
+        Assert.Equal({1, 0}, {SaveMesh, NWebElts})
+
+        Dim form As New Create()
+        form.Show()
+        Assert.Equal({"1", "2"}, form.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
+        form.TabControl1.SelectTab(1)
+        form.DataGridView1(3, 0).Value = 12.0 : form.DataGridView1(3, 1).Value = 24.0
+        Press(form, "Button4_Click")
+        Assert.Equal({12.0, 24.0, 4.0}, {Mesh(1, 0), Mesh(1, 1), NWebElts})
     End Sub
 
 End Class
