@@ -621,6 +621,7 @@ Partial Public Class Viewer
         ' Convert.ToInt32 rounds the Decimal to the nearest integer, using banker's rounding on a
         ' .5.
         analysis = Convert.ToInt32(NumericUpDown2.Value)
+        Label10.Text = "Step: " & Convert.ToString(analysis)
 
         ' Reactions are re-read on every analysis change, whichever view is active.
         ReadReactions()
@@ -630,6 +631,8 @@ Partial Public Class Viewer
             WriteScaledGeometry()
         ElseIf viewLinearElasticSln = 1 Then
             WriteScaledLinearElasticSln()
+            ' The component handler sets the Max and Min of this step from what the writer read.
+            NumericUpDown1_ValueChanged(sender, e)
         ElseIf viewMode = 1 Then
             If nEigenvalues(analysis - 1) > 0 Then
                 ' Minimum and Maximum must be set before Value. NumericUpDown throws if Value
@@ -660,17 +663,14 @@ Partial Public Class Viewer
                 Label6.Text = ""
             End If
         ElseIf viewVonMises = 1 Then
-            WriteScaledLinearElasticSln()
-            WriteVonMisesStress()
+            ' Each stress view's handler writes this step for its layer and sets its Max and Min.
+            RadioButton4_CheckedChanged(sender, e)
         ElseIf viewSyy = 1 Then
-            WriteScaledLinearElasticSln()
-            WriteSyyStress()
+            RadioButton7_CheckedChanged(sender, e)
         ElseIf viewSxy = 1 Then
-            WriteScaledLinearElasticSln()
-            WriteSxyStress()
+            RadioButton8_CheckedChanged(sender, e)
         ElseIf viewSyz = 1 Then
-            WriteScaledLinearElasticSln()
-            WriteSyzStress()
+            RadioButton9_CheckedChanged(sender, e)
         ElseIf viewXFForces = 1 Then
             ' Cross-frame forces are loaded for the new analysis. The cross-frame view handler
             ' itself only redraws.

@@ -175,6 +175,32 @@ Public Class ViewerFilesTests
     End Sub
 
     <Fact>
+    Public Sub StepChangeShowsThatStepAndItsMaxAndMinInTheViewOnScreen()
+        NewResults()
+        ReDim uvmax(1) : ReDim uv1max(1) : ReDim uv1min(1) : ReDim uv2max(1) : ReDim uv2min(1) : ReDim uv3max(1) : ReDim uv3min(1)
+        ReDim syyBottomMax(1) : ReDim syyBottomMin(1) : ReDim syyTopMax(1) : ReDim syyTopMin(1) : ReDim syyEnvelopeMax(1) : ReDim syyEnvelopeMin(1)
+        WriteResult("GEOMETRY-STEP1.txt", PlateAndSupport)
+        WriteResult("GEOMETRY-STEP2.txt", PlateAndSupport)
+        WriteResult("LINEAR_ELASTIC_SLN-STEP1.txt", PlateDisplacements)
+        WriteResult("LINEAR_ELASTIC_SLN-STEP2.txt", {"v 0 0 2", "v 0 0 -6"}.Concat(PlateDisplacements.Skip(2)).ToArray())
+        WriteResult("SIGYY-STEP1.txt", {"v 1 2 3", "v 2 4 6", "v 4 8 12", "v 0 0 0", "l 1 1 1", "l 2 2 2"})
+        WriteResult("SIGYY-STEP2.txt", {"v 1 2 -5", "v 2 4 6", "v 4 8 7", "v 0 0 0", "l 1 1 1", "l 2 2 2"})
+        Dim viewer As New Viewer()
+        Dim spinner = Function(name As String) CType(viewer.Controls.Find(name, True)(0), NumericUpDown)
+        Dim legend = Function() String.Join(" | ", {"Label10", "Label7", "Label8"}.Select(Function(l) viewer.Controls.Find(l, True)(0).Text))
+
+        ' Uz at step 1, then step 2; Sigma,yy envelope at step 2, then step 1.
+        Press(viewer, "RadioButton2_CheckedChanged")
+        spinner("NumericUpDown1").Value = 3
+        spinner("NumericUpDown2").Value = 2
+        Assert.Equal("Step: 2 | Max: 2.000 in | Min: -6.000 in", legend())
+        spinner("NumericUpDown4").Value = 3
+        Press(viewer, "RadioButton7_CheckedChanged")
+        spinner("NumericUpDown2").Value = 1
+        Assert.Equal("Step: 1 | Max: 12.000 ksi | Min: 0.000 ksi", legend())
+    End Sub
+
+    <Fact>
     Public Sub LoadIncrementIsScaledIntoItsOwnFile()
         NewResults()
         loadIncr = 2
