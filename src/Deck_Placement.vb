@@ -115,6 +115,9 @@ Public Class Deck_Placement
 
             End Try
 
+            'Create tabs for pours and rows for girders
+            Button1_Click(New Object(), New EventArgs)
+
         End If
     End Sub
 

@@ -39,4 +39,29 @@ Public Class DeckPlacementTests
         Assert.Equal(2, Npours)
     End Sub
 
+    ''' <summary>
+    ''' The first visit opens with the default 3 pours, each with its tab and one row per girder, and
+    ''' the pours typed on the tabs are kept through Next.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstVisitHasTabsAndGirderRowsForTheDefaultPours()
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        Assert.Equal(3, form.TabControl1.TabCount)
+        Assert.Equal(2, form.DataGridView1.RowCount)
+        Dim ends = {0.0, 60.0, 120.0, 200.0}
+        For p = 0 To 2
+            form.TabControl1.SelectedIndex = p
+            For g = 0 To 1
+                form.DataGridView1.Item(1, g).Value = ends(p)
+                form.DataGridView1.Item(2, g).Value = ends(p + 1)
+            Next
+            Press(form, "DataGridView1_CellEndEdit")
+        Next
+        Assert.Empty(Press(form, "Button4_Click"))
+        Assert.Equal({60.0, 120.0, 120.0, 200.0}, {Pour(1, 1, 0), Pour(1, 1, 1), Pour(1, 2, 0), Pour(1, 2, 1)})
+    End Sub
+
 End Class
