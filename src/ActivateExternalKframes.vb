@@ -244,10 +244,10 @@ Public Class ActivateExternalKframes
 
                             End If
 
-                            ' tempActivation starts at Nanalyses - 1, and the first pass (k = 0)
-                            ' sets it to 0. After that only k = 0 passes. For example, with
-                            ' Nanalyses = 4 the stored step is 0 + 1 = 1.
-                            If k <= tempActivation Then
+                            ' tempActivation keeps the lowest analysis k whose member holds this
+                            ' frame. For example, a frame first matched at k = 2 is stored as
+                            ' step 2 + 1 = 3.
+                            If NominalActivation = k And k <= tempActivation Then
                                 tempActivation = k
                                 tempCounter = tempCounter + 1
 
