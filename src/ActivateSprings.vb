@@ -181,6 +181,12 @@ Public Class ActivateSprings
                 'Add springs combinations variable and setup to default (all springs, kStiffness factor = 1 and activated)
                 ReDim Variables.SpringsCoefficients(0 To Variables.NspringsAll - 1, 0 To Variables.Nanalyses + Variables.Npours - 1)
                 ReDim Variables.ActivateSpring(0 To Variables.NspringsAll - 1, 0 To Variables.Nanalyses + Variables.Npours - 1)
+                For u = 0 To Variables.NspringsAll - 1
+                    For v = 0 To Variables.Nanalyses + Variables.Npours - 1
+                        Variables.SpringsCoefficients(u, v) = 1
+                        Variables.ActivateSpring(u, v) = 1
+                    Next
+                Next
 
                 DataGridView1.RowCount = Variables.NspringsAll
                 If Variables.NspringsAll > 0 Then
