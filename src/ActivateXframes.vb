@@ -149,13 +149,14 @@ Public Class ActivateXframes
 
         Try
             ' The loop starts at 1 and copies row 0's step to every other row of the current
-            ' girder only. The values stay in the grid until Button1_Click stores them.
+            ' girder only. Button1_Click below stores them before a tab change reloads the grid.
             For i = 1 To Nxframes(i_tabs) - 1
                 DataGridView1(2, i).Value = DataGridView1(2, 0).Value
 
             Next i
         Catch ex As Exception
         End Try
+        Button1_Click(New Object, New System.EventArgs)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -226,8 +227,9 @@ Public Class ActivateXframes
                 For nxf = 0 To Nxframes(ng) - 1
                     'initialize
                     found = -1
-                    ' Only the first j passes the test below, because nn falls to 0 there. With
-                    ' Nanalyses of 0 the loops do not run and every frame gets step 0.
+                    ' Only a j at which the frame lies in a member span passes the test below, and
+                    ' nn keeps the smallest such j. With Nanalyses of 0 the loops do not run and
+                    ' every frame gets step 0.
                     nn = Nanalyses - 1
                     countminnal = 0
                     For j = 0 To Nanalyses - 1
@@ -238,7 +240,7 @@ Public Class ActivateXframes
                                 found = j
                             End If
 
-                            If j <= nn Then
+                            If found = j And j <= nn Then
                                 nn = j
                                 countminnal = countminnal + 1
                             End If
