@@ -207,7 +207,8 @@ Public Class Activation
                 Next
 
             Catch ex As Exception
-
+                hasError = hasError + 1
+                Exit Sub
             End Try
 
             'increment the value
@@ -348,6 +349,7 @@ Public Class Activation
 
         'Here we are saving the values and also validatng the values 
         Button1_Click(New Object, New EventArgs)
+        If hasError > 0 Then Exit Sub
 
         Dim i As Integer
         Dim j As Integer
