@@ -409,6 +409,9 @@ Public Class AdditionalKeyPoints
 
         'SAVE LAST GIRDERS/REGIONS DATA
         Button9_Click(New Object, New EventArgs)
+        If hasError1 > 0 Or hasError2 > 0 Then
+            Exit Sub
+        End If
         Button5_Click(New Object, New EventArgs)
 
         Me.Close()
