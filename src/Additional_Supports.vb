@@ -635,7 +635,7 @@ Public Class Additional_Supports
     Private Sub PasteClipboard()
         Try
             Dim s As String = Clipboard.GetText()
-            Dim lines As String() = s.Split(Chr(13))
+            Dim lines As String() = s.TrimEnd(Chr(10)).Split(Chr(13))
             Dim iRow As Integer = DataGridView2.SelectedCells.Item(0).RowIndex
             Dim iStartCol As Integer = DataGridView2.SelectedCells.Item(0).ColumnIndex
             Dim oCells As DataGridViewCell
