@@ -277,7 +277,7 @@ Public Class Assignation
             s = Clipboard.GetText()
             ' Spreadsheet text ends lines with CR LF, so every piece after the first starts with
             ' LF. The TrimStart below removes it.
-            insertText = s.Split(Chr(13))
+            insertText = s.TrimEnd(Chr(10)).Split(Chr(13))
             ' The paste starts at the first entry of SelectedCells. With no cell selected this
             ' throws and nothing is pasted.
             rowIndex = DataGridView1.SelectedCells.Item(0).RowIndex
