@@ -48,7 +48,7 @@ Public Class ChartsDisplacements
             DispToDisplayMax = 0
             Disp = 0
             ' One file per step; a missing file leaves the chart without girder series.
-            Dim strmread As New System.IO.StreamReader(Directory & "\CHARTS-DISPLACEMENTS-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using strmread As New System.IO.StreamReader(Directory & "\CHARTS-DISPLACEMENTS-" & Convert.ToString(SteptoDisplay) & ".txt")
             raw = ""
             ' The following moves the reader to the correct location
             If NWebElts = 4 And NBFElts = 4 Then
@@ -136,6 +136,7 @@ Public Class ChartsDisplacements
                 End If
             Loop
             strmread.Close()
+            End Using
 
             ' The limits start at 0, so the axis always includes zero; values all within 0.01 of
             ' zero fall back to -1..1, which also keeps the interval below from being zero.
@@ -233,13 +234,22 @@ Public Class ChartsDisplacements
             ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Graphic1 = System.Drawing.Graphics.FromImage(ImageBitmap1)
             Graphic1.CopyFromScreen(0, 0, 0, 0, Rectangle1.Size, CopyPixelOperation.SourceCopy)
+            Graphic1.Dispose()
+            ImageBitmap1.Dispose()
             ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             Graphic1 = DirectCast(System.Drawing.Graphics.FromImage(ImageBitmap1), System.Drawing.Graphics)
             Graphic1.CopyFromScreen(0, 0, 0, 0, Rectangle1.Size, CopyPixelOperation.SourceCopy)
             ' Saving the same step, component and location again overwrites the file.
-            ImageBitmap1.Save(Directory & "\Chart-Disp-Step" & Convert.ToString(SteptoDisplay) & "-Comp" & Convert.ToString(DispComponenttoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", System.Drawing.Imaging.ImageFormat.Bmp)
-            Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
+            Try
+                ImageBitmap1.Save(Directory & "\Chart-Disp-Step" & Convert.ToString(SteptoDisplay) & "-Comp" & Convert.ToString(DispComponenttoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            Finally
+                Graphic1.Dispose()
+                ImageBitmap1.Dispose()
+            End Try
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
         End Try
     End Sub
 
