@@ -863,11 +863,11 @@ Public Class Combinations
             ' only on a later save.
             cRow = DataGridView1.SelectedCells(0).RowIndex
             cCol = DataGridView1.SelectedCells(0).ColumnIndex
+            r = cRow
             For i = 0 To sl.Length - 1
 
                 If sl(i).Trim(ControlChars.Lf) <> "" Then
                     sc = sl(i).Split(vbTab)
-                    r = cRow
                     c = cCol
                     ' Nothing is pasted when the anchor cell is in column 0. Otherwise values fill
                     ' rightwards from the anchor column, one grid row down per clipboard line.
