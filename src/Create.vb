@@ -191,22 +191,27 @@ Public Class Create
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        ' Button9 only shows the warnings and Button3 only stores. Girder 0 is saved before its
-        ' sizes are copied to the others.
+        ' Button9 only shows the warnings and Button3 only stores. The shown girder is saved
+        ' before its sizes are copied to the others, and nothing is copied if it is invalid.
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
-        Dim i, j, k As Integer
+        Dim i, j, k, src As Integer
+        If hasError <> 0 Or hasError2 <> 0 Then Exit Sub
+        src = TabControl1.SelectedIndex
+        If src < 0 Then src = 0
         Try
-            For i = 1 To Ngirders - 1
-                For j = 0 To Ncriticalpoints(0) - 2
-                    Mesh(i, j) = Mesh(0, j)
-                Next
-                ' A girder with more critical points than girder 0 has segments that girder 0
-                ' lacks. Those extra segments take the size of girder 0's first segment.
-                If Ncriticalpoints(i) > Ncriticalpoints(0) Then
-                    For k = Ncriticalpoints(0) - 1 To Ncriticalpoints(i) - 2
-                        Mesh(i, k) = Mesh(0, 0)
+            For i = 0 To Ngirders - 1
+                If i <> src Then
+                    For j = 0 To Ncriticalpoints(src) - 2
+                        Mesh(i, j) = Mesh(src, j)
                     Next
+                    ' A girder with more critical points than the shown girder has segments that
+                    ' it lacks. Those extra segments take the size of its first segment.
+                    If Ncriticalpoints(i) > Ncriticalpoints(src) Then
+                        For k = Ncriticalpoints(src) - 1 To Ncriticalpoints(i) - 2
+                            Mesh(i, k) = Mesh(src, 0)
+                        Next
+                    End If
                 End If
             Next
         Catch ex As exception
