@@ -185,11 +185,22 @@ Public Class Deck_Placement
         If hasError1 = 0 Then
 
             Npours = NumericUpDown1.Value
-            ' ReDim without Preserve sets every girder's start and end back to zero for all pours.
+            ' ReDim resizes Pour, and the start and end locations that still fit are copied back.
             ' This runs whenever the pour times pass the check, which includes each edit of a pour
             ' time (DataGridView2_CellEndEdit) and each change of the pour count
             ' (NumericUpDown1_Validated).
+            Dim oldPour As Array = Pour
             ReDim Pour(Ngirders - 1, Npours - 1, 1)
+            If oldPour IsNot Nothing Then
+                Dim gi, pj, se As Integer
+                For gi = 0 To Math.Min(oldPour.GetUpperBound(0), Ngirders - 1)
+                    For pj = 0 To Math.Min(oldPour.GetUpperBound(1), Npours - 1)
+                        For se = 0 To Math.Min(oldPour.GetUpperBound(2), 1)
+                            Pour(gi, pj, se) = oldPour.GetValue(gi, pj, se)
+                        Next
+                    Next
+                Next
+            End If
 
             'Create tabs for pours
             Dim z As Integer
@@ -212,6 +223,8 @@ Public Class Deck_Placement
             For i = 1 To Ngirders
                 DataGridView1.Rows.Add(1)
                 DataGridView1.Item(0, i - 1).Value = i
+                DataGridView1.Item(1, i - 1).Value = Pour(i - 1, pourSelection, 0)
+                DataGridView1.Item(2, i - 1).Value = Pour(i - 1, pourSelection, 1)
             Next
 
         End If
@@ -229,7 +242,6 @@ Public Class Deck_Placement
     End Sub
 
     Private Sub TabControl1_MouseHover(sender As Object, e As EventArgs) Handles TabControl1.MouseHover
-        Button9_Click(New Object(), New EventArgs)
         ' Saves the grid into Pour for the tab that is still selected. SelectedIndexChanged
         ' replaces the grid from Pour for the new tab, so grid values not saved before the switch
         ' are lost.
@@ -329,7 +341,7 @@ Public Class Deck_Placement
                     hasError2 = 0
                     Dim i As Integer
                     For i = 0 To Ngirders - 1
-                        If DataGridView1.Item(1, i).Value >= 0 And DataGridView1.Item(1, i).Value <= Lengths(i) Then
+                        If DataGridView1.Item(2, i).Value >= 0 And DataGridView1.Item(2, i).Value <= Lengths(i) Then
                         Else
                             hasError2 = hasError2 + 1
                         End If
@@ -437,11 +449,12 @@ Public Class Deck_Placement
             Dim lastPour(Ngirders - 1) As Double
             Dim i, j As Integer
             For i = 0 To Ngirders - 1
+                firstPour(i) = Double.MaxValue
                 For j = 0 To Npours - 1
                     If Pour(i, j, 0) < firstPour(i) Then
                         firstPour(i) = Pour(i, j, 0)
                     End If
-                    ' firstPour and lastPour start at zero, so lastPour ends as the largest pour
+                    ' lastPour starts at zero, so lastPour ends as the largest pour
                     ' end for the girder. Example: a 100 ft girder with pours ending at 40 and 90
                     ' gives lastPour 90, which is less than 100, and counts one error.
                     If Pour(i, j, 1) > lastPour(i) Then
@@ -539,6 +552,7 @@ Public Class Deck_Placement
             Dim lastPour(Ngirders - 1) As Double
             Dim i, j As Integer
             For i = 0 To Ngirders - 1
+                firstPour(i) = Double.MaxValue
                 For j = 0 To Npours - 1
                     If Pour(i, j, 0) < firstPour(i) Then
                         firstPour(i) = Pour(i, j, 0)
@@ -662,8 +676,8 @@ Public Class Deck_Placement
                     End If
                 End If
             End If
+            Me.Close()
         End If
-        Me.Close()
 
     End Sub
 
@@ -683,6 +697,7 @@ Public Class Deck_Placement
             Dim lastPour(Ngirders - 1) As Double
             Dim i, j As Integer
             For i = 0 To Ngirders - 1
+                firstPour(i) = Double.MaxValue
                 For j = 0 To Npours - 1
                     If Pour(i, j, 0) < firstPour(i) Then
                         firstPour(i) = Pour(i, j, 0)
@@ -770,6 +785,7 @@ Public Class Deck_Placement
             Dim lastPour(Ngirders - 1) As Double
             Dim i, j As Integer
             For i = 0 To Ngirders - 1
+                firstPour(i) = Double.MaxValue
                 For j = 0 To Npours - 1
                     If Pour(i, j, 0) < firstPour(i) Then
                         firstPour(i) = Pour(i, j, 0)
@@ -853,7 +869,7 @@ Public Class Deck_Placement
     End Sub
 
     Private Sub DataGridView2_CellEndEdit(sender As Object, e As EventArgs) Handles DataGridView2.CellEndEdit
-        ' When all times pass, Button1_Click rebuilds the tabs and clears Pour (see the ReDim
+        ' When all times pass, Button1_Click rebuilds the tabs and resizes Pour (see the ReDim
         ' there).
         Button1_Click(New Object(), New EventArgs)
     End Sub
@@ -979,7 +995,7 @@ Public Class Deck_Placement
             Dim s As String
 
             s = Clipboard.GetText
-            Dim lines() As String = s.Split(ControlChars.Cr)
+            Dim lines() As String = s.TrimEnd(ControlChars.Lf).Split(ControlChars.Cr)
 
             Dim ss() As String
             Dim row As Integer
