@@ -49,6 +49,7 @@ Public Class Define
                 TextBox4.Text = fc
                 TextBox5.Text = NuC
                 TextBox6.Text = GammaC
+                NumericUpDown1.Value = GravityOrientation
             Catch ex As Exception
 
             End Try
@@ -73,8 +74,8 @@ Public Class Define
         End If
     End Sub
     Private Sub Button1_Click(sender As Object, args As EventArgs) Handles Button1.Click
-        ' If one box cannot be converted, the rest of this block is skipped, and the later globals
-        ' keep their earlier values. The checks below then test whatever the globals hold.
+        ' If one box cannot be converted, the rest of this block is skipped, a message is shown
+        ' and the form stays open.
         Try
             E = TextBox1.Text
             Nu = TextBox2.Text
@@ -84,7 +85,8 @@ Public Class Define
             GammaC = TextBox6.Text
             GravityOrientation = NumericUpDown1.Value
         Catch ex As Exception
-
+            MessageBox.Show("Please enter numeric material values", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
         ' Each check shows its own message, so one click can raise several. A comparison that
         ' throws is treated the same as an out-of-range value.
@@ -245,7 +247,8 @@ Public Class Define
             GammaC = TextBox6.Text
             GravityOrientation = NumericUpDown1.Value
         Catch ex As Exception
-
+            MessageBox.Show("Please enter numeric material values", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
         Try
             If Not (E > 0) Then
@@ -380,6 +383,7 @@ Public Class Define
 
             ' Collapsing the panel returns GravityOrientation to the default of 1.
             GravityOrientation = 1
+            NumericUpDown1.Value = 1
             Label10.Hide()
             NumericUpDown1.Hide()
             Button4.Hide()
