@@ -173,16 +173,17 @@ Public Class Definition
 
     End Sub
     ''' <summary>
-    ''' The form closes and navigates even when the checks fail. In that case the arrays keep their
-    ''' previous contents.
+    ''' The form stays open when the checks fail, so the grid can be corrected before navigating.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Button2_Click(New Object, New EventArgs)
+        If hasError > 0 Then Exit Sub
         Me.Close()
         Create.Show()
     End Sub
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Button2_Click(New Object, New EventArgs)
+        If hasError > 0 Then Exit Sub
         Me.Close()
         Assignation.Show()
     End Sub
@@ -221,7 +222,7 @@ Public Class Definition
             myStr = Clipboard.GetText
             ' CChar keeps only the carriage return of vbCrLf. Each line after the first therefore
             ' starts with a line feed, which TrimStart strips at 458.
-            aryLine = myStr.Split(CChar(vbCrLf))
+            aryLine = myStr.TrimEnd(CChar(vbLf)).Split(CChar(vbCrLf))
             selectedCell = DataGridView1.SelectedCells.Item(0)
             iRowIndex = selectedCell.RowIndex
             iColIndex = selectedCell.ColumnIndex
