@@ -59,8 +59,8 @@ Public Class Elevation
                     End If
                     j = 0
                     While j < Ncriticalpoints(0) - 1
-                        ' Inclination in degrees is atan of rise over the location difference.
-                        DataGridView1.Item(5, j).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, j).Value - DataGridView1.Item(3, j).Value) / (DataGridView1.Item(2, j).Value - DataGridView1.Item(1, j).Value), Double))
+                        ' Inclination in degrees is atan of rise over run, both in inches.
+                        DataGridView1.Item(5, j).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, j).Value - DataGridView1.Item(3, j).Value) / ((DataGridView1.Item(2, j).Value * 12.0) - (DataGridView1.Item(1, j).Value * 12.0)), Double))
                         j += 1
                     End While
                 Catch ex As Exception
@@ -99,7 +99,7 @@ Public Class Elevation
                     End If
                     j = 0
                     While j < Ncriticalpoints(0) - 1
-                        DataGridView1.Item(5, j).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, j).Value - DataGridView1.Item(3, j).Value) / (DataGridView1.Item(2, j).Value - DataGridView1.Item(1, j).Value), Double))
+                        DataGridView1.Item(5, j).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, j).Value - DataGridView1.Item(3, j).Value) / ((DataGridView1.Item(2, j).Value * 12.0) - (DataGridView1.Item(1, j).Value * 12.0)), Double))
                         j += 1
 
                     End While
@@ -208,7 +208,7 @@ Public Class Elevation
             For i = 1 To Ncriticalpoints(tabclick) - 2
                 DataGridView1.Item(3, i).Value = DataGridView1.Item(3, 0).Value
                 DataGridView1.Item(4, i).Value = DataGridView1.Item(4, 0).Value
-                DataGridView1.Item(5, i).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, i).Value - DataGridView1.Item(3, i).Value) / (DataGridView1.Item(2, i).Value - DataGridView1.Item(1, i).Value), Double))
+                DataGridView1.Item(5, i).Value = 180 / Math.PI * Math.Atan(CType((DataGridView1.Item(4, i).Value - DataGridView1.Item(3, i).Value) / ((DataGridView1.Item(2, i).Value * 12.0) - (DataGridView1.Item(1, i).Value * 12.0)), Double))
             Next
         Catch ex As Exception
 
@@ -244,7 +244,7 @@ Public Class Elevation
 
                 ' Any number satisfies one side. A value that cannot be compared with 0 throws,
                 ' and the Catch counts one error and ends the loop.
-                If (DataGridView1.Item(3, i).Value >= 0 Or DataGridView1.Item(3, i).Value <= 0) And (DataGridView1.Item(4, i).Value >= 0 Or DataGridView1.Item(4, i).Value <= 0) Then
+                If (DataGridView1.Item(3, i).Value >= 0 Or DataGridView1.Item(3, i).Value <= 0) And (DataGridView1.Item(4, i).Value >= 0 Or DataGridView1.Item(4, i).Value <= 0) And (DataGridView1.Item(5, i).Value >= 0 Or DataGridView1.Item(5, i).Value <= 0) Then
                 Else
                     hasError = hasError + 1
                 End If
