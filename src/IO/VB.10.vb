@@ -33,8 +33,12 @@ Partial Module VB
         ' br2 then fills them. Both readers are opened here, before either pass, so the file must
         ' exist and must not change between the passes. If the two passes saw different contents,
         ' relpos could run past the sized rows.
-        Dim br1 As New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
-        Dim br2 As New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
+        Dim br1 As System.IO.StreamReader = Nothing
+        Dim br2 As System.IO.StreamReader = Nothing
+        Dim brtemp As System.IO.StreamReader = Nothing
+        Try
+        br1 = New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
+        br2 = New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
         ' One row per entry, with columns for x, y and z. After the solution pass, node rows hold
         ' the deflected position and sx rows hold only the scaled displacement.
         Dim tri(,) As Single
@@ -56,7 +60,7 @@ Partial Module VB
         ' geometry file. Every sx record must come after all node entries, because the geometry
         ' pass packs node rows without gaps. An sx record placed between node entries would shift
         ' every later node onto the wrong geometry row.
-        Dim brtemp As New System.IO.StreamReader(Directory & "\NL-SOLUTION-STEP" & Convert.ToString(analysis) & "-INCR" & Convert.ToString(loadIncr) & ".txt")
+        brtemp = New System.IO.StreamReader(Directory & "\NL-SOLUTION-STEP" & Convert.ToString(analysis) & "-INCR" & Convert.ToString(loadIncr) & ".txt")
         'initialize the line strings, to be used when reading files
         sdum1 = br1.ReadLine
         'Initialize the line count variables, set it to none
@@ -742,6 +746,11 @@ Partial Module VB
         ' Same terminator as the other outputs.
         sw.WriteLine(" END")
         sw.Close()
+        Finally
+            If br1 IsNot Nothing Then br1.Close()
+            If br2 IsNot Nothing Then br2.Close()
+            If brtemp IsNot Nothing Then brtemp.Close()
+        End Try
 
     End Sub
 #End Region
