@@ -29,6 +29,7 @@ Partial Module VB
         Dim ctr1 As Double = 0
         Dim ctr3 As Double = 0
         file1 = New System.IO.StreamReader(FileName3)
+        Try
         line = file1.ReadLine()
         GL.PolygonMode(MaterialFace.FrontAndBack, PolygonMode.Fill)
         GL.Enable(EnableCap.PolygonOffsetFill)
@@ -75,9 +76,11 @@ Partial Module VB
             line = file1.ReadLine()
 
         End While
-        GL.Disable(EnableCap.PolygonOffsetFill)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetFill)
+        Finally
         file1.Close()
+        End Try
         ' Each pass reopens the file from the start and draws only its own record kinds, in file
         ' order.
         file2 = New System.IO.StreamReader(FileName3)
@@ -140,8 +143,8 @@ Partial Module VB
             line2 = file3.ReadLine()
         End While
 
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         file3.Close()
 
         ' Support records are read only when displaySupports is 1; otherwise s3 and s4 records are
@@ -173,8 +176,8 @@ Partial Module VB
                 line4 = file4.ReadLine()
 
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             file4.Close()
             Dim file5 As System.IO.StreamReader
             Dim line5 As String
@@ -200,8 +203,8 @@ Partial Module VB
                 line5 = file5.ReadLine()
 
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             file5.Close()
         End If
 
@@ -223,6 +226,7 @@ Partial Module VB
         Dim ctr3 As Double = 0
 
         file1 = New System.IO.StreamReader(FileName3)
+        Try
         line = file1.ReadLine()
         GL.PolygonMode(MaterialFace.FrontAndBack, PolygonMode.Fill)
         GL.Enable(EnableCap.PolygonOffsetFill)
@@ -255,9 +259,11 @@ Partial Module VB
             line = file1.ReadLine()
 
         End While
-        GL.Disable(EnableCap.PolygonOffsetFill)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetFill)
+        Finally
         file1.Close()
+        End Try
         file2 = New System.IO.StreamReader(FileName3)
         line1 = file2.ReadLine()
         GL.LineWidth(1.0)
@@ -313,8 +319,8 @@ Partial Module VB
             line2 = file3.ReadLine()
         End While
 
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         file3.Close()
 
         If displaySupports = 1 Then
@@ -341,8 +347,8 @@ Partial Module VB
                 line4 = file4.ReadLine()
 
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             file4.Close()
             Dim file5 As System.IO.StreamReader
             Dim line5 As String
@@ -366,8 +372,8 @@ Partial Module VB
                 line5 = file5.ReadLine()
 
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             file5.Close()
         End If
 
