@@ -12,15 +12,17 @@ Partial Module VB
 
         ' Any exception ends the method without a message, so a missing file or a malformed line
         ' leaves the outputs as far as they got.
+        Dim Reader, Reader2, Reader3 As StreamReader
+        Dim Writer, Writer2, Writer3 As StreamWriter
         Try
             ' The scaled solution file is opened twice: once to count entries and size the array,
             ' and once more to copy the geometry into the outputs.
-            Dim Reader As New StreamReader(Variables.Directory + "\LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim Reader2 As New StreamReader(Variables.Directory + "\VM-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim Reader3 As New StreamReader(Variables.Directory + "\LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim Writer As New StreamWriter(Variables.Directory + "\VM_scaled_bottom-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim Writer2 As New StreamWriter(Variables.Directory + "\VM_scaled_top-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim Writer3 As New StreamWriter(Variables.Directory + "\VM_scaled_envelope-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Reader = New StreamReader(Variables.Directory + "\LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Reader2 = New StreamReader(Variables.Directory + "\VM-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Reader3 = New StreamReader(Variables.Directory + "\LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Writer = New StreamWriter(Variables.Directory + "\VM_scaled_bottom-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Writer2 = New StreamWriter(Variables.Directory + "\VM_scaled_top-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            Writer3 = New StreamWriter(Variables.Directory + "\VM_scaled_envelope-STEP" + Convert.ToString(Variables.analysis) + ".txt")
 
             Dim data, data2, data3 As String
             Dim stringarray As String()
@@ -164,6 +166,13 @@ Partial Module VB
 
         Catch ex As Exception
 
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
+            If Reader2 IsNot Nothing Then Reader2.Close()
+            If Reader3 IsNot Nothing Then Reader3.Close()
+            If Writer IsNot Nothing Then Writer.Close()
+            If Writer2 IsNot Nothing Then Writer2.Close()
+            If Writer3 IsNot Nothing Then Writer3.Close()
         End Try
 
     End Sub
@@ -198,6 +207,7 @@ Partial Module VB
         ' element start the same way.
         GL.Begin(PrimitiveType.Quads)
         Dim separator As String() = New String() {" "}
+        Try
         While data <> " END"
             stringarray = data.Split(separator, StringSplitOptions.RemoveEmptyEntries)
             If stringarray(0) = "v" Or stringarray(0) = "vst" Then
@@ -227,9 +237,11 @@ Partial Module VB
             End If
             data = Reader.ReadLine()
         End While
-        GL.Disable(EnableCap.PolygonOffsetFill)
         GL.End()
-        Reader.Close()
+        GL.Disable(EnableCap.PolygonOffsetFill)
+        Finally
+            Reader.Close()
+        End Try
 
         Reader2 = New StreamReader(FileName4)
         data2 = Reader2.ReadLine()
@@ -284,8 +296,8 @@ Partial Module VB
             End If
             datasupp = ReaderSupp.ReadLine()
         End While
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         ReaderSupp.Close()
 
         ' Supports are drawn only when displaySupports is 1.
@@ -307,8 +319,8 @@ Partial Module VB
                 End If
                 datasupp = ReaderSupp.ReadLine()
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             ReaderSupp.Close()
             ReaderSupp2 = New StreamReader(FileName4)
             datasupp2 = ReaderSupp2.ReadLine()
@@ -327,8 +339,8 @@ Partial Module VB
                 End If
                 datasupp2 = ReaderSupp2.ReadLine()
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             ReaderSupp2.Close()
         End If
 
