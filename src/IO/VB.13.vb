@@ -12,6 +12,12 @@ Partial Module VB
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub WriteSyyStress()
         ' Exceptions from any step end the method here without a message.
+        Dim myIOB As System.IO.StreamReader = Nothing
+        Dim myIOB2 As System.IO.StreamReader = Nothing
+        Dim myIOB3 As System.IO.StreamReader = Nothing
+        Dim myOB As System.IO.StreamWriter = Nothing
+        Dim myOB2 As System.IO.StreamWriter = Nothing
+        Dim myOB3 As System.IO.StreamWriter = Nothing
         Try
 
             ''This is for scaled displacements and stresses files
@@ -20,12 +26,12 @@ Partial Module VB
             Dim incorrect As String
             ' myIOB and myIOB3 open the same file: the first pass only counts rows, the third
             ' copies their coordinates into the outputs.
-            Dim myIOB As New System.IO.StreamReader(Variables.Directory + "\" + "LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim myIOB2 As New System.IO.StreamReader(Variables.Directory + "\" + "SIGYY-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim myIOB3 As New System.IO.StreamReader(Variables.Directory + "\" + "LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim myOB As New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_bottom-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim myOB2 As New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_top-STEP" + Convert.ToString(Variables.analysis) + ".txt")
-            Dim myOB3 As New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_envelope-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myIOB = New System.IO.StreamReader(Variables.Directory + "\" + "LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myIOB2 = New System.IO.StreamReader(Variables.Directory + "\" + "SIGYY-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myIOB3 = New System.IO.StreamReader(Variables.Directory + "\" + "LINEAR_ELASTIC_SLN_scaled-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myOB = New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_bottom-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myOB2 = New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_top-STEP" + Convert.ToString(Variables.analysis) + ".txt")
+            myOB3 = New System.IO.StreamWriter(Variables.Directory + "\" + "SIGYY_scaled_envelope-STEP" + Convert.ToString(Variables.analysis) + ".txt")
 
 
             'read the first line
@@ -206,6 +212,13 @@ Partial Module VB
 
         Catch ex As Exception
 
+        Finally
+            If myIOB IsNot Nothing Then myIOB.Close()
+            If myIOB2 IsNot Nothing Then myIOB2.Close()
+            If myIOB3 IsNot Nothing Then myIOB3.Close()
+            If myOB IsNot Nothing Then myOB.Close()
+            If myOB2 IsNot Nothing Then myOB2.Close()
+            If myOB3 IsNot Nothing Then myOB3.Close()
         End Try
 
 
@@ -239,6 +252,7 @@ Partial Module VB
         ' with the negative offset stay in front instead of flickering against them.
         GL.PolygonOffset(0.0F, Functions.offset(Variables.perspectiveView))
         GL.Begin(PrimitiveType.Quads)
+        Try
 
         Do While readLine <> " END"
             StrArray2 = readLine.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries) 'Removes extra spaces between data above
@@ -269,11 +283,13 @@ Partial Module VB
             End If
             readLine = myIOB.ReadLine()
         Loop
-        'Disable the cap from polygon offset
-        GL.Disable(EnableCap.PolygonOffsetFill)
+        Finally
         'End drawing
         GL.End()
+        'Disable the cap from polygon offset
+        GL.Disable(EnableCap.PolygonOffsetFill)
         myIOB.Close()
+        End Try
 
         'draw lines over the cylinders
         Dim myIOB1 As New System.IO.StreamReader(FileName6)
@@ -340,8 +356,8 @@ Partial Module VB
             readLine3 = myIOB2.ReadLine()
         Loop
         ''End drawing
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         myIOB2.Close()
 
 
@@ -367,8 +383,8 @@ Partial Module VB
                 End If
                 readLine = myIOBa.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             myIOBa.Close()
 
             Dim myIOBb As New System.IO.StreamReader(FileName6)
@@ -390,8 +406,8 @@ Partial Module VB
                 End If
                 readLine = myIOBb.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             myIOBb.Close()
 
         End If
