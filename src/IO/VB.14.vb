@@ -11,16 +11,22 @@ Partial Module VB
     ''' </summary>
     Public Sub WriteSxyStress()
         'let's write a program that scales sxy stresses
+        Dim Nodereader As StreamReader = Nothing
+        Dim Sxyreader As StreamReader = Nothing
+        Dim Elementreader As StreamReader = Nothing
+        Dim sxyBottomScaled As StreamWriter = Nothing
+        Dim sxyTopScaled As StreamWriter = Nothing
+        Dim sxyEnvelopeScaled As StreamWriter = Nothing
         Try
             ' The same solution file is opened twice: this reader only counts stress rows, and
             ' Elementreader later copies the coordinates in the same order.
-            Dim Nodereader As New StreamReader(Variables.Directory & "\LINEAR_ELASTIC_SLN_scaled-STEP" & analysis & ".txt")
-            Dim Sxyreader As New StreamReader(Variables.Directory & "\SIGXY-STEP" & analysis & ".txt")
-            Dim Elementreader As New StreamReader(Variables.Directory & "\LINEAR_ELASTIC_SLN_scaled-STEP" & analysis & ".txt")
+            Nodereader = New StreamReader(Variables.Directory & "\LINEAR_ELASTIC_SLN_scaled-STEP" & analysis & ".txt")
+            Sxyreader = New StreamReader(Variables.Directory & "\SIGXY-STEP" & analysis & ".txt")
+            Elementreader = New StreamReader(Variables.Directory & "\LINEAR_ELASTIC_SLN_scaled-STEP" & analysis & ".txt")
 
-            Dim sxyBottomScaled As New StreamWriter(Variables.Directory & "\SIGXY_scaled_bottom-STEP" & analysis & ".txt")
-            Dim sxyTopScaled As New StreamWriter(Variables.Directory & "\SIGXY_scaled_top-STEP" & analysis & ".txt")
-            Dim sxyEnvelopeScaled As New StreamWriter(Variables.Directory & "\SIGXY_scaled_envelope-STEP" & analysis & ".txt")
+            sxyBottomScaled = New StreamWriter(Variables.Directory & "\SIGXY_scaled_bottom-STEP" & analysis & ".txt")
+            sxyTopScaled = New StreamWriter(Variables.Directory & "\SIGXY_scaled_top-STEP" & analysis & ".txt")
+            sxyEnvelopeScaled = New StreamWriter(Variables.Directory & "\SIGXY_scaled_envelope-STEP" & analysis & ".txt")
 
             Dim scale As String
             Dim vertex() As String
@@ -180,6 +186,13 @@ Partial Module VB
             sxyEnvelopeScaled.Close()
 
         Catch ex As Exception
+        Finally
+            If Nodereader IsNot Nothing Then Nodereader.Close()
+            If Sxyreader IsNot Nothing Then Sxyreader.Close()
+            If Elementreader IsNot Nothing Then Elementreader.Close()
+            If sxyBottomScaled IsNot Nothing Then sxyBottomScaled.Close()
+            If sxyTopScaled IsNot Nothing Then sxyTopScaled.Close()
+            If sxyEnvelopeScaled IsNot Nothing Then sxyEnvelopeScaled.Close()
         End Try
 
     End Sub
@@ -199,6 +212,7 @@ Partial Module VB
         count = 0
         Dim count6 As [Double]
         count6 = 0
+        Try
         ' The polygon mode stays set after this method, and the outline passes below leave it in
         ' Line mode. Fill is therefore set again here on every call.
         GL.PolygonMode(MaterialFace.FrontAndBack, PolygonMode.Fill)
@@ -238,9 +252,11 @@ Partial Module VB
             End If
             line = reader.ReadLine
         End While
-        GL.Disable(EnableCap.PolygonOffsetFill)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetFill)
+        Finally
         reader.Close()
+        End Try
         'let's other information to the screen
         'let's in the Boundary lines
         Dim reader2 As StreamReader = New StreamReader(FileName7)
@@ -297,8 +313,8 @@ Partial Module VB
             End If
             line3 = reader3.ReadLine
         End While
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         reader3.Close()
         'let's draw in the rollers
         If displaySupports = 1 Then
@@ -321,8 +337,8 @@ Partial Module VB
                 End If
                 line4 = reader4.ReadLine
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             reader4.Close()
             'let's draw in the fixed
             Dim reader5 As StreamReader = New StreamReader(FileName7)
@@ -343,8 +359,8 @@ Partial Module VB
                 End If
                 line5 = reader5.ReadLine
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             reader5.Close()
         End If
     End Sub
