@@ -201,6 +201,13 @@ Partial Module VB
             streamOut_SYZ_Env.Close()
 
         Catch ex
+        Finally
+            If fileReader IsNot Nothing Then fileReader.Close()
+            If fileReader_final IsNot Nothing Then fileReader_final.Close()
+            If fileReader_sln_sclld_Dltn IsNot Nothing Then fileReader_sln_sclld_Dltn.Close()
+            If streamOut IsNot Nothing Then streamOut.Close()
+            If streamOut_final IsNot Nothing Then streamOut_final.Close()
+            If streamOut_SYZ_Env IsNot Nothing Then streamOut_SYZ_Env.Close()
         End Try
     End Sub
 
@@ -223,6 +230,7 @@ Partial Module VB
         ' negative value, so outlines drawn on the same faces stay visible.
         GL.PolygonOffset(0.0, offset(perspectiveView))
         GL.Begin(PrimitiveType.Quads)
+        Try
 
         Dim delimiters() As String = New String() {" "}
         While words <> " END"
@@ -261,10 +269,11 @@ Partial Module VB
             End If
             words = reader.ReadLine
         End While
-        GL.Disable(EnableCap.PolygonOffsetFill)
-
-        GL.End()
-        reader.Close()
+        Finally
+            GL.End()
+            GL.Disable(EnableCap.PolygonOffsetFill)
+            reader.Close()
+        End Try
 
         reader2 = New System.IO.StreamReader(FileName8)
         words2 = reader2.ReadLine
@@ -326,8 +335,8 @@ Partial Module VB
             End If
             words3 = reader3.ReadLine
         End While
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
 
         reader3.Close()
 
@@ -353,8 +362,8 @@ Partial Module VB
                 End If
                 words4 = reader4.ReadLine
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             reader4.Close()
 
             Dim reader5 As StreamReader
@@ -375,8 +384,8 @@ Partial Module VB
                 End If
                 words5 = reader5.ReadLine
             End While
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             reader5.Close()
         End If
 
