@@ -5,9 +5,9 @@ Namespace IO
 Partial Module VB
     ''' <summary>
     ''' Flattens the per-girder lists into module-level global lists, then overwrites the file at
-    ''' InputName4 with labelled sections. The three Try blocks fail separately and swallow their
-    ''' exceptions. A failure while flattening still lets the file be written, and a failure while
-    ''' writing leaves whatever was written so far.
+    ''' InputName4 with labelled sections. The three Try blocks fail separately. A failure while
+    ''' flattening still lets the file be written, and a failure while writing leaves whatever was
+    ''' written so far and is passed on to the caller.
     ''' </summary>
     Public Sub SaveFile(ByRef InputName4 As String)
 
@@ -712,7 +712,7 @@ Partial Module VB
         Try
             ' False opens the file for overwrite, not append. The whole file is replaced on every
             ' save.
-            Dim basw As New StreamWriter(InputName4, False)
+            Using basw As New StreamWriter(InputName4, False)
             basw.WriteLine("This is the file that stores all the model parameters")
             basw.WriteLine()
             If Not ProjectName Is Nothing Then
@@ -1845,10 +1845,10 @@ Partial Module VB
 
             ' END is the last line of every completed file.
             basw.WriteLine("END")
-            ' Close flushes the buffered text to disk and is reached only when every write above
-            ' succeeds.
-            basw.Close()
+            ' End Using closes the file and flushes the buffered text, also when a write above fails.
+            End Using
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 End Module
