@@ -8,7 +8,7 @@ Partial Module VB
     ''' </summary>
     Public Sub ReadFile(ByRef FileName As String)
 
-        Dim Reader As New System.IO.StreamReader(FileName)
+        Using Reader As New System.IO.StreamReader(FileName)
 
         ' The first two lines form a header and are never checked.
         Reader.ReadLine()
@@ -18,9 +18,8 @@ Partial Module VB
 
         Do
 
-            ' Lines that match no section are skipped one at a time. Only a line reading exactly
-            ' END ends the loop; past the end of the stream ReadLine returns Nothing, which never
-            ' equals END.
+            ' Lines that match no section are skipped one at a time. The loop ends at a line
+            ' reading exactly END, or at the end of the stream, where ReadLine returns Nothing.
             Keyword = Reader.ReadLine()
 
             Select Case Keyword
@@ -946,8 +945,9 @@ Partial Module VB
                     Dim Keyword2 As String
 
                     ' Sub-keywords must match exactly, including the three leading spaces. Lines
-                    ' that match none are skipped, and the loop ends only after the segment
-                    ' assignation, so that block must be the last one in this section.
+                    ' that match none are skipped, and the loop ends after the segment
+                    ' assignation or at the end of the stream, so that block must be the last one
+                    ' in this section.
                     Do
 
                         Keyword2 = Reader.ReadLine
@@ -1055,7 +1055,7 @@ Partial Module VB
 
                         End Select
 
-                    Loop Until Keyword2 = "   assignation to each segment"
+                    Loop Until Keyword2 = "   assignation to each segment" Or Keyword2 Is Nothing
 
                 Case "POINT LOADS"
 
@@ -1556,9 +1556,11 @@ Partial Module VB
 
             End Select
 
-        Loop Until Keyword = "END"
+        Loop Until Keyword = "END" Or Keyword Is Nothing
 
         Reader.Close()
+
+        End Using
         Call New ExternalKframes().BuildSolverLists()
         Call New ExternalDiaphragms().BuildSolverLists()
 
