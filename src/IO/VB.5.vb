@@ -127,8 +127,8 @@ Partial Module VB
             End If
             line = theReader.ReadLine
         End While
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         theReader.Close()
 
         ' Only the value 1 draws supports; any other value skips these passes.
@@ -155,8 +155,8 @@ Partial Module VB
                 line = theReader.ReadLine
             End While
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
 
             theReader = New StreamReader(FileName)
@@ -178,8 +178,8 @@ Partial Module VB
             End While
 
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
         End If
 
@@ -204,8 +204,8 @@ Partial Module VB
                 line = theReader.ReadLine
             End While
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
 
             theReader = New StreamReader(FileName)
@@ -227,8 +227,8 @@ Partial Module VB
             End While
 
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
 
 
@@ -251,8 +251,8 @@ Partial Module VB
             End While
 
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
         End If
         'Supports
@@ -276,8 +276,8 @@ Partial Module VB
             End While
 
 
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             theReader.Close()
         End If
 
