@@ -10,6 +10,9 @@ Partial Module VB
     ''' and mode are 1-based, since every array index below uses analysis - 1 and mode - 1.
     ''' </summary>
     Public Sub WriteScaledModeShape()
+        Dim reader1 As System.IO.StreamReader = Nothing
+        Dim reader2 As System.IO.StreamReader = Nothing
+        Dim reader3 As System.IO.StreamReader = Nothing
         Try
             'Animation ----------------------------------------------------------  
             Dim line As String
@@ -24,7 +27,6 @@ Partial Module VB
             Dim numberOfLines As Integer
             Dim numberOfBeams As Integer
             Dim i, k As Integer
-            Dim reader1, reader2 As System.IO.StreamReader
             Dim Fic As String = Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt"
             ' Two readers on the same file give two passes: the first counts records so the array
             ' can be sized, and the second fills it. Both only read, so opening the file twice at
@@ -32,7 +34,6 @@ Partial Module VB
             reader1 = New System.IO.StreamReader(Fic)
             reader2 = New System.IO.StreamReader(Fic)
             'Modal------------------------------------------------------
-            Dim reader3 As System.IO.StreamReader
             ' The mode file must describe the same analysis step as the geometry file, because its
             ' records are matched to geometry rows by position alone.
             Dim Fic2 As String = Directory & "\MODE" & Convert.ToString(mode) & "-STEP" & Convert.ToString(analysis) & ".txt"
@@ -552,6 +553,10 @@ Partial Module VB
             writer.Close()
 
         Catch ex As Exception
+        Finally
+            If reader1 IsNot Nothing Then reader1.Close()
+            If reader2 IsNot Nothing Then reader2.Close()
+            If reader3 IsNot Nothing Then reader3.Close()
         End Try
     End Sub
 
