@@ -10,15 +10,16 @@ Partial Module VB
         ' line (Split then returns no entries, so index 0 fails), a file without the " END" line
         ' (ReadLine returns Nothing), or more mode entries than geometry rows. The output file may
         ' then be incomplete or empty.
+        Dim DatStreamRead1 As StreamReader = Nothing, DatStreamRead2 As StreamReader = Nothing, DatStreamRead3 As StreamReader = Nothing
         Try
             Dim line, lineSplit(), lineGeom, lineGeomSplit() As String
             Dim c, cV, cS, lines, linee, count As Integer
             Dim nrV, nrL, nrS As Integer
             ' The same geometry file is opened twice. The first pass only counts entries, so that
             ' coord, X and the sx arrays can be sized before the second pass fills them.
-            Dim DatStreamRead1 As New StreamReader(Directory + "\GEOMETRY-STEP" + Convert.ToString(analysis) + ".txt")
-            Dim DatStreamRead3 As New StreamReader(Directory + "\GEOMETRY-STEP" + Convert.ToString(analysis) + ".txt")
-            Dim DatStreamRead2 As New StreamReader(Directory + "\DYN_MODE" + Convert.ToString(modeDyn) + "-STEP" + Convert.ToString(analysis) + ".txt")
+            DatStreamRead1 = New StreamReader(Directory + "\GEOMETRY-STEP" + Convert.ToString(analysis) + ".txt")
+            DatStreamRead3 = New StreamReader(Directory + "\GEOMETRY-STEP" + Convert.ToString(analysis) + ".txt")
+            DatStreamRead2 = New StreamReader(Directory + "\DYN_MODE" + Convert.ToString(modeDyn) + "-STEP" + Convert.ToString(analysis) + ".txt")
             line = DatStreamRead1.ReadLine()
             nrV = 0
             nrL = 0
@@ -262,6 +263,10 @@ Partial Module VB
             DatStream.Close()
         Catch ex As Exception
 
+        Finally
+            If DatStreamRead1 IsNot Nothing Then DatStreamRead1.Close()
+            If DatStreamRead2 IsNot Nothing Then DatStreamRead2.Close()
+            If DatStreamRead3 IsNot Nothing Then DatStreamRead3.Close()
         End Try
     End Sub
 
