@@ -43,6 +43,7 @@ Partial Module VB
 
         ' The file must end with a line equal to " END", leading space included. Every line before
         ' it must hold at least one token. Records with any other tag are skipped in this pass.
+        Try
         Do While Line1 <> " END"
             ' The fields are tag, x, y, z and, for v, vst, l and lt, the value used for colour.
             ' Numbers are parsed with the current culture's decimal separator.
@@ -56,9 +57,11 @@ Partial Module VB
             End If
             Line1 = MODEReader.ReadLine()
         Loop
-        GL.Disable(EnableCap.PolygonOffsetFill)
-        GL.End()
-        MODEReader.Close()
+        Finally
+            GL.End()
+            GL.Disable(EnableCap.PolygonOffsetFill)
+            MODEReader.Close()
+        End Try
         'Read lines
         Dim LineReader As New StreamReader(FileName2)
         Line2 = LineReader.ReadLine()
@@ -99,8 +102,8 @@ Partial Module VB
             End If
             Line3 = MeshReader.ReadLine()
         Loop
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         MeshReader.Close()
 
         If displaySupports = 1 Then
@@ -126,8 +129,8 @@ Partial Module VB
                 End If
                 Line4 = SupportReader.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             SupportReader.Close()
 
             Dim SupportReader2 As New StreamReader(FileName2)
@@ -151,8 +154,8 @@ Partial Module VB
                 End If
                 Line5 = SupportReader2.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             SupportReader2.Close()
         End If
 
@@ -183,6 +186,7 @@ Partial Module VB
         Dim del1(0) As String
         del1(0) = " "
 
+        Try
         Do While Line1 <> " END"
             words1 = Line1.Split(del1, StringSplitOptions.RemoveEmptyEntries)
             If words1(0) = "v" Or words1(0) = "vst" Then
@@ -192,9 +196,11 @@ Partial Module VB
             End If
             Line1 = MODEReader.ReadLine()
         Loop
-        GL.Disable(EnableCap.PolygonOffsetFill)
-        GL.End()
-        MODEReader.Close()
+        Finally
+            GL.End()
+            GL.Disable(EnableCap.PolygonOffsetFill)
+            MODEReader.Close()
+        End Try
         'Read lines
         Dim LineReader As New StreamReader(FileName9)
         Line2 = LineReader.ReadLine()
@@ -233,8 +239,8 @@ Partial Module VB
             End If
             Line3 = MeshReader.ReadLine()
         Loop
-        GL.Disable(EnableCap.PolygonOffsetLine)
         GL.End()
+        GL.Disable(EnableCap.PolygonOffsetLine)
         MeshReader.Close()
 
         If displaySupports = 1 Then
@@ -258,8 +264,8 @@ Partial Module VB
                 End If
                 Line4 = SupportReader.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             SupportReader.Close()
 
             Dim SupportReader2 As New StreamReader(FileName9)
@@ -282,8 +288,8 @@ Partial Module VB
                 End If
                 Line5 = SupportReader2.ReadLine()
             Loop
-            GL.Disable(EnableCap.PolygonOffsetLine)
             GL.End()
+            GL.Disable(EnableCap.PolygonOffsetLine)
             SupportReader2.Close()
         End If
     End Sub
