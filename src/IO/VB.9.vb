@@ -25,6 +25,7 @@ Partial Module VB
         Dim file11 As System.IO.StreamReader
         file11 = New System.IO.StreamReader(Directory & "\GEOMETRY-STEP" & Convert.ToString(analysis) & ".txt")
         Dim file2 As System.IO.StreamReader
+        Try
         ' The solution file is walked by the same running row index as the geometry, so it must
         ' hold the same v/vst/t, l/lt and sx records in the same order. Each of its sx lines must
         ' be followed by exactly five further lines. More matching records than the geometry
@@ -1010,6 +1011,11 @@ Partial Module VB
 
         ' The last of the four files is complete once this flush runs.
         file3.Close()
+        Finally
+            file1.Dispose()
+            file11.Dispose()
+            If file2 IsNot Nothing Then file2.Dispose()
+        End Try
         Catch ex As Exception
 
         End Try
