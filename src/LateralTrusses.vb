@@ -914,7 +914,7 @@ Public Class LateralTrusses
             s = Clipboard.GetText()
             ' Splitting on CR leaves a leading LF on every line after the first, and TrimStart
             ' removes it.
-            parts = s.Split(vbCr)
+            parts = s.TrimEnd(ControlChars.Lf).Split(vbCr)
             originRow = DataGridView2.SelectedCells.Item(0).RowIndex
             originCol = DataGridView2.SelectedCells.Item(0).ColumnIndex
 
