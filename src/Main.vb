@@ -280,7 +280,11 @@ Public Class Main
             If SavedBefore = 0 Then
                 SaveAsToolStripMenuItem_Click(sender, e)
             Else
-                SaveFile(FileName)
+                Try
+                    SaveFile(FileName)
+                Catch ex As Exception
+                    MsgBox("The model could not be saved: " & ex.Message, MsgBoxStyle.Exclamation)
+                End Try
             End If
         End If
     End Sub
@@ -313,6 +317,9 @@ Public Class Main
                     SavedBefore = 1
                 End If
             Catch ex As Exception
+                If Not String.IsNullOrEmpty(Directory) Then
+                    MsgBox("The model could not be saved: " & ex.Message, MsgBoxStyle.Exclamation)
+                End If
             End Try
         End If
     End Sub
@@ -823,6 +830,9 @@ Public Class Main
                 Start.Show()
 
             Catch ex As Exception
+                If Not String.IsNullOrEmpty(FileName) Then
+                    MsgBox("The model could not be opened: " & ex.Message, MsgBoxStyle.Exclamation)
+                End If
             End Try
         End If
     End Sub
