@@ -462,6 +462,7 @@ Public Class PointLoads
         Button9_Click(New Object, New EventArgs)
         Button5_Click(New Object, New EventArgs)
 
+        If hasError1 > 0 Or hasError2 > 0 Then Exit Sub
         Me.Close()
         ' The next window is the first enabled of wind, uniform and thermal loads, and otherwise
         ' the combinations window.
@@ -481,6 +482,7 @@ Public Class PointLoads
         Button9_Click(New Object, New EventArgs)
         Button5_Click(New Object, New EventArgs)
 
+        If hasError1 > 0 Or hasError2 > 0 Then Exit Sub
         Me.Close()
 
         ' The previous window depends on the erection-analysis options, checked in this order; it
@@ -564,11 +566,7 @@ Public Class PointLoads
 
             Try
                 If NpointLoads(i) > 0 Then
-                    Do While j < NpointLoads(i)
-                        DataGridView2.Rows.Add(1)
-                        j = j + 1
-                    Loop
-                    Do While k < NpointLoads(i)
+                    Do While k < NpointLoads(i) And k < nPoint
                         DataGridView2.Item(0, k).Value = k + 1
                         DataGridView2.Item(1, k).Value = Variables.PointLoads(i, k, 0)
                         DataGridView2.Item(2, k).Value = Variables.PointLoads(i, k, 1)
@@ -711,7 +709,7 @@ Public Class PointLoads
             ' Under late binding vbCrLf becomes a single Char, its carriage return, so each line
             ' after the first starts with a line feed. The TrimStart below strips it from the
             ' first cell of each line.
-            Dim lines = s.Split(vbCrLf)
+            Dim lines = s.TrimEnd(ControlChars.Lf).Split(vbCrLf)
             Dim r = DataGridView2.SelectedCells(0).RowIndex
             Dim c = DataGridView2.SelectedCells(0).ColumnIndex
             Dim i As Integer
