@@ -67,6 +67,7 @@ Public Class PointOfTangency
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
 
+        hasError = 0
         If hasError = 0 Then
             Try
                 For i = 0 To Ngirders - 1
@@ -150,7 +151,8 @@ Public Class PointOfTangency
         Catch ex As Exception
 
         End Try
-        ' hasError still holds the result of the last Next click.
+        ' The result of an earlier Next click does not hold Back.
+        hasError = 0
         If hasError = 0 Then
             SaveTangency = SaveTangency + 1
             Me.Close()
@@ -171,7 +173,7 @@ Public Class PointOfTangency
             Dim s As String = Clipboard.GetText()
             ' A line feed after each carriage return stays at the start of the next line and is
             ' removed by TrimStart.
-            Dim lines As String() = s.Split(ControlChars.Cr)
+            Dim lines As String() = s.TrimEnd(ControlChars.Lf).Split(ControlChars.Cr)
             ' With no cell selected this throws and nothing is pasted.
             Dim iRow As Integer = DataGridView1.SelectedCells(0).RowIndex
             Dim iCol As Integer = DataGridView1.SelectedCells(0).ColumnIndex
