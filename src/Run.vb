@@ -10,7 +10,7 @@ Public Class Run
         Me.Close()
 
         Try
-            For Each foundFiles As String In My.Computer.FileSystem.GetFiles(Directory, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
+            For Each foundFiles As String In My.Computer.FileSystem.GetFiles(Directory, FileIO.SearchOption.SearchTopLevelOnly, "*-STEP*.txt", "CHARTS-*.txt", "LOG.txt", "INPUT_PRO.in", "*-FORCES.dat")
                 Try
                     My.Computer.FileSystem.DeleteFile(foundFiles, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                 Catch ex As Exception
@@ -18,7 +18,7 @@ Public Class Run
                 End Try
             Next
             ' Without drive letters (Mono) a name such as Directory & "\LOG.txt" is a file beside the folder, not in it.
-            For Each foundFiles As String In System.IO.Directory.GetFiles(System.IO.Path.GetDirectoryName(Directory))
+            For Each foundFiles As String In My.Computer.FileSystem.GetFiles(System.IO.Path.GetDirectoryName(Directory), FileIO.SearchOption.SearchTopLevelOnly, "*-STEP*.txt", "*CHARTS-*.txt", "*LOG.txt", "*INPUT_PRO.in", "*-FORCES.dat")
                 If foundFiles.StartsWith(Directory & "\") Then My.Computer.FileSystem.DeleteFile(foundFiles)
             Next
         Catch ex As Exception
@@ -32,7 +32,7 @@ Public Class Run
 
                 Dim directoryPath As New SaveFileDialog
                 directoryPath.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.Desktop
-                directoryPath.ShowDialog()
+                If directoryPath.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 ' The dialog's file name is used as a folder, not a file. The model is always
                 ' saved as Model.fenritec inside it, and the folder is created when it does not exist.
                 Directory = directoryPath.FileName
@@ -51,7 +51,8 @@ Public Class Run
                 IO.SaveFile(FileName)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            Exit Sub
         End Try
 
 
@@ -70,6 +71,7 @@ Public Class Run
         actual_process.StartInfo.FileName = "C:\Program Files (x86)\Example Vendor\UT Bridge\UTRAP.exe"
         actual_process.Start()
         actual_process.WaitForExit()
+        actual_process.Dispose()
 
 
         '''''''''''''''''''''''''' SETTING RESULT NOT IN EIGENVALUES
