@@ -204,6 +204,10 @@ Public Class Spacing
         End Try
 
         'Iterate counter to give code a way to determine if this form has been visited
+        If hasError > 0 Then
+            Exit Sub
+        End If
+
         SaveSpacing = SaveSpacing + 1
 
         Me.Close()
@@ -291,12 +295,17 @@ Public Class Spacing
     End Sub
 
     Private Sub NumericUpDown1_KeyPress(sender As Object, e As System.EventArgs) Handles NumericUpDown1.KeyPress
-        ' Every key press in the count box resizes all per-girder arrays, which clears them.
-        Call Button1_Click(New Object, New EventArgs)
+        ' A key press in the count box resizes all per-girder arrays, which clears them, only when
+        ' the count differs from Ngirders.
+        If Convert.ToInt32(NumericUpDown1.Value) <> Ngirders Then
+            Call Button1_Click(New Object, New EventArgs)
+        End If
 
     End Sub
 
     Private Sub NumericUpDown1_Leave(sender As Object, e As System.EventArgs) Handles NumericUpDown1.Leave
-        Call Button1_Click(New Object, New EventArgs)
+        If Convert.ToInt32(NumericUpDown1.Value) <> Ngirders Then
+            Call Button1_Click(New Object, New EventArgs)
+        End If
     End Sub
 End Class
