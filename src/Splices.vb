@@ -55,6 +55,7 @@ Public Class Splices
                 Dim ll As Integer
                 ' Only girder 1 is loaded here because tab 0 is selected. Other girders load when
                 ' their tab is selected.
+                DataGridView2.Rows.Clear()
                 For ll = 0 To Nsplices(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, ll).Value = ll + 1
