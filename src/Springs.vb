@@ -970,7 +970,7 @@ Public Class Springs
             Dim s = Clipboard.GetText()
             ' Text copied from a spreadsheet ends each line with CR LF. After splitting on CR, the
             ' LF stays at the start of the next line and is removed by TrimStart below.
-            Dim lines() As String = s.Split(ControlChars.Cr)
+            Dim lines() As String = s.TrimEnd(ControlChars.Lf).Split(ControlChars.Cr)
 
             ' Pasting starts at the first selected cell.
             Dim iRow As Integer = DataGridView2.SelectedCells(0).RowIndex
