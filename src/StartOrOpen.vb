@@ -431,9 +431,11 @@ Public Class StartOrOpen
             OpenFileDialog1.Filter = "UT Bridge Model (*.fenritec)|*.fenritec"
 
             '-- Get file name
-            OpenFileDialog1.ShowDialog()
+            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then
+                Return
+            End If
 
-            ' The dialog result is not checked. If the dialog is cancelled, FileName is empty.
+            ' A cancelled dialog returns above, so FileName holds the chosen file here.
             FileName = OpenFileDialog1.FileName
             ' Directory keeps the folder of the chosen file, e.g. C:\Models\girder.fenritec gives
             ' C:\Models.
@@ -451,10 +453,11 @@ Public Class StartOrOpen
             Start.Show()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Return
         End Try
 
-        ' Close and WasLaunchedOK = 1 run whether or not the file was read, including after a
-        ' cancelled dialog.
+        ' Close and WasLaunchedOK = 1 run only after the file was read and Start was shown.
         Close()
         WasLaunchedOK = 1
 
