@@ -314,8 +314,8 @@ Public Class Struts
         If hasError1 = 0 And hasError2 = 0 Then
             Try
                 hasError3 = 0
-                ' hasError3 is computed here, but the store below depends only on hasError1 and
-                ' hasError2.
+                ' hasError3 is computed here. The store below depends on hasError1 and hasError2,
+                ' and the area is stored only when hasError3 is 0.
                 If Not (Convert.ToDouble(TextBox1.Text) > 0) Then
                     hasError3 = hasError3 + 1
                 End If
@@ -346,7 +346,7 @@ Public Class Struts
 
             Try
                 ' If TextBox1 does not parse, StrutsA keeps its previous value.
-                StrutsA = Convert.ToDouble(TextBox1.Text)
+                If hasError3 = 0 Then StrutsA = Convert.ToDouble(TextBox1.Text)
             Catch ex As Exception
 
             End Try
@@ -399,9 +399,10 @@ Public Class Struts
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' The current girder is validated and stored before this form closes.
+        ' The current girder is validated and stored. A wrong entry keeps the form open.
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 > 0 Or hasError2 > 0 Or hasError3 > 0 Then Exit Sub
         Me.Close()
         ' The flags are tested in this order, so the first enabled step wins. Segments is shown
         ' when none are set.
@@ -545,12 +546,12 @@ Public Class Struts
     End Sub
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
-        Dim j As Integer
+        Dim j, n As Integer
         ' Fills grid rows from index TextBox3 up to but not including TextBox4. Each value is the
         ' previous row plus the spacing. For example, from 1 to 4 with spacing 10 and row 0 at 5,
         ' rows 1 to 3 become 15, 25 and 35.
-        j = Convert.ToInt32(TextBox3.Text)
-        While j < Convert.ToInt32(TextBox4.Text)
+        If Not Integer.TryParse(TextBox3.Text, j) OrElse Not Integer.TryParse(TextBox4.Text, n) Then Exit Sub
+        While j < n
             Try
                 DataGridView2.Item(1, j).Value = DataGridView2.Item(1, j - 1).Value + Convert.ToDouble(TextBox2.Text)
                 j = j + 1
@@ -584,7 +585,7 @@ Public Class Struts
 
             ' Splitting on CR alone leaves the LF at the start of the next line. TrimStart below
             ' removes it.
-            arrRows = myString.Split(vbCr)
+            arrRows = myString.TrimEnd(ControlChars.Lf).Split(vbCr)
             row = DataGridView2.SelectedCells(0).RowIndex
             col = DataGridView2.SelectedCells(0).ColumnIndex
 
