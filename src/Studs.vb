@@ -404,7 +404,7 @@ Public Class Studs
             Dim s As String = Clipboard.GetText
             ' Text is split on CR only, so each following line keeps a leading LF. TrimStart below
             ' removes it.
-            Dim lines() As String = s.Split(Chr(13))
+            Dim lines() As String = s.TrimEnd(Chr(10)).Split(Chr(13))
             Dim iStartCol As Integer, iRow As Integer, iCol As Integer
             iRow = DataGridView1.SelectedCells.Item(0).RowIndex
             iStartCol = DataGridView1.SelectedCells.Item(0).ColumnIndex
