@@ -239,10 +239,10 @@ Public Class Supports
                 Else
                     Try
                         For k = 0 To DataGridView1.Item(1, tabind).Value - 1
-                            ' Spacing is L/n, so the last support sits at (n-1)L/n rather than at
-                            ' the girder end. For example, n = 5 on a 100 ft girder gives 0, 20,
-                            ' 40, 60 and 80 ft. Row 0 is then reset to a pin at 0.
-                            DataGridView2.Item(1, k).Value = (k * Lengths(tabind)) / (DataGridView1.Item(1, tabind).Value)
+                            ' Spacing is L/(n-1), so the last support sits at the girder end.
+                            ' For example, n = 5 on a 100 ft girder gives 0, 25, 50, 75 and
+                            ' 100 ft. Row 0 is then reset to a pin at 0.
+                            DataGridView2.Item(1, k).Value = (k * Lengths(tabind)) / (DataGridView1.Item(1, tabind).Value - 1)
                             DataGridView2.Item(2, k).Value = 0
                         Next
                         DataGridView2.Item(1, 0).Value = 0.0F
@@ -573,7 +573,7 @@ Public Class Supports
             Dim strings As String = Clipboard.GetText()
             ' Excel text uses CR LF line ends. Splitting on CR leaves an LF at the start of each
             ' later line, which TrimStart removes from its first cell.
-            Dim lines As String() = strings.Split(vbCr) ' Get clipboard data in lines
+            Dim lines As String() = strings.TrimEnd(ControlChars.Lf).Split(vbCr) ' Get clipboard data in lines
             Dim cells As String()
             Dim i, j, row, col As Integer
             ' get start columns and rows in table to fill
