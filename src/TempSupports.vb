@@ -199,9 +199,10 @@ Public Class TempSupports
     Private Sub DataGridView2_CellEndEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView2.CellEndEdit
 
         Dim i As Integer
-        ' The loop bound is the count for this tab in the girder grid, not the number of rows
-        ' here. Type 1 forces the force to zero and locks that cell. Type 2 unlocks it.
+        ' The loop bound is the count for this tab in the girder grid, stopping early if there
+        ' are fewer rows here. Type 1 forces the force to zero and locks that cell. Type 2 unlocks it.
         For i = 0 To DataGridView1.Item(1, TabControl1.SelectedIndex).Value - 1
+            If i > DataGridView2.RowCount - 1 Then Exit For
             If DataGridView2.Item(2, i).Value = 1 Then
                 DataGridView2.Item(3, i).Value = 0
                 DataGridView2.Item(3, i).ReadOnly = True
@@ -444,6 +445,9 @@ Public Class TempSupports
 
         Button9_Click(New Object, New System.EventArgs)
         Button5_Click(New Object, New System.EventArgs)
+        If hasError1 > 0 Or hasError2 > 0 Or hasError3 > 0 Or hasError4 > 0 Then
+            Exit Sub
+        End If
 
         ' This is the total number of supports over all girders. Counts {2, 0, 3} give 5.
         NtempSupportsAll = 0
