@@ -38,6 +38,7 @@ Public Class ThermalLoads
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        hasError = 0
         If hasError = 0 Then
             Try
                 For i = 0 To Convert.ToInt32(NumericUpDown1.Value - 1)
@@ -88,6 +89,8 @@ Public Class ThermalLoads
                 Next
 
             Catch ex As Exception
+                MessageBox.Show("Please enter numeric values for the thermal coefficient and temperature loads", "WelnoRix", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
             End Try
             ' The spinner can be set to 0, which gives an empty DeltaT array and marks the step as
             ' having no thermal loads.
@@ -151,6 +154,8 @@ Public Class ThermalLoads
                 Next
 
             Catch ex As Exception
+                MessageBox.Show("Please enter numeric values for the thermal coefficient and temperature loads", "WelnoRix", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
             End Try
             If NThermalLoads > 0 Then
                 HasThermalLoads = 1
@@ -208,7 +213,7 @@ Public Class ThermalLoads
             s = Clipboard.GetText
             ' Splitting on CR leaves the LF of CR+LF at the start of the next line; TrimStart
             ' below strips it.
-            lines = s.Split(vbCr)
+            lines = s.TrimEnd(ControlChars.Lf).Split(vbCr)
 
             iR = DataGridView1.SelectedCells(0).RowIndex
             iC = DataGridView1.SelectedCells(0).ColumnIndex
