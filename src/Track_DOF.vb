@@ -57,6 +57,7 @@ Public Class Track_DOF
 
             'Open text file
             file = New System.IO.StreamReader(Variables.Directory & "\NL-DOF-TRACKED-STEP" & Convert.ToString(SteptoDisplay) & ".txt")
+            Try
 
             'Set the temporary string as a blank string variable to assure a previous line was not left over
             line = ""
@@ -151,8 +152,10 @@ Public Class Track_DOF
 
             Loop 'Repeat the loop and go to the next line of data
 
-            'Close the file
-            file.Close()
+            Finally
+                'Close the file
+                file.Close()
+            End Try
 
             'Sets a lower limit to the y-axis so that there is always a minimum height to the axis
             If heaviest < 0.0001! And upper > -0.0001! Then
@@ -239,6 +242,8 @@ Public Class Track_DOF
             ' The window was moved so the chart's top-left sits at screen 0,0. Copying that area
             ' captures only the chart, including anything drawn over it.
             pic.CopyFromScreen(0, 0, 0, 0, pagesize.Size, CopyPixelOperation.SourceCopy)
+            pic.Dispose()
+            bm.Dispose()
 
             'page two
             bm = New Bitmap(pagesize.Width, pagesize.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
@@ -247,12 +252,16 @@ Public Class Track_DOF
             pic.CopyFromScreen(0, 0, 0, 0, pagesize.Size, CopyPixelOperation.SourceCopy)
 
             'save image
-            bm.Save(Variables.Directory & "\Chart-NL-DOF" & Convert.ToString(DOF_tracked) & "-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", Imaging.ImageFormat.Bmp) 'writes the image to a file
+            bm.Save(Variables.Directory & "\Chart-NL-DOF" & Convert.ToString(DOF_tracked) & "-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", Imaging.ImageFormat.Jpeg) 'writes the image to a file
+            pic.Dispose()
+            bm.Dispose()
 
             'Reset the window
             Me.SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Me.Width, Me.Height, Windows.Forms.BoundsSpecified.Location)
 
         Catch exp As Exception
+            Me.SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Me.Width, Me.Height, Windows.Forms.BoundsSpecified.Location)
+            MessageBox.Show(exp.Message)
         End Try
 
     End Sub
