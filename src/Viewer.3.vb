@@ -20,6 +20,7 @@ Partial Public Class Viewer
         viewMode = 0
         viewModeDyn = 0
         viewVonMises = 0
+        viewReactions = 0
         viewXFForces = 0
         viewRainbow = 1
         viewNLSln = 0
@@ -580,7 +581,7 @@ Partial Public Class Viewer
             viewX = 0
             viewY = 1
             viewZ = 0
-            viewNorm = 1
+            viewNorm = 0
             Label6.Text = "Uy"
             Try
                 Label7.Text = "Max: " & Format(uv2max(analysis - 1), "###0.000") & " in"
