@@ -96,6 +96,9 @@ Public Class Wind
             End If
             ' Counts successful saves. Wind_Load restores the grid when this is above zero.
             SaveWindLoad = SaveWindLoad + 1
+        ElseIf SaveWindLoad > 0 Then
+            ' Keep the shared count in step with the values that were last saved.
+            NWindLoads = WindPressure.Length
         End If
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
