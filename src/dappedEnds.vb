@@ -295,6 +295,7 @@ Public Class DappedEnds
                     Variables.DappedEnds(i, j, 1) = Variables.DappedEnds(0, j, 1)
                 Next
             Next
+            TabControl1_SelectedIndexChanged(New System.Object, New System.EventArgs)
         Catch ex As Exception
 
         End Try
@@ -596,7 +597,7 @@ Public Class DappedEnds
             s = Clipboard.GetText
             ' Windows clipboard rows end in CR LF, so splitting on CR leaves an LF at the start of
             ' each later row; the TrimStart below strips it from the first cell of that row.
-            lines = s.Split(vbCr)
+            lines = s.TrimEnd(ControlChars.Lf).Split(vbCr)
             iRow = DataGridView2.SelectedCells.Item(0).RowIndex
             iOrgCol = DataGridView2.SelectedCells.Item(0).ColumnIndex
             For Each line As String In lines
