@@ -527,7 +527,7 @@ Public Class ExternalKframes
         Try
             Dim insertRow As Integer = DataGridView2.SelectedCells(0).RowIndex
             Dim insertCol As Integer = DataGridView2.SelectedCells(0).ColumnIndex
-            Dim pastedRows() As String = Clipboard.GetText().Split(Chr(13))
+            Dim pastedRows() As String = Clipboard.GetText().TrimEnd(Chr(10)).Split(Chr(13))
             Dim r, c, i As Integer
             For r = 0 To pastedRows.Length - 1
                 If pastedRows(r) <> "" And insertCol > 0 Then
