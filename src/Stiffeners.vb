@@ -567,7 +567,7 @@ Public Class Stiffeners
             insertCol = DataGridView2.SelectedCells(0).ColumnIndex
             ' Rows are split on carriage return only. With Windows line ends each later row starts
             ' with a line feed, which TrimStart removes.
-            pastedRows = s.Split(Chr(13))
+            pastedRows = s.TrimEnd(Chr(10)).Split(Chr(13))
 
             For r = 0 To pastedRows.Length - 1
                 If pastedRows(r) <> "" Then
