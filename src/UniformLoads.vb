@@ -523,7 +523,7 @@ Public Class UniformLoads
     Private Sub PasteClipboard()
         Try
             Dim s = Clipboard.GetText()
-            Dim lines = s.Split(vbCrLf)
+            Dim lines = s.TrimEnd(ControlChars.Lf).Split(vbCrLf)
             Dim r = DataGridView2.SelectedCells(0).RowIndex
             Dim c = DataGridView2.SelectedCells(0).ColumnIndex
             Dim i As Integer
