@@ -689,7 +689,7 @@ Public Class Xframes2
 
             ' Splitting on CR alone leaves the LF at the start of the next line. TrimStart below
             ' removes it.
-            arrRows = myString.Split(vbCr)
+            arrRows = myString.TrimEnd(ControlChars.Lf).Split(vbCr)
             row = DataGridView2.SelectedCells(0).RowIndex
             col = DataGridView2.SelectedCells(0).ColumnIndex
 
