@@ -64,4 +64,22 @@ Public Class DeckPlacementTests
         Assert.Equal({60.0, 120.0, 120.0, 200.0}, {Pour(1, 1, 0), Pour(1, 1, 1), Pour(1, 2, 0), Pour(1, 2, 1)})
     End Sub
 
+    ''' <summary>
+    ''' A girder row copied from a spreadsheet ends with a line break: Ctrl+V on the first girder fills
+    ''' its row and leaves the second girder's row as it was.
+    ''' </summary>
+    <Fact>
+    Public Sub PastedRowEndingInALineBreakLeavesTheNextRow()
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        form.DataGridView1.Item(1, 1).Value = 50.0
+        form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
+        Clipboard.SetText("0" & vbTab & "60" & vbCrLf)
+        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        Assert.Equal("60", form.DataGridView1.Item(2, 0).Value)
+        Assert.Equal(50.0, form.DataGridView1.Item(1, 1).Value)
+    End Sub
+
 End Class
