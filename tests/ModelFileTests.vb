@@ -67,4 +67,16 @@ Public Class ModelFileTests
         Assert.Equal({12.0, 24.0, 4.0}, {Mesh(1, 0), Mesh(1, 1), NWebElts})
     End Sub
 
+    <Fact>
+    Public Sub ModelFileWithoutItsEndLineReadsToItsLastLine()
+        Dim file = Path.Combine(NewTwoGirderModel(), "Model.fenritec")
+        IO.VB.SaveFile(file)
+        Dim lines = System.IO.File.ReadAllLines(file)
+        Assert.Equal("END", lines.Last())
+        System.IO.File.WriteAllLines(file, lines.Take(lines.Length - 1))
+        Ngirders = 0 : Radius = 0
+        IO.VB.ReadFile(file)
+        Assert.Equal({2.0, 700.0}, {Ngirders, Radius})
+    End Sub
+
 End Class
