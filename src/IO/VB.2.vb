@@ -14,7 +14,7 @@ Partial Module VB
     Public Sub WriteKeyPointsInputFile(ByRef InputName2 As String)
 
         ' False overwrites any existing file instead of appending.
-        Dim w As StreamWriter = New StreamWriter(InputName2, False)
+        Using w As StreamWriter = New StreamWriter(InputName2, False)
         w.WriteLine("This is the input file required for the FORTRAN 'FENRITEC_SEGMENTS' program to generate the segments defined between the key points")
         w.WriteLine()
 
@@ -460,8 +460,8 @@ Partial Module VB
         ' END closes the last block, after GENERAL BOUNDARY CONDITIONS.
         w.WriteLine("END")
 
-        ' Close flushes the buffered text, so the file is complete only after this call.
-        w.Close()
+        ' End Using closes the file and flushes the buffered text, also when a write above fails.
+        End Using
 
     End Sub
 
@@ -482,7 +482,7 @@ Partial Module VB
 
         ' False turns off byte order mark detection, so the file is read with the StreamReader
         ' default encoding.
-        Dim r As StreamReader = New StreamReader(InputName3, False)
+        Using r As StreamReader = New StreamReader(InputName3, False)
         Dim line As String
 
         ' The first four lines are skipped. The fifth, read at 457, is kept as the first point of
@@ -509,7 +509,7 @@ Partial Module VB
             line = r.ReadLine()
         Next
 
-        r.Close()
+        End Using
 
     End Sub
 
