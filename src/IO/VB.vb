@@ -1315,6 +1315,7 @@ Partial Module VB
         '***********************_____Writes_the_Input_File_to_the_directory______*****************
         '*****************************************************************************************
         OutputFile = New StreamWriter(InputName, False)
+        Try
         ' The first line is free text. The section keywords, the indentation and the blank lines
         ' that follow form the file layout, so their order must stay as written.
         OutputFile.WriteLine("This is the input file required for the FORTRAN processor")
@@ -2219,7 +2220,9 @@ Partial Module VB
         ' END closes the data and comes after every optional section.
         OutputFile.WriteLine("END")
 
+        Finally
         OutputFile.Close()
+        End Try
 
     End Sub
 End Module
