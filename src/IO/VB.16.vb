@@ -27,6 +27,7 @@ Module VB
         index = 0
         ' The file must end with a line that is exactly " END", with its leading space. No blank
         ' line may come before it, because ssplit(0) is read on every line.
+        Try
         Do While s <> " END"
             ssplit = s.Split(delimiter, StringSplitOptions.RemoveEmptyEntries)
 
@@ -54,16 +55,18 @@ Module VB
             End If
             s = reader.ReadLine
         Loop
-        GL.End()
         Variables.Nbraces = index
+        Finally
+        GL.End()
         reader.Close()
+        End Try
 
     End Sub
 
     Sub ReadReactions()
         Try
             Dim s As String
-            Dim reader As StreamReader = New StreamReader(Variables.Directory & "\REACTIONS-STEP" & Convert.ToString(Variables.analysis) & ".txt")
+            Using reader As StreamReader = New StreamReader(Variables.Directory & "\REACTIONS-STEP" & Convert.ToString(Variables.analysis) & ".txt")
             s = reader.ReadLine
 
             Dim ssplit() As String
@@ -92,7 +95,7 @@ Module VB
 
 
             Variables.Nreactions = index
-            reader.Close()
+            End Using
         Catch ex As Exception
 
         End Try
