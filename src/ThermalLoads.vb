@@ -110,6 +110,7 @@ Public Class ThermalLoads
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        hasError = 0
         If hasError = 0 Then
             Try
                 For i = 0 To Convert.ToInt32(NumericUpDown1.Value - 1)
