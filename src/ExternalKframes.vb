@@ -430,12 +430,13 @@ Public Class ExternalKframes
     End Sub
 
     ''' <summary>
-    ''' The form closes even when the checks fail; invalid entries are reported but not stored. The
+    ''' The form stays open when the checks fail; invalid entries are reported but not stored. The
     ''' next screen is the first enabled one in this fixed order, with Segments as the fallback.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 + hasError3 + hasError4 > 0 Then Exit Sub
         Me.Close()
         If HasTempSupports = 1 Then
             TempSupports.Show()
@@ -461,6 +462,7 @@ Public Class ExternalKframes
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 + hasError3 + hasError4 > 0 Then Exit Sub
         Me.Close()
         If HasExtDiaphragms = 1 Then
             ExternalDiaphragms.Show()
