@@ -438,10 +438,10 @@ Public Class Erection_Sequence
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
 
-        ' Errors produce only a warning. Navigation still continues, and the last valid data stays
-        ' stored.
+        ' Errors produce a warning and keep this screen open, and the last valid data stays stored.
         Button9_Click(New Object(), New EventArgs())
         Button2_Click(New Object(), New EventArgs())
+        If hasError > 0 Then Exit Sub
 
         ' Arrays indexed by step are reallocated only when the step count changed, and their old
         ' contents are lost. Load columns cover each step and then each pour. For example, 3 steps
@@ -568,6 +568,7 @@ Public Class Erection_Sequence
         Button9_Click(New Object(), New EventArgs())
 
         Button2_Click(New Object(), New EventArgs())
+        If hasError > 0 Then Exit Sub
 
         ' This does the same resizing as Next, so going back never leaves arrays sized for the old
         ' step count.
