@@ -269,6 +269,7 @@ Public Class Parameters
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         ' Saving runs before Close so the grids are read while the form's controls still exist.
         Button3_Click(New Object(), New EventArgs())
+        If hasError > 0 Or hasError2 > 0 Then Exit Sub
         Me.Close()
         ' The first matching condition picks the earlier wizard form to reopen, so the order of
         ' these branches sets where Back goes.
@@ -299,6 +300,7 @@ Public Class Parameters
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Button3_Click(New Object(), New EventArgs())
+        If hasError > 0 Or hasError2 > 0 Then Exit Sub
         Me.Close()
         If IsModalDynamicAnalysis = 1 Then
             ModalDynamicAnalysis.Show()
