@@ -102,8 +102,9 @@ Public Class Wind
         End If
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' The screen closes and moves on whether or not the save passed validation.
+        ' The screen stays open when the save fails validation.
         Button1_Click(New Object(), New EventArgs())
+        If hasError > 0 Then Exit Sub
         Me.Close()
         If HasUniformLoads = 1 Then
             UniformLoads.Show()
@@ -115,6 +116,7 @@ Public Class Wind
     End Sub
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Button1_Click(New Object(), New EventArgs())
+        If hasError > 0 Then Exit Sub
         Me.Close()
         If HasPointLoads = 1 Then
             PointLoads.Show()
