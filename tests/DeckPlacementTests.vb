@@ -41,7 +41,7 @@ Public Class DeckPlacementTests
 
     ''' <summary>
     ''' The first visit opens with the default 3 pours, each with its tab and one row per girder, and
-    ''' the pours typed on the tabs are kept through Next.
+    ''' the pours typed on the tabs are kept through a later pour-time edit and Next.
     ''' </summary>
     <Fact>
     Public Sub FirstVisitHasTabsAndGirderRowsForTheDefaultPours()
@@ -60,6 +60,9 @@ Public Class DeckPlacementTests
             Next
             Press(form, "DataGridView1_CellEndEdit")
         Next
+        ' A pour time edited after the girder locations keeps them.
+        form.DataGridView2.Item(1, 2).Value = 14.0
+        Press(form, "DataGridView2_CellEndEdit")
         Assert.Empty(Press(form, "Button4_Click"))
         Assert.Equal({60.0, 120.0, 120.0, 200.0}, {Pour(1, 1, 0), Pour(1, 1, 1), Pour(1, 2, 0), Pour(1, 2, 1)})
     End Sub

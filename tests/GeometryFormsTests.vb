@@ -77,6 +77,10 @@ Public Class GeometryFormsTests
         curvatureAgain.Show()
         Assert.Equal("650", curvatureAgain.TextBox1.Text)
         Assert.True(curvatureAgain.RadioButton2.Checked)
+        ' Leaving the girder count box with the count unchanged keeps the read girder lengths.
+        Dim spacingAgain As New Spacing()
+        spacingAgain.Show()
+        Press(spacingAgain, "NumericUpDown1_Leave")
         Dim spanAgain As New Span()
         spanAgain.Show()
         Assert.Equal({"200", "203.5"}, {CStr(spanAgain.DataGridView1.Item(1, 0).Value), CStr(spanAgain.DataGridView1.Item(1, 1).Value)})

@@ -152,6 +152,7 @@ Public Class StiffenersTests
         Grid(form, "DataGridView2").Item(1, 1).Value = "100"
         Grid(form, "DataGridView2").Item(2, 1).Value = "4"
         messages = Press(form, "Button4_Click")
+        Assert.False(form.IsDisposed)
         CloseNextForm()
         Assert.Equal({"The stiffeners must be placed on the left web ('1'), on the right web ('2') or on both webs ('3')"}, messages)
         Assert.Equal(118.0, Variables.Stiffeners(1, 1))
