@@ -27,6 +27,8 @@ Public Class ActivateXframes
 
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab already filled the grid through SelectedIndexChanged.
+                DataGridView1.Rows.Clear()
 
                 Dim nx As Integer
 
@@ -73,6 +75,8 @@ Public Class ActivateXframes
 
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
+                ' Adding the first tab already filled the grid through SelectedIndexChanged.
+                DataGridView1.Rows.Clear()
 
                 Dim nx As Integer
 
