@@ -163,13 +163,14 @@ Public Class ActivateKframes
 
         Try
             ' The loop starts at 1 and copies row 0's step to every other row of the current
-            ' girder only. The values stay in the grid until Button1_Click stores them.
+            ' girder only. Button1_Click below stores them before a tab change reloads the grid.
             For i = 1 To Nkframes(i_tabs) - 1
                 DataGridView1(2, i).Value = DataGridView1(2, 0).Value
 
             Next i
         Catch ex As Exception
         End Try
+        Button1_Click(New Object, New System.EventArgs)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
