@@ -131,8 +131,8 @@ Public Class ActivateExternalKframes
         Dim iLoop As Integer = 1
         Dim indexer As Integer = TabControl1.SelectedIndex
         Try
-            ' Row 0's step is copied to rows 1 and up of the current bay in the grid only. It is
-            ' stored the next time Button1_Click runs.
+            ' Row 0's step is copied to rows 1 and up of the current bay in the grid. It is
+            ' stored by Button1_Click below.
             While iLoop < NExtKframes(indexer)
                 DataGridView1(2, iLoop).Value = DataGridView1(2, 0).Value
                 iLoop = iLoop + 1
@@ -140,6 +140,7 @@ Public Class ActivateExternalKframes
         Catch ex As Exception
 
         End Try
+        Call Button1_Click(New Object(), New EventArgs())
 
     End Sub
 
