@@ -284,4 +284,29 @@ Public Class ActivationAndLoadsTests
         Assert.Equal("Construction step: 2", form.Controls("Label1").Text)
     End Sub
 
+    <Fact>
+    Public Sub NewXframeStepsStartAtTheFirstStepErectingThemAndUniformStepsAreKept()
+        NewModel()
+        HasXframes = 1 : Nxframes = {2, 1} : NxframesAll = 3
+        ReDim Xframes(1, NxframesAll) : ReDim ActivateXFGirder(1, NxframesAll)
+        Xframes(0, 0) = 50.0 : Xframes(0, 1) = 150.0 : Xframes(1, 0) = 75.0
+        ' Girder 1 is erected up to 100 ft in step 1 and whole in step 2; girder 2 whole in step 2.
+        Starts(0, 0, 0) = 0 : Ends(0, 0, 0) = 100.0 : Starts(1, 0, 0) = 0 : Ends(1, 0, 0) = 200.0
+        Starts(1, 1, 0) = 0 : Ends(1, 1, 0) = 201.5
+
+        Dim form As New ActivateXframes()
+        form.Show()
+        Assert.Equal(New Double() {1, 2, 2}, {ActivateXFGirder(0, 0), ActivateXFGirder(0, 1), ActivateXFGirder(1, 0)})
+        Dim steps = Grid(form, "DataGridView1")
+        Assert.Equal(2, steps.RowCount)
+
+        ' Uniform copies row 1's step to the girder's other rows, and a tab change keeps them.
+        steps.Item(2, 0).Value = "3"
+        Assert.Empty(FormDriver.Press(form, "Button6_Click"))
+        Dim tabs = CType(form.Controls("TabControl1"), TabControl)
+        tabs.SelectedIndex = 1
+        tabs.SelectedIndex = 0
+        Assert.Equal(New Double() {3, 3}, {ActivateXFGirder(0, 0), ActivateXFGirder(0, 1)})
+    End Sub
+
 End Class
