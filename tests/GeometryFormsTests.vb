@@ -183,4 +183,17 @@ Public Class GeometryFormsTests
         CloseAllForms()
     End Sub
 
+    <Fact>
+    Public Sub DefineKeepsTheGravityOrientationOfAnOpenedSingleGirderModel()
+        NewModel()
+        NewOrExisting = 2 : GravityOrientation = 2 : E = 29000 : Nu = 0.3 : GammaS = 490 : Lengths = {100.0}
+        Dim define As New Define()
+        define.Show()
+
+        Assert.Empty(Press(define, "Button2_Click"))
+        Assert.Equal(2, GravityOrientation)
+        OpenForm(Of Span)()
+        CloseAllForms()
+    End Sub
+
 End Class
