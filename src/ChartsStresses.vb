@@ -123,6 +123,7 @@ Public Class ChartsStresses
             ' A missing file makes the constructor throw. That exception is not caught here, so it
             ' leaves this handler, or Load on the first call.
             MyFile = New System.IO.StreamReader(Directory & "\" & "CHARTS-VM-STRESSES-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using MyFile
             Txtline = ""
 
             If NWebElts = 4 And NBFElts = 4 Then
@@ -212,6 +213,7 @@ Public Class ChartsStresses
             Loop
 
             MyFile.Close()
+            End Using
 
 
             'CHART
@@ -343,6 +345,7 @@ Public Class ChartsStresses
             ' This path is built without the separate "\" piece, but the resulting name matches
             ' the pattern of the other branches.
             MyFile = New System.IO.StreamReader(Directory & "\CHARTS-SIGYY-STRESSES-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using MyFile
             Txtline = ""
 
             If NWebElts = 4 And NBFElts = 4 Then
@@ -420,6 +423,7 @@ Public Class ChartsStresses
             Loop
 
             MyFile.Close()
+            End Using
 
 
             'CHART
@@ -538,6 +542,7 @@ Public Class ChartsStresses
 
             ' Same layout and steps as the VM branch, drawn on Chart3.
             MyFile = New System.IO.StreamReader(Directory & "\" & "CHARTS-SIGXY-STRESSES-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using MyFile
             Txtline = ""
 
             If NWebElts = 4 And NBFElts = 4 Then
@@ -615,6 +620,7 @@ Public Class ChartsStresses
             Loop
 
             MyFile.Close()
+            End Using
 
 
             'CHART
@@ -731,6 +737,7 @@ Public Class ChartsStresses
             MinimumCoordinate = Nothing
 
             MyFile = New System.IO.StreamReader(Directory & "\" & "CHARTS-SIGYZ-STRESSES-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using MyFile
             Txtline = ""
 
             If NWebElts = 4 And NBFElts = 4 Then
@@ -808,6 +815,7 @@ Public Class ChartsStresses
             Loop
 
             MyFile.Close()
+            End Using
 
 
             'CHART
@@ -966,6 +974,8 @@ Public Class ChartsStresses
             Dim DrawingArea As New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim DrawingGraphics As Graphics = Graphics.FromImage(DrawingArea)
             DrawingGraphics.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
+            DrawingGraphics.Dispose()
+            DrawingArea.Dispose()
 
             DrawingArea = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             DrawingGraphics = Graphics.FromImage(DrawingArea)
@@ -974,21 +984,24 @@ Public Class ChartsStresses
             If DisplayVM = 1 Then
                 ' The name records the stress, the step and the location, but not the layer.
                 ' Exports that differ only in layer overwrite each other.
-                DrawingArea.Save(Directory & "\Chart-VMStress-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Bmp)
+                DrawingArea.Save(Directory & "\Chart-VMStress-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf DisplaySyy = 1 Then
-                DrawingArea.Save(Directory & "\Chart-Syy-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Bmp)
+                DrawingArea.Save(Directory & "\Chart-Syy-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf DisplaySxy = 1 Then
-                DrawingArea.Save(Directory & "\Chart-Sxy-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Bmp)
+                DrawingArea.Save(Directory & "\Chart-Sxy-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf DisplaySyz = 1 Then
-                DrawingArea.Save(Directory & "\Chart-Syz-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Bmp)
+                DrawingArea.Save(Directory & "\Chart-Syz-Step" & Convert.ToString(SteptoDisplay) & "-Loc" & Convert.ToString(LocationOnXSection) & ".jpeg", Imaging.ImageFormat.Jpeg)
             End If
+            DrawingGraphics.Dispose()
+            DrawingArea.Dispose()
 
             ' BoundsSpecified.Location changes only the position, putting the form back in the
             ' centre of its screen.
             Me.SetBounds(CInt(Screen.GetBounds(Me).Width / 2 - Me.Width / 2), CInt(Screen.GetBounds(Me).Height / 2 - Me.Height / 2), Me.Width, Me.Height, BoundsSpecified.Location)
 
         Catch ex As Exception
-
+            Me.SetBounds(CInt(Screen.GetBounds(Me).Width / 2 - Me.Width / 2), CInt(Screen.GetBounds(Me).Height / 2 - Me.Height / 2), Me.Width, Me.Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
