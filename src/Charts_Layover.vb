@@ -117,6 +117,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
                 'Create the objects for finding files and opening them
                 str_reader = New StreamReader(Directory + "\CHARTS-LAYOVERS-" + _
     Convert.ToString(SteptoDisplay) + ".txt")
+                Using str_reader
 
                 line = ""
 
@@ -164,6 +165,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
 
                 'Close the file
                 str_reader.Close()
+                End Using
 
                 ' If every value is within 0.01 of zero, the axis is widened to -1..1. Otherwise
                 ' the range could be zero and the Y interval (max - min) / 4 would be zero too.
@@ -287,6 +289,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
                 'Create the objects for finding files and opening them
                 str_reader = New StreamReader(Directory + "\CHARTS-LAYOVERS-NL-" + _
     Convert.ToString(SteptoDisplay) + ".txt")
+                Using str_reader
 
                 line = ""
 
@@ -323,6 +326,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
 
                 'Close the file
                 str_reader.Close()
+                End Using
 
                 If maximumy < 0.01F And minimumy > -0.01F Then
                     maximumy = 1
@@ -425,6 +429,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
                 'Create the objects for finding files and opening them
                 str_reader = New StreamReader(Directory + "\CHARTS-LAYOVERS-" + _
     Convert.ToString(SteptoDisplay) + ".txt")
+                Using str_reader
 
                 line = ""
 
@@ -461,6 +466,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
 
                 'Close the file
                 str_reader.Close()
+                End Using
 
                 If maximumy < 0.01F And minimumy > -0.01F Then
                     maximumy = 1
@@ -566,6 +572,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
                 'Create the objects for finding files and opening them
                 str_reader = New StreamReader(Directory + "\CHARTS-LAYOVERS-NL-" + _
     Convert.ToString(SteptoDisplay) + ".txt")
+                Using str_reader
 
                 line = ""
 
@@ -605,6 +612,7 @@ ByVal e As System.EventArgs) Handles Button1.Click
 
                 'Close the file
                 str_reader.Close()
+                End Using
 
                 If maximumy < 0.01F And minimumy > -0.01F Then
                     maximumy = 1
@@ -731,16 +739,22 @@ Button2.Click
             Dim bp16 As New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g16 As Graphics = Graphics.FromImage(bp16)
             g16.CopyFromScreen(0, 0, 0, 0, ChartSize.Size, CopyPixelOperation.SourceCopy)
+            g16.Dispose()
+            bp16.Dispose()
 
             bp16 = New Bitmap(ChartSize.Width, ChartSize.Height, Imaging.PixelFormat.Format24bppRgb)
             g16 = Graphics.FromImage(bp16)
             g16.CopyFromScreen(0, 0, 0, 0, ChartSize.Size, CopyPixelOperation.SourceCopy)
-            bp16.Save(Directory + "\Chart-Layover-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", ImageFormat.Bmp)
+            bp16.Save(Directory + "\Chart-Layover-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", ImageFormat.Jpeg)
+            g16.Dispose()
+            bp16.Dispose()
 
             ' Puts the form back in the centre of its screen after the capture.
             Me.SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Me.Width, Me.Height, BoundsSpecified.Location)
 
         Catch ex As Exception
+            Me.SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Me.Width, Me.Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
