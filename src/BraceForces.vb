@@ -193,7 +193,7 @@ Public Class BraceForces
             ' For example, step 3 reads "CROSS-FRAME-FORCES-STEP3.txt" in Variables.Directory. A
             ' missing file throws into the outer Catch after the old series are already gone, so
             ' the chart is left without bay series.
-            Dim objReader As New System.IO.StreamReader(Variables.Directory & "\CROSS-FRAME-FORCES-STEP" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using objReader As New System.IO.StreamReader(Variables.Directory & "\CROSS-FRAME-FORCES-STEP" & Convert.ToString(SteptoDisplay) & ".txt")
 
             breaktoposition = "" 'Initialize this variable
             breaktoposition = objReader.ReadLine()
@@ -374,6 +374,7 @@ Public Class BraceForces
                 breaktoposition = objReader.ReadLine()
             End While
             objReader.Close()
+            End Using
 
             ' If every force lies within ±0.01, the y axis is widened to -1 to 1. This keeps its
             ' range and its interval above zero.
@@ -630,17 +631,22 @@ Public Class BraceForces
             bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g As Graphics = Graphics.FromImage(bitmap)
             g.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
+            g.Dispose()
+            bitmap.Dispose()
 
             bitmap = New Bitmap(bounds.Width, bounds.Height, Imaging.PixelFormat.Format24bppRgb)
             g = Graphics.FromImage(bitmap)
             g.CopyFromScreen(0, 0, 0, 0, bounds.Size, CopyPixelOperation.SourceCopy)
-            bitmap.Save(Variables.Directory & "\Chart-Brace-Forces-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", System.Drawing.Imaging.ImageFormat.Bmp)
+            bitmap.Save(Variables.Directory & "\Chart-Brace-Forces-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            g.Dispose()
+            bitmap.Dispose()
 
             ' Recentres the form on its screen after the capture.
             SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Width, Height, BoundsSpecified.Location)
 
         Catch ex As Exception
-
+            SetBounds((Screen.GetBounds(Me).Width / 2) - (Me.Width / 2), (Screen.GetBounds(Me).Height / 2) - (Me.Height / 2), Width, Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
