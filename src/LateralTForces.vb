@@ -116,7 +116,7 @@ Public Class LateralTForces
             Dim delimiterChars As String() = {" "}
             ' One results file per step, e.g. step 3 reads CROSS-FRAME-FORCES-STEP3.txt in
             ' Variables.Directory.
-            Dim sr As New System.IO.StreamReader((Variables.Directory) + "\CROSS-FRAME-FORCES-STEP" + Convert.ToString(SteptoDisplay) + ".txt")
+            Using sr As New System.IO.StreamReader((Variables.Directory) + "\CROSS-FRAME-FORCES-STEP" + Convert.ToString(SteptoDisplay) + ".txt")
             dum = ""
             dum = sr.ReadLine
             ' Reading stops at end of file (ReadLine gives Nothing), at a blank line, or at a line
@@ -228,6 +228,7 @@ Public Class LateralTForces
             End While
 
             sr.Close()
+            End Using
 
 
             ' With no points, or all forces within ±0.01, the Y range would collapse; -1 to 1
@@ -470,14 +471,19 @@ Public Class LateralTForces
             Dim w As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format24bppRgb)
             Dim g As Graphics = Graphics.FromImage(w)
             g.CopyFromScreen(0, 0, 0, 0, rct.Size, CopyPixelOperation.SourceCopy)
+            g.Dispose()
+            w.Dispose()
             Dim b As New Bitmap(rct.Width, rct.Height, Imaging.PixelFormat.Format24bppRgb)
             g = Graphics.FromImage(b)
             g.CopyFromScreen(0, 0, 0, 0, rct.Size, CopyPixelOperation.SourceCopy)
-            b.Save(Variables.Directory + "\Chart-Brace-Forces-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", System.Drawing.Imaging.ImageFormat.Bmp)
+            b.Save(Variables.Directory + "\Chart-Brace-Forces-Step" + Convert.ToString(SteptoDisplay) + ".jpeg", System.Drawing.Imaging.ImageFormat.Jpeg)
+            g.Dispose()
+            b.Dispose()
             ' Re-centres the form on its screen, matching the CenterScreen start position.
             Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
         Catch ex As Exception
-
+            Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
