@@ -114,6 +114,7 @@ Public Class MomentShearDiagrams
 
             'The txt file is wrapped by a StreamReader
             srmom = New StreamReader(Directory & "\CHARTS-MOMENT-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using srmom
 
             ' A single space is the only delimiter. RemoveEmptyEntries lets columns be padded with
             ' several spaces.
@@ -169,6 +170,7 @@ Public Class MomentShearDiagrams
 
             'The txt files is closed
             srmom.Close()
+            End Using
 
 
             ' When every value lies within ±0.1, the axis is set to -1 to 1. With all-zero values,
@@ -289,6 +291,7 @@ Public Class MomentShearDiagrams
             Next
 
             srshe = New StreamReader(Directory & "\CHARTS-SHEAR-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using srshe
             delim = New String(0) {" "}
             line = srshe.ReadLine()
             While Not String.IsNullOrWhiteSpace(line)
@@ -330,6 +333,7 @@ Public Class MomentShearDiagrams
                 line = srshe.ReadLine()
             End While
             srshe.Close()
+            End Using
 
             ' Same ±0.1 rule as the moment branch, so an all-zero step still gets a -1 to 1 axis.
             If MaxShear < 0.1! And MinShear > -0.1! Then
@@ -436,6 +440,7 @@ Public Class MomentShearDiagrams
             Next
 
             srtor = New StreamReader(Directory & "\CHARTS-TORSION-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using srtor
             delim = New String(0) {" "}
 
             line = srtor.ReadLine()
@@ -478,6 +483,7 @@ Public Class MomentShearDiagrams
                 line = srtor.ReadLine()
             End While
             srtor.Close()
+            End Using
 
             If MaxTorsion < 0.1! And MinTorsion > -0.1! Then
                 MaxTorsion = 1
@@ -583,6 +589,7 @@ Public Class MomentShearDiagrams
             Next
 
             srBen = New StreamReader(Directory & "\CHARTS-TOPFLANGE-LATERAL-BENDING-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using srBen
             delim = New String(0) {" "}
 
             line = srBen.ReadLine()
@@ -625,6 +632,7 @@ Public Class MomentShearDiagrams
                 line = srBen.ReadLine()
             End While
             srBen.Close()
+            End Using
 
             If MaxLateralBending < 0.1! And MinLateralBending > -0.1! Then
                 MaxLateralBending = 1
@@ -729,6 +737,7 @@ Public Class MomentShearDiagrams
             Next
 
             srBen = New StreamReader(Directory & "\CHARTS-BOTTOMFLANGE-LATERAL-BENDING-" & Convert.ToString(SteptoDisplay) & ".txt")
+            Using srBen
             delim = New String(0) {" "}
 
             line = srBen.ReadLine()
@@ -771,6 +780,7 @@ Public Class MomentShearDiagrams
                 line = srBen.ReadLine()
             End While
             srBen.Close()
+            End Using
 
             If MaxLateralBending < 0.1! And MinLateralBending > -0.1! Then
                 MaxLateralBending = 1
@@ -907,27 +917,32 @@ Public Class MomentShearDiagrams
             BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format24bppRgb)
             G = Graphics.FromImage(BMP)
             G.CopyFromScreen(0, 0, 0, 0, Rectangle.Size, CopyPixelOperation.SourceCopy)
+            G.Dispose()
+            BMP.Dispose()
             BMP = New Bitmap(Rectangle.Width, Rectangle.Height, Imaging.PixelFormat.Format24bppRgb)
             G = Graphics.FromImage(BMP)
             G.CopyFromScreen(0, 0, 0, 0, Rectangle.Size, CopyPixelOperation.SourceCopy)
 
             If DisplayMoment = 1 Then
-                BMP.Save(Directory & "\Chart-Moment-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Bmp)
+                BMP.Save(Directory & "\Chart-Moment-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Jpeg)
             ElseIf DisplayShear = 1 Then
-                BMP.Save(Directory & "\Chart-Shear-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Bmp)
+                BMP.Save(Directory & "\Chart-Shear-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Jpeg)
             ElseIf DisplayTorsion = 1 Then
-                BMP.Save(Directory & "\Chart-Torsion-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Bmp)
+                BMP.Save(Directory & "\Chart-Torsion-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Jpeg)
             ElseIf DisplayTopFlangeLateralBending = 1 Then
-                BMP.Save(Directory & "\Chart-TopFlange-LateralBending-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Bmp)
+                BMP.Save(Directory & "\Chart-TopFlange-LateralBending-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Jpeg)
             ElseIf DisplayBotFlangeLateralBending = 1 Then
-                BMP.Save(Directory & "\Chart-BottomFlange-LateralBending-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Bmp)
+                BMP.Save(Directory & "\Chart-BottomFlange-LateralBending-Step" & Convert.ToString(SteptoDisplay) & ".jpeg", ImageFormat.Jpeg)
             End If
+            G.Dispose()
+            BMP.Dispose()
 
             ' Centres the form on its screen. On a 1920-pixel-wide screen the left edge goes to
             ' 960 - 409 = 551.
             Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
         Catch ex As Exception
-
+            Me.SetBounds(Screen.GetBounds(Me).Width / 2 - Me.Width / 2, Screen.GetBounds(Me).Height / 2 - Me.Height / 2, Me.Width, Me.Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
