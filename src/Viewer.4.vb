@@ -412,6 +412,8 @@ Partial Public Class Viewer
                 ' window state nothing is copied and a blank bitmap is saved.
                 gfx.CopyFromScreen(5, 28, 0, 0, rect.Size, CopyPixelOperation.SourceCopy)
             End If
+            gfx.Dispose()
+            bmp.Dispose()
 
             bmp = New Bitmap(rect.Width, rect.Height, Imaging.PixelFormat.Format24bppRgb)
             gfx = Graphics.FromImage(bmp)
@@ -422,31 +424,34 @@ Partial Public Class Viewer
             End If
             'note that Bitmap class inherits from Image class
             If viewGeom = 1 Then
-                bmp.Save("" + Directory + "\Geometry-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Geometry-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewLinearElasticSln = 1 Then
-                bmp.Save("" + Directory + "\Deformed Shape-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Deformed Shape-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewMode = 1 Then
-                bmp.Save("" + Directory + "\Buckling Mode Shape-" & Convert.ToString(mode) + "-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Buckling Mode Shape-" & Convert.ToString(mode) + "-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewModeDyn = 1 Then
-                bmp.Save("" + Directory + "\Dynamic Mode Shape-" & Convert.ToString(modeDyn) + "-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Dynamic Mode Shape-" & Convert.ToString(modeDyn) + "-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewVonMises = 1 Then
-                bmp.Save("" + Directory + "\Von Mises Stress-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Von Mises Stress-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewSyy = 1 Then
-                bmp.Save("" + Directory + "\Sigma-yy-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Sigma-yy-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewSxy = 1 Then
-                bmp.Save("" + Directory + "\Sigma-xy-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Sigma-xy-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewSyz = 1 Then
-                bmp.Save("" + Directory + "\Sigma-yz-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Sigma-yz-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewXFForces = 1 Then
-                bmp.Save("" + Directory + "\Cross-frame Forces-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" + Directory + "\Cross-frame Forces-Step" + Convert.ToString(analysis) + ".jpeg", Imaging.ImageFormat.Jpeg)
             ElseIf viewNLSln = 1 Then
-                bmp.Save("" & Directory & "\NL-Deformed Shape-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Bmp)
+                bmp.Save("" & Directory & "\NL-Deformed Shape-Step" & Convert.ToString(analysis) & ".jpeg", Imaging.ImageFormat.Jpeg)
             End If
+            gfx.Dispose()
+            bmp.Dispose()
 
-            ' Recentres the window after the capture. If anything above throws, the empty Catch
-            ' leaves the window moved off-screen.
+            ' Recentres the window after the capture; the Catch does the same when anything above throws.
             SetBounds(Screen.GetBounds(Me).Width / 2 - Width / 2, Screen.GetBounds(Me).Height / 2 - Height / 2, Width, Height, BoundsSpecified.Location)
         Catch ex As Exception
+            SetBounds(Screen.GetBounds(Me).Width / 2 - Width / 2, Screen.GetBounds(Me).Height / 2 - Height / 2, Width, Height, BoundsSpecified.Location)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
