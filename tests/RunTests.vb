@@ -127,6 +127,8 @@ Public Class RunTests
         SavedBefore = 1
         ' A result of an earlier run of this model, and the modes a solver run with buckling leaves.
         File.WriteAllText(Variables.Directory & "\MODE3-STEP1.txt", "old")
+        ' A file of the user's own in the chosen folder.
+        File.WriteAllText(Variables.Directory & "\notes.txt", "mine")
         For Each name In {"MODE1-STEP1.txt", "MODE2-STEP1.txt", "DYN_MODE1-STEP1.txt"}
             File.WriteAllText("C:\Temp\" & name, name)
         Next
@@ -146,6 +148,7 @@ Public Class RunTests
             Assert.False(File.Exists("C:\Temp\" & name))
         Next
         Assert.False(File.Exists(Variables.Directory & "\MODE3-STEP1.txt"))
+        Assert.Equal("mine", File.ReadAllText(Variables.Directory & "\notes.txt"))
         ' The input and the model stay with the results; the solver's input no longer in C:\Temp.
         Assert.Contains("POINT LOADS", File.ReadAllLines(Variables.Directory & "\INPUT_PRO.in"))
         Assert.False(File.Exists("C:\Temp\INPUT_PRO.in"))
