@@ -467,9 +467,9 @@ Public Class Supports
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         'Save all the stuff 
         Button9_Click(New Object(), New EventArgs())
-        ' Button3 stores only valid entries. The form closes and moves on even when the checks
-        ' fail, leaving the last valid save in the arrays.
+        ' Button3 stores only valid entries. The form stays open when the checks fail.
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         'Display form
         Me.Close()
         ' The first flag equal to 1 picks the next form, in this fixed order. With no flag set,
@@ -499,8 +499,9 @@ Public Class Supports
         'This procedure allows to go to the previous form
         'Save all the stuff
         Button9_Click(New Object(), New EventArgs())
-        ' As with Next, invalid entries are not stored, but the form still closes.
+        ' As with Next, invalid entries are not stored and the form stays open.
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         'Display previous form
         Me.Close()
         Define.Show()
