@@ -385,9 +385,10 @@ Public Class Splices
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
-        ' Checks with warnings, then saves, before the form closes.
+        ' Checks with warnings, then saves; the form stays open when the checks fail.
         Button9_Click(New Object(), New EventArgs())
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
 
         ' Opens the first enabled later step in this fixed order, or Segments when none is
         ' enabled.
@@ -432,6 +433,7 @@ Public Class Splices
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Button9_Click(New Object(), New EventArgs())
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
 
         Me.Close()
         If HasSupports = 1 Then
