@@ -694,7 +694,8 @@ Public Class Springs
 
         Button5_Click(New Object(), New EventArgs())
 
-        ' The form closes and the next screen opens whether or not the save passed.
+        ' The form stays open when the save did not pass.
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
 
         ' The first flag set decides which screen comes next.
@@ -723,6 +724,7 @@ Public Class Springs
 
         Button5_Click(New Object(), New EventArgs())
 
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         ' Goes back to the nearest earlier screen whose flag is set, checking from the latest to
         ' the earliest, and falls back to Define.
