@@ -389,12 +389,13 @@ Public Class Diaphragms
     End Sub
 
     ''' <summary>
-    ''' The form closes even when the checks fail; invalid entries are reported but not stored. The
+    ''' The form stays open when the checks fail; invalid entries are reported but not stored. The
     ''' next screen is the first enabled one in this fixed order, with Segments as the fallback.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         If HasKframes = 1 Then
             Kframes.Show()
@@ -434,6 +435,7 @@ Public Class Diaphragms
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         If HasStiffeners = 1 Then
             Stiffeners.Show()
