@@ -595,13 +595,13 @@ Public Class LateralTrusses
     End Sub
 
     ''' <summary>
-    ''' The form closes whether or not the checks passed. Entries that fail them are simply not
-    ''' stored.
+    ''' The form stays open when the checks fail. Entries that fail them are not stored.
     ''' </summary>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         'Prepare for saving
         Button12_Click(New Object, New System.EventArgs)
         Button8_Click(New Object, New System.EventArgs)
+        If hasError1 + hasError2 + hasError3 > 0 Then Exit Sub
 
         'Close the form
         Me.Close()
@@ -637,6 +637,7 @@ Public Class LateralTrusses
         'Prepare for saving
         Button12_Click(New Object, New System.EventArgs)
         Button8_Click(New Object, New System.EventArgs)
+        If hasError1 + hasError2 + hasError3 > 0 Then Exit Sub
 
         'Close the form
         Me.Close()
