@@ -454,12 +454,13 @@ Public Class Additional_Supports
     End Sub
 
     ''' <summary>
-    ''' Validation messages are shown and a save is attempted, but the form closes and moves on
-    ''' whether or not the save succeeded.
+    ''' Validation messages are shown and a save is attempted; the form stays open when the save
+    ''' fails.
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Button9_Click(New Object(), New EventArgs())
         Button5_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
 
         Me.Close()
         If HasAdditionalKeyPoints = 1 Then
@@ -477,6 +478,7 @@ Public Class Additional_Supports
         ' Browse to the previous option
         Button9_Click(New Object(), New EventArgs())
         Button5_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
 
         ' Closing the actual form
