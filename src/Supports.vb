@@ -38,6 +38,7 @@ Public Class Supports
                 Next
                 TabControl1.SelectTab(0) 'Select tab 1
                 TabControl1.SelectedTab.Text = "1" 'Set the text of the selected tab
+                DataGridView2.Rows.Clear()
                 'Fill DataGridView2 with data
                 For n = 0 To Nsupports(0) - 1 'Fill supports for first girder
                     DataGridView2.Rows.Add(1)
