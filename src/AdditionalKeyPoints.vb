@@ -47,6 +47,7 @@ Public Class AdditionalKeyPoints
                 TabControl1.SelectedTab.Text = "1"
 
                 ' Only girder 1's points are loaded here, because tab 0 is selected.
+                DataGridView2.Rows.Clear()
                 For k = 0 To NadditionalKeyPoints(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2(0, k).Value = k + 1
