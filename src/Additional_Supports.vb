@@ -52,6 +52,7 @@ Public Class Additional_Supports
                 ' Recover the second dataGridview information for the first tab
                 Dim k1 As Integer
                 ' row information
+                DataGridView2.Rows.Clear()
                 For k1 = 0 To NaddSupports(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, k1).Value = CType(k1 + 1, Object)
