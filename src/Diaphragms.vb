@@ -46,6 +46,7 @@ Public Class Diaphragms
                 TabControl1.SelectedTab.Text = "1"
                 ' Only girder 1's rows are filled here because tab 0 is selected; the other
                 ' girders load when their tab is selected.
+                DataGridView2.Rows.Clear()
                 For L = 0 To Ndiaphragms(0) - 1  'Number of diaphragms per girder
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, L).Value = L + 1
