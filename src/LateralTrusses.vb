@@ -33,6 +33,7 @@ Public Class LateralTrusses
 
                 ' Only girder 0 is loaded here. Other girders are filled when their tab is
                 ' selected.
+                Me.DataGridView2.Rows.Clear()
                 For i As Integer = 0 To NlateralTrusses(0) - 1
 
                     Me.DataGridView2.Rows.Add(1)
