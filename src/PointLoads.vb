@@ -43,6 +43,7 @@ Public Class PointLoads
                 Dim k As Integer
                 ' Only girder 0's rows are restored here, since tab 0 is selected. Other girders
                 ' fill in when their tab is selected.
+                DataGridView2.Rows.Clear()
                 For k = 0 To NpointLoads(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, k).Value = k + 1
