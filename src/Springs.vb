@@ -55,6 +55,7 @@ Public Class Springs
 
 
                 ' Only girder 1 is shown on load, matching the tab selected just above.
+                DataGridView2.Rows.Clear()
                 For j = 0 To Nsprings(0) - 1
 
                     DataGridView2.Rows.Add(1)
