@@ -50,6 +50,7 @@ Public Class Struts
                 TabControl1.SelectedTab.Text = "1"
 
                 ' The strut grid shows girder 0 because tab 0 was just selected.
+                DataGridView2.Rows.Clear()
                 For T = 0 To Nstruts(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, T).Value = T + 1
