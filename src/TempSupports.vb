@@ -42,6 +42,7 @@ Public Class TempSupports
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
                 Dim kk As Integer
+                DataGridView2.Rows.Clear()
                 For kk = 0 To NtempSupports(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, kk).Value = kk + 1
