@@ -47,6 +47,7 @@ Public Class DappedEnds
                 TabControl1.SelectTab(0)
                 TabControl1.SelectedTab.Text = "1"
 
+                DataGridView2.Rows.Clear()
                 'Load dapped ends for first girder in table
                 For i = 0 To NdappedEnds(0) - 1
                     DataGridView2.Rows.Add(1)
