@@ -243,4 +243,16 @@ Public Class CrossFramesTests
         Assert.True(IsOpen("LateralTrusses"))
     End Sub
 
+    <Fact>
+    Public Sub NextWithADiaphragmBeyondTheGirderKeepsTheFormAndTheEntry()
+        NewTwoGirderModel()
+        HasDiaphragms = 1
+        Dim form As New Diaphragms()
+        form.Show()
+        form.DataGridView2.Item(1, 0).Value = "121"
+        Assert.Contains("The diaphragms must be located somewhere between the ends of the girder", Press(form, "Button4_Click"))
+        Assert.True(form.Visible)
+        Assert.Equal("121", CStr(form.DataGridView2.Item(1, 0).Value))
+    End Sub
+
 End Class
