@@ -47,6 +47,7 @@ Public Class AdditionalKeyPoints
                 TabControl1.SelectedTab.Text = "1"
 
                 ' Only girder 1's points are loaded here, because tab 0 is selected.
+                DataGridView2.Rows.Clear()
                 For k = 0 To NadditionalKeyPoints(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2(0, k).Value = k + 1
@@ -409,6 +410,9 @@ Public Class AdditionalKeyPoints
 
         'SAVE LAST GIRDERS/REGIONS DATA
         Button9_Click(New Object, New EventArgs)
+        If hasError1 > 0 Or hasError2 > 0 Then
+            Exit Sub
+        End If
         Button5_Click(New Object, New EventArgs)
 
         Me.Close()

@@ -52,6 +52,7 @@ Public Class Additional_Supports
                 ' Recover the second dataGridview information for the first tab
                 Dim k1 As Integer
                 ' row information
+                DataGridView2.Rows.Clear()
                 For k1 = 0 To NaddSupports(0) - 1
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, k1).Value = CType(k1 + 1, Object)
@@ -454,12 +455,13 @@ Public Class Additional_Supports
     End Sub
 
     ''' <summary>
-    ''' Validation messages are shown and a save is attempted, but the form closes and moves on
-    ''' whether or not the save succeeded.
+    ''' Validation messages are shown and a save is attempted; the form stays open when the save
+    ''' fails.
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Button9_Click(New Object(), New EventArgs())
         Button5_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
 
         Me.Close()
         If HasAdditionalKeyPoints = 1 Then
@@ -477,6 +479,7 @@ Public Class Additional_Supports
         ' Browse to the previous option
         Button9_Click(New Object(), New EventArgs())
         Button5_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
 
         ' Closing the actual form
@@ -635,7 +638,7 @@ Public Class Additional_Supports
     Private Sub PasteClipboard()
         Try
             Dim s As String = Clipboard.GetText()
-            Dim lines As String() = s.Split(Chr(13))
+            Dim lines As String() = s.TrimEnd(Chr(10)).Split(Chr(13))
             Dim iRow As Integer = DataGridView2.SelectedCells.Item(0).RowIndex
             Dim iStartCol As Integer = DataGridView2.SelectedCells.Item(0).ColumnIndex
             Dim oCells As DataGridViewCell

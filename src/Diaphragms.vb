@@ -46,6 +46,7 @@ Public Class Diaphragms
                 TabControl1.SelectedTab.Text = "1"
                 ' Only girder 1's rows are filled here because tab 0 is selected; the other
                 ' girders load when their tab is selected.
+                DataGridView2.Rows.Clear()
                 For L = 0 To Ndiaphragms(0) - 1  'Number of diaphragms per girder
                     DataGridView2.Rows.Add(1)
                     DataGridView2.Item(0, L).Value = L + 1
@@ -389,12 +390,13 @@ Public Class Diaphragms
     End Sub
 
     ''' <summary>
-    ''' The form closes even when the checks fail; invalid entries are reported but not stored. The
+    ''' The form stays open when the checks fail; invalid entries are reported but not stored. The
     ''' next screen is the first enabled one in this fixed order, with Segments as the fallback.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         If HasKframes = 1 Then
             Kframes.Show()
@@ -434,6 +436,7 @@ Public Class Diaphragms
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Button9_Click(New Object, New EventArgs)
         Button3_Click(New Object, New EventArgs)
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         If HasStiffeners = 1 Then
             Stiffeners.Show()
@@ -520,7 +523,7 @@ Public Class Diaphragms
             insertCol = DataGridView2.SelectedCells(0).ColumnIndex
             ' Rows are split on carriage return only. With Windows line ends each later row starts
             ' with a line feed, which TrimStart removes.
-            pastedRows = s.Split(Chr(13))
+            pastedRows = s.TrimEnd(Chr(10)).Split(Chr(13))
 
 
             For r = 0 To pastedRows.Length - 1

@@ -33,6 +33,7 @@ Public Class LateralTrusses
 
                 ' Only girder 0 is loaded here. Other girders are filled when their tab is
                 ' selected.
+                Me.DataGridView2.Rows.Clear()
                 For i As Integer = 0 To NlateralTrusses(0) - 1
 
                     Me.DataGridView2.Rows.Add(1)
@@ -595,13 +596,13 @@ Public Class LateralTrusses
     End Sub
 
     ''' <summary>
-    ''' The form closes whether or not the checks passed. Entries that fail them are simply not
-    ''' stored.
+    ''' The form stays open when the checks fail. Entries that fail them are not stored.
     ''' </summary>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         'Prepare for saving
         Button12_Click(New Object, New System.EventArgs)
         Button8_Click(New Object, New System.EventArgs)
+        If hasError1 + hasError2 + hasError3 > 0 Then Exit Sub
 
         'Close the form
         Me.Close()
@@ -637,6 +638,7 @@ Public Class LateralTrusses
         'Prepare for saving
         Button12_Click(New Object, New System.EventArgs)
         Button8_Click(New Object, New System.EventArgs)
+        If hasError1 + hasError2 + hasError3 > 0 Then Exit Sub
 
         'Close the form
         Me.Close()
@@ -914,7 +916,7 @@ Public Class LateralTrusses
             s = Clipboard.GetText()
             ' Splitting on CR leaves a leading LF on every line after the first, and TrimStart
             ' removes it.
-            parts = s.Split(vbCr)
+            parts = s.TrimEnd(ControlChars.Lf).Split(vbCr)
             originRow = DataGridView2.SelectedCells.Item(0).RowIndex
             originCol = DataGridView2.SelectedCells.Item(0).ColumnIndex
 

@@ -55,6 +55,7 @@ Public Class Springs
 
 
                 ' Only girder 1 is shown on load, matching the tab selected just above.
+                DataGridView2.Rows.Clear()
                 For j = 0 To Nsprings(0) - 1
 
                     DataGridView2.Rows.Add(1)
@@ -694,7 +695,8 @@ Public Class Springs
 
         Button5_Click(New Object(), New EventArgs())
 
-        ' The form closes and the next screen opens whether or not the save passed.
+        ' The form stays open when the save did not pass.
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
 
         ' The first flag set decides which screen comes next.
@@ -723,6 +725,7 @@ Public Class Springs
 
         Button5_Click(New Object(), New EventArgs())
 
+        If hasError1 + hasError2 > 0 Then Exit Sub
         Me.Close()
         ' Goes back to the nearest earlier screen whose flag is set, checking from the latest to
         ' the earliest, and falls back to Define.
@@ -970,7 +973,7 @@ Public Class Springs
             Dim s = Clipboard.GetText()
             ' Text copied from a spreadsheet ends each line with CR LF. After splitting on CR, the
             ' LF stays at the start of the next line and is removed by TrimStart below.
-            Dim lines() As String = s.Split(ControlChars.Cr)
+            Dim lines() As String = s.TrimEnd(ControlChars.Lf).Split(ControlChars.Cr)
 
             ' Pasting starts at the first selected cell.
             Dim iRow As Integer = DataGridView2.SelectedCells(0).RowIndex

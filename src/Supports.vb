@@ -38,6 +38,7 @@ Public Class Supports
                 Next
                 TabControl1.SelectTab(0) 'Select tab 1
                 TabControl1.SelectedTab.Text = "1" 'Set the text of the selected tab
+                DataGridView2.Rows.Clear()
                 'Fill DataGridView2 with data
                 For n = 0 To Nsupports(0) - 1 'Fill supports for first girder
                     DataGridView2.Rows.Add(1)
@@ -239,10 +240,10 @@ Public Class Supports
                 Else
                     Try
                         For k = 0 To DataGridView1.Item(1, tabind).Value - 1
-                            ' Spacing is L/n, so the last support sits at (n-1)L/n rather than at
-                            ' the girder end. For example, n = 5 on a 100 ft girder gives 0, 20,
-                            ' 40, 60 and 80 ft. Row 0 is then reset to a pin at 0.
-                            DataGridView2.Item(1, k).Value = (k * Lengths(tabind)) / (DataGridView1.Item(1, tabind).Value)
+                            ' Spacing is L/(n-1), so the last support sits at the girder end.
+                            ' For example, n = 5 on a 100 ft girder gives 0, 25, 50, 75 and
+                            ' 100 ft. Row 0 is then reset to a pin at 0.
+                            DataGridView2.Item(1, k).Value = (k * Lengths(tabind)) / (DataGridView1.Item(1, tabind).Value - 1)
                             DataGridView2.Item(2, k).Value = 0
                         Next
                         DataGridView2.Item(1, 0).Value = 0.0F
@@ -467,9 +468,9 @@ Public Class Supports
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         'Save all the stuff 
         Button9_Click(New Object(), New EventArgs())
-        ' Button3 stores only valid entries. The form closes and moves on even when the checks
-        ' fail, leaving the last valid save in the arrays.
+        ' Button3 stores only valid entries. The form stays open when the checks fail.
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         'Display form
         Me.Close()
         ' The first flag equal to 1 picks the next form, in this fixed order. With no flag set,
@@ -499,8 +500,9 @@ Public Class Supports
         'This procedure allows to go to the previous form
         'Save all the stuff
         Button9_Click(New Object(), New EventArgs())
-        ' As with Next, invalid entries are not stored, but the form still closes.
+        ' As with Next, invalid entries are not stored and the form stays open.
         Button3_Click(New Object(), New EventArgs())
+        If hasError1 + hasError2 > 0 Then Exit Sub
         'Display previous form
         Me.Close()
         Define.Show()
@@ -573,7 +575,7 @@ Public Class Supports
             Dim strings As String = Clipboard.GetText()
             ' Excel text uses CR LF line ends. Splitting on CR leaves an LF at the start of each
             ' later line, which TrimStart removes from its first cell.
-            Dim lines As String() = strings.Split(vbCr) ' Get clipboard data in lines
+            Dim lines As String() = strings.TrimEnd(ControlChars.Lf).Split(vbCr) ' Get clipboard data in lines
             Dim cells As String()
             Dim i, j, row, col As Integer
             ' get start columns and rows in table to fill

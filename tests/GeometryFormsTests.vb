@@ -77,6 +77,10 @@ Public Class GeometryFormsTests
         curvatureAgain.Show()
         Assert.Equal("650", curvatureAgain.TextBox1.Text)
         Assert.True(curvatureAgain.RadioButton2.Checked)
+        ' Leaving the girder count box with the count unchanged keeps the read girder lengths.
+        Dim spacingAgain As New Spacing()
+        spacingAgain.Show()
+        Press(spacingAgain, "NumericUpDown1_Leave")
         Dim spanAgain As New Span()
         spanAgain.Show()
         Assert.Equal({"200", "203.5"}, {CStr(spanAgain.DataGridView1.Item(1, 0).Value), CStr(spanAgain.DataGridView1.Item(1, 1).Value)})
@@ -175,6 +179,19 @@ Public Class GeometryFormsTests
         deck.TextBox4.Text = "0"
         Assert.Empty(Press(deck, "Button2_Click"))
         Assert.Equal({0.0, 9.0, 3.0, 0.0}, {DeckElevation, DT, LeftOverhangWidth, RightOverhangWidth})
+        OpenForm(Of Span)()
+        CloseAllForms()
+    End Sub
+
+    <Fact>
+    Public Sub DefineKeepsTheGravityOrientationOfAnOpenedSingleGirderModel()
+        NewModel()
+        NewOrExisting = 2 : GravityOrientation = 2 : E = 29000 : Nu = 0.3 : GammaS = 490 : Lengths = {100.0}
+        Dim define As New Define()
+        define.Show()
+
+        Assert.Empty(Press(define, "Button2_Click"))
+        Assert.Equal(2, GravityOrientation)
         OpenForm(Of Span)()
         CloseAllForms()
     End Sub
