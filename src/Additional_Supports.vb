@@ -29,11 +29,11 @@ Public Class Additional_Supports
                 DataGridView1.RowCount = ngirders
                 Dim k As Integer
                 For k = 1 To ngirders
-                    DataGridView1.Item(0, k - 1).Value = CType(k, Object)
+                    DataGridView1.Item(0, k - 1).Value = k
                 Next k
 
                 For k = 0 To ngirders - 1
-                    DataGridView1(1, k).Value = CType(NaddSupports(k), Object)
+                    DataGridView1(1, k).Value = NaddSupports(k)
                 Next k
 
                 ' Recover the TabControl information
@@ -55,14 +55,14 @@ Public Class Additional_Supports
                 DataGridView2.Rows.Clear()
                 For k1 = 0 To NaddSupports(0) - 1
                     DataGridView2.Rows.Add(1)
-                    DataGridView2.Item(0, k1).Value = CType(k1 + 1, Object)
+                    DataGridView2.Item(0, k1).Value = k1 + 1
                 Next k1
                 ' cell information
                 For k1 = 0 To NaddSupports(0) - 1
-                    DataGridView2(1, k1).Value = CType(AddSupports(0, k1, 0), Object)
-                    DataGridView2(2, k1).Value = CType(AddSupports(0, k1, 1), Object)
-                    DataGridView2(3, k1).Value = CType(AddSupports(0, k1, 2), Object)
-                    DataGridView2(4, k1).Value = CType(AddSupports(0, k1, 3), Object)
+                    DataGridView2(1, k1).Value = AddSupports(0, k1, 0)
+                    DataGridView2(2, k1).Value = AddSupports(0, k1, 1)
+                    DataGridView2(3, k1).Value = AddSupports(0, k1, 2)
+                    DataGridView2(4, k1).Value = AddSupports(0, k1, 3)
                 Next k1
             Catch ex As Exception
             End Try
@@ -83,7 +83,7 @@ Public Class Additional_Supports
             Try
                 Dim k As Integer
                 For k = 1 To ngirders
-                    DataGridView1.Item(1, k - 1).Value = CType(1, Object)
+                    DataGridView1.Item(1, k - 1).Value = 1
                 Next k
             Catch ex As Exception
             End Try
@@ -96,13 +96,13 @@ Public Class Additional_Supports
             ' Preset the first support information
             Try
                 ' Location
-                DataGridView2.Item(1, 0).Value = CType(Lengths(0) / 2.0, Object)
+                DataGridView2.Item(1, 0).Value = Lengths(0) / 2.0
                 ' Location on the cross-section
-                DataGridView2.Item(2, 0).Value = CType(2, Object)
+                DataGridView2.Item(2, 0).Value = 2
                 ' Calculation direction
-                DataGridView2.Item(3, 0).Value = CType(3, Object)
+                DataGridView2.Item(3, 0).Value = 3
                 ' Skew angle
-                DataGridView2.Item(4, 0).Value = CType(0, Object)
+                DataGridView2.Item(4, 0).Value = 0
             Catch ex As Exception
             End Try
         End If
@@ -114,7 +114,7 @@ Public Class Additional_Supports
         DataGridView1.RowCount = ngirders
         Dim j As Integer
         For j = 1 To ngirders
-            DataGridView1.Item(0, j - 1).Value = CType(j, Object)
+            DataGridView1.Item(0, j - 1).Value = j
         Next j
         ' Initialization of the TabControl1
         Dim k As Integer
@@ -182,7 +182,7 @@ Public Class Additional_Supports
                 DataGridView2.Rows.Clear()
                 For j = 1 To num
                     DataGridView2.Rows.Add(1)
-                    DataGridView2.Item(0, j - 1).Value = CType(j, Object)
+                    DataGridView2.Item(0, j - 1).Value = j
                 Next j
 
                 ' Only the first NaddSupports(k) rows get stored data. If the count grew, the
@@ -191,10 +191,10 @@ Public Class Additional_Supports
                 Try
                     ' Fill the table with existing support data (if any was previously saved)
                     While i5 < NaddSupports(k)
-                        DataGridView2(1, i5).Value = CType(AddSupports(k, i5, 0), Object)    ' Location along the girder
-                        DataGridView2(2, i5).Value = CType(AddSupports(k, i5, 1), Object)    ' Location on the CR-Section
-                        DataGridView2(3, i5).Value = CType(AddSupports(k, i5, 2), Object)    ' Direction
-                        DataGridView2(4, i5).Value = CType(AddSupports(k, i5, 3), Object)    ' Angle
+                        DataGridView2(1, i5).Value = AddSupports(k, i5, 0)    ' Location along the girder
+                        DataGridView2(2, i5).Value = AddSupports(k, i5, 1)    ' Location on the CR-Section
+                        DataGridView2(3, i5).Value = AddSupports(k, i5, 2)    ' Direction
+                        DataGridView2(4, i5).Value = AddSupports(k, i5, 3)    ' Angle
                         i5 = i5 + 1
                     End While
                 Catch ex As Exception
@@ -248,11 +248,11 @@ Public Class Additional_Supports
                 End While
 
                 While i2 < NaddSupports(ptab)
-                    DataGridView2.Item(0, i2).Value = CType(i2 + 1, Object)
-                    DataGridView2(1, i2).Value = CType(AddSupports(ptab, i2, 0), Object)    ' Location along the girder
-                    DataGridView2(2, i2).Value = CType(AddSupports(ptab, i2, 1), Object)    ' Location on the Cross-section
-                    DataGridView2(3, i2).Value = CType(AddSupports(ptab, i2, 2), Object)    ' Direction
-                    DataGridView2(4, i2).Value = CType(AddSupports(ptab, i2, 3), Object)    ' Skew angle
+                    DataGridView2.Item(0, i2).Value = i2 + 1
+                    DataGridView2(1, i2).Value = AddSupports(ptab, i2, 0)    ' Location along the girder
+                    DataGridView2(2, i2).Value = AddSupports(ptab, i2, 1)    ' Location on the Cross-section
+                    DataGridView2(3, i2).Value = AddSupports(ptab, i2, 2)    ' Direction
+                    DataGridView2(4, i2).Value = AddSupports(ptab, i2, 3)    ' Skew angle
                     i2 = i2 + 1
                 End While
             End If
@@ -393,7 +393,7 @@ Public Class Additional_Supports
             Try
                 ' Save the number of additional suppports
                 For j = 0 To ngirders - 1
-                    NaddSupports(j) = CType(CType(DataGridView1(1, j).Value, Object), Integer)
+                    NaddSupports(j) = CType(DataGridView1(1, j).Value, Integer)
                 Next j
             Catch ex As Exception
             End Try
