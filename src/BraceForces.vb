@@ -19,7 +19,7 @@ Public Class BraceForces
         Chart1.Hide()
         ' Steps run from 1, the designer minimum, to Nanalyses + Npours. Maximum is set before
         ' Value because NumericUpDown rejects a Value above Maximum.
-        NumericUpDown4.Maximum = CInt(Variables.Nanalyses + Variables.Npours)
+        NumericUpDown4.Maximum = Variables.Nanalyses + Variables.Npours
         NumericUpDown4.Value = 1
 
         ' The designer series is removed so that the chart and legend list only the bay series
