@@ -237,7 +237,7 @@ Public Class ChartsDisplacements
             Graphic1.Dispose()
             ImageBitmap1.Dispose()
             ImageBitmap1 = New Bitmap(Rectangle1.Width, Rectangle1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
-            Graphic1 = DirectCast(System.Drawing.Graphics.FromImage(ImageBitmap1), System.Drawing.Graphics)
+            Graphic1 = System.Drawing.Graphics.FromImage(ImageBitmap1)
             Graphic1.CopyFromScreen(0, 0, 0, 0, Rectangle1.Size, CopyPixelOperation.SourceCopy)
             ' Saving the same step, component and location again overwrites the file.
             Try
