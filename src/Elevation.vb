@@ -419,7 +419,7 @@ Public Class Elevation
 
             ' Splitting on CR alone leaves the LF of CRLF at the start of the next line. The trim
             ' below and TrimStart remove it.
-            sl = s.Split(New Char() {CType(ControlChars.Cr, Char)})
+            sl = s.Split(New Char() {ControlChars.Cr})
             ir = DataGridView1.SelectedCells(0).RowIndex
             ic = DataGridView1.SelectedCells(0).ColumnIndex
 
@@ -427,7 +427,7 @@ Public Class Elevation
                 ' Blank lines are skipped, such as the trailing newline a spreadsheet copy ends
                 ' with.
                 If Not sl(r).Trim(ControlChars.Lf) = "" Then
-                    sc = sl(r).Split(New Char() {CType(ControlChars.Tab, Char)})
+                    sc = sl(r).Split(New Char() {ControlChars.Tab})
                     c = ic
                     ' A paste starting in the segment-number column is ignored entirely.
                     If c <= 0 Then
