@@ -514,7 +514,6 @@ Public Class Diaphragms
 
             s = Clipboard.GetText()
 
-            Dim pastedRow() As String
             Dim r As Integer
             Dim myCells() As String
             Dim i As Integer
