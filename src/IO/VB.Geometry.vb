@@ -11,7 +11,6 @@ Partial Module VB
         Dim nTriples As Double = 0
         Dim DelimiterChars() As String = {" "}
         Dim theReader As StreamReader
-        Dim theOutput As String
         Dim StrArray() As String
 
         'II. SOLID
