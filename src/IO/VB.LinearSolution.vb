@@ -11,10 +11,8 @@ Partial Module VB
     Sub WriteScaledLinearElasticSln()
         Try
 
-        Dim count1 As Integer
-        Dim line1, line11, line2, line3, word1, word2, word3 As String
-        Dim aword1() As String
-        Dim dum1, dum2, dum3, i, kk, k As Integer
+        Dim line1, line11, line2 As String
+        Dim dum1, dum2, dum3, i, kk As Integer
         Dim nd(,) As Integer
         Dim dum4, dum5 As Integer
         Dim file1 As System.IO.StreamReader
