@@ -157,7 +157,7 @@ Public Class LateralTrusses
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim i, j, h, k, n As Integer
+        Dim i, j, h As Integer
 
         'Check if the user has entered a value of lateral trusses to the girders
         'In positive integers
@@ -425,7 +425,7 @@ Public Class LateralTrusses
     ''' stores the selected girder only when all three pass.
     ''' </summary>
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        Dim i, j, k, m, n, tempCount As Integer
+        Dim i, k, m, n, tempCount As Integer
 
         'Check if the user has entered a value of lateral trusses to the girders
         'In positive integers
@@ -687,7 +687,7 @@ Public Class LateralTrusses
     ''' only when the earlier ones passed. Nothing is stored here.
     ''' </summary>
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
-        Dim i, j, k, tempCount As Integer
+        Dim i As Integer
 
         'Check if the user has entered a value of lateral trusses to the girders
         'In positive integers
@@ -829,7 +829,6 @@ Public Class LateralTrusses
     ''' </summary>
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         Dim i As Integer
-        Dim c As Control
         'Zip in between rows
 
         i = Convert.ToInt32(TextBox3.Text) + 1
