@@ -111,7 +111,7 @@ Public Class Splices
 
         DataGridView1.RowCount = Ngirders
 
-        Dim j, i As Integer
+        Dim i As Integer
         For i = 1 To Ngirders
             DataGridView1.Item(0, i - 1).Value = i
         Next
