@@ -7,7 +7,7 @@ Public Class Struts
 
 #Disable Warning BC42105 ' Function doesn't return a value on all code paths
     Private Sub Struts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim k, T, i, j, t1, t2 As Integer
+        Dim k, T, i As Integer
 
         ' Resets the toggle for the spacing panel so Button8 first shows it, since all the panel's
         ' controls start hidden.
@@ -215,7 +215,7 @@ Public Class Struts
     End Sub
 
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim m, n, i, j As Integer
+        Dim m, i, j As Integer
 
         ' The grid is rebuilt from Nstruts and Struts for the newly selected girder, so unsaved
         ' edits on the previous tab are lost here.
@@ -280,7 +280,7 @@ Public Class Struts
     ''' Button9.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim i, j, k As Integer, N As Integer, t1, t2 As Integer
+        Dim i, j, k As Integer, N As Integer, t1 As Integer
 
 
         Try
@@ -463,7 +463,7 @@ Public Class Struts
     ''' counts, then locations, then area.
     ''' </summary>
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        Dim j, i, N As Integer
+        Dim j As Integer
 
         Try
             hasError1 = 0
