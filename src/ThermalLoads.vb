@@ -207,7 +207,7 @@ Public Class ThermalLoads
     Private Sub PasteClipboard()
         Dim s As String
         Dim cells() As String
-        Dim c, r, i, j, iR, iC As Int32
+        Dim c, r, i, iR, iC As Int32
         Dim lines() As String
 
         Try
