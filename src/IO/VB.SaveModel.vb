@@ -500,7 +500,6 @@ Partial Module VB
             For ai = 0 To Ngirders - 1
                 For in_ = 0 To Nstruts(ai) - 1
                     Struts_Y(ul) = Variables.Struts(ai, in_)
-                    Struts_Y(ul) = Variables.Struts(ai, in_)
                     ul = ul + 1
                 Next
             Next
