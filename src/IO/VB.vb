@@ -836,7 +836,6 @@ Partial Module VB
                 For i = 0 To Ngirders - 1
                     For j = 0 To Nstruts(i) - 1
                         Struts_Y(h) = Variables.Struts(i, j)
-                        Struts_Y(h) = Variables.Struts(i, j)
                         h += 1
                     Next j
                 Next i
