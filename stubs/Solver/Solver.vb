@@ -22,7 +22,7 @@ Module Solver
 
     Function Main() As Integer
         Try
-            If Path.DirectorySeparatorChar = "\"c Then Directory.CreateDirectory("C:\Temp")
+            If Path.DirectorySeparatorChar = "\"c Then Directory.CreateDirectory(Tmp)
             ReadInput(Tmp & "INPUT_PRO.in")
             BuildStations()
             Dim np = Pf.GetLength(0)
