@@ -665,10 +665,10 @@ Public Class LateralTrusses
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ' Orientation 1 is a bottom lateral truss and 2 is a top one, matching the only two values
         ' the checks accept.
-        Dim I_DontLikeThis As String
-        I_DontLikeThis = "For a bottom lateral truss (whose ends are connected to the adjacent girders bottom flanges), select '1'; for a top lateral truss (whose ends are attached to the adjacent girders top flanges), select '2'."
+        Dim message As String
+        message = "For a bottom lateral truss (whose ends are connected to the adjacent girders bottom flanges), select '1'; for a top lateral truss (whose ends are attached to the adjacent girders top flanges), select '2'."
 
-        MessageBox.Show(I_DontLikeThis, "Girder Bridge", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(message, "Girder Bridge", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
