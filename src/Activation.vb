@@ -165,7 +165,7 @@ Public Class Activation
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         'Here we are validatng the values 
-        Dim Readim As Integer
+        Dim row As Integer
         Dim TabNumberActivation As Integer
         Dim A As Integer
 
@@ -198,11 +198,11 @@ Public Class Activation
                 ' NtempSupportsAll, so it must be reset if either count changes later.
                 If TempSupportsActive Is Nothing Then ReDim TempSupportsActive(Nanalyses - 1, NtempSupportsAll - 1)
 
-                For Readim = 0 To NtempSupportsAll - 1
+                For row = 0 To NtempSupportsAll - 1
 
                     ' Only the selected stage's row of TempSupportsActive is written; other stages
                     ' keep what they had.
-                    TempSupportsActive(TabNumberActivation, Readim) = DataGridView1.Item(2, Readim).Value
+                    TempSupportsActive(TabNumberActivation, row) = DataGridView1.Item(2, row).Value
 
                 Next
 
@@ -508,13 +508,13 @@ Public Class Activation
     ''' </summary>
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         'Here we are validatng the values 
-        Dim Readim As Integer
+        Dim row As Integer
 
         Try
             hasError = 0
-            For Readim = 0 To NtempSupportsAll - 1
+            For row = 0 To NtempSupportsAll - 1
 
-                If Not (DataGridView1.Item(2, Readim).Value = 0 Or DataGridView1.Item(2, Readim).Value = 1) Then
+                If Not (DataGridView1.Item(2, row).Value = 0 Or DataGridView1.Item(2, row).Value = 1) Then
                     hasError = hasError + 1
                 End If
             Next
