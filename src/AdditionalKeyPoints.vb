@@ -110,7 +110,7 @@ Public Class AdditionalKeyPoints
         Dim i As Integer
         Dim m As Integer
         Dim j As Integer
-        Dim TabNomber As Integer
+        Dim TabNumber As Integer
         Dim NumberOfKeyPoints As Integer
 
 
@@ -160,10 +160,10 @@ Public Class AdditionalKeyPoints
                 ReDim Variables.AdditionalKeyPoints(0 To Ngirders - 1, 0 To 100) 'the farest location is Length + End1
             End If
 
-            TabNomber = TabControl1.SelectedIndex
+            TabNumber = TabControl1.SelectedIndex
             ' The tab index doubles as the row index in DataGridView1, so tab i belongs to girder
             ' i+1.
-            NumberOfKeyPoints = DataGridView1(1, TabNomber).Value
+            NumberOfKeyPoints = DataGridView1(1, TabNumber).Value
             'CREATE NUMBER OF KEY POINT ROWS IN DATAGRIDVIEW2
             DataGridView2.Rows.Clear()
 
@@ -178,8 +178,8 @@ Public Class AdditionalKeyPoints
             Try
                 ' l starts at 0 by default. Only the saved count is filled, so raising a count
                 ' from 2 to 4 leaves rows 3 and 4 empty.
-                While l < NadditionalKeyPoints(TabNomber)
-                    DataGridView2(1, l).Value = Variables.AdditionalKeyPoints(TabNomber, l)
+                While l < NadditionalKeyPoints(TabNumber)
+                    DataGridView2(1, l).Value = Variables.AdditionalKeyPoints(TabNumber, l)
                     l += 1
                 End While
             Catch ex As Exception
@@ -212,7 +212,7 @@ Public Class AdditionalKeyPoints
     ''' DataGridView1.
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
-        Dim TabNomber As Integer
+        Dim TabNumber As Integer
         Dim x As Integer
         Dim y As Integer
 
@@ -220,26 +220,26 @@ Public Class AdditionalKeyPoints
         DataGridView2.CancelEdit()
         DataGridView2.Rows.Clear()
 
-        TabNomber = TabControl1.SelectedIndex
+        TabNumber = TabControl1.SelectedIndex
 
         'INITIALIZATION
         x = 0
         y = 0
 
         Try
-            If NadditionalKeyPoints(TabNomber) > 0 Then
+            If NadditionalKeyPoints(TabNumber) > 0 Then
 
                 'SET EMPTY ROWS
-                While x < NadditionalKeyPoints(TabNomber)
+                While x < NadditionalKeyPoints(TabNumber)
                     DataGridView2.Rows.Add(1)
                     x += 1
                 End While
 
 
                 'INPUT DATA INTO CELLS
-                While y < NadditionalKeyPoints(TabNomber)
+                While y < NadditionalKeyPoints(TabNumber)
                     DataGridView2(0, y).Value = y + 1
-                    DataGridView2(1, y).Value = Variables.AdditionalKeyPoints(TabNomber, y)
+                    DataGridView2(1, y).Value = Variables.AdditionalKeyPoints(TabNumber, y)
                     y += 1
                 End While
             End If
@@ -299,7 +299,7 @@ Public Class AdditionalKeyPoints
         Dim j As Integer
         Dim m As Integer
         Dim k As Integer
-        Dim TabNomber As Integer
+        Dim TabNumber As Integer
         Dim NumberOfKeyPoints As Integer
 
         'NUMBER OF ADDITIONAL KEY POINTS INPUT
@@ -350,15 +350,15 @@ Public Class AdditionalKeyPoints
             'DEFINE HORIZONTAL CNTL POINTS
             'CANCEL PREVIOUS DATA
             'ADD YPOSITION INPUT
-            TabNomber = TabControl1.SelectedIndex  '0...n
-            NumberOfKeyPoints = DataGridView1(1, TabNomber).Value 'THE LAST LINE IS NOT INCLUDED
+            TabNumber = TabControl1.SelectedIndex  '0...n
+            NumberOfKeyPoints = DataGridView1(1, TabNumber).Value 'THE LAST LINE IS NOT INCLUDED
             'Cancel all previous data in the Add key points
             i = 0
             ' Slots 0 to 99 of the selected girder are zeroed before the new locations are
             ' written, so a shorter list leaves no old values behind. Slot 100 is not touched.
             While i < 100
                 Try
-                    Variables.AdditionalKeyPoints(TabNomber, i) = 0
+                    Variables.AdditionalKeyPoints(TabNumber, i) = 0
                 Catch ex As Exception
                 End Try
                 i += 1
@@ -366,7 +366,7 @@ Public Class AdditionalKeyPoints
             'ADD YPOSITION INPUT
             i = 0
             While i < NumberOfKeyPoints
-                Variables.AdditionalKeyPoints(TabNomber, i) = DataGridView2(1, i).Value
+                Variables.AdditionalKeyPoints(TabNumber, i) = DataGridView2(1, i).Value
                 i += 1
             End While
             ' Any value above 0 makes Load restore the saved data on the next visit.
