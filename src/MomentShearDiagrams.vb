@@ -872,7 +872,7 @@ Public Class MomentShearDiagrams
     ''' of the chart at that moment ends up in the image, and any exception is swallowed.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim ClientLenght As Integer
+        Dim ClientLength As Integer
         Dim ClientHeight As Integer
         Dim Rectangle As Rectangle
         Dim BMP As Bitmap
@@ -882,22 +882,22 @@ Public Class MomentShearDiagrams
 
             ' Border width on each side as drawn on screen: 8 with a usual frame, 0 with no window
             ' manager.
-            ClientLenght = PointToScreen(Point.Empty).X - Left
+            ClientLength = PointToScreen(Point.Empty).X - Left
             ' Title bar height plus top border: 31 with a usual frame.
             ClientHeight = PointToScreen(Point.Empty).Y - Top
 
             If DisplayMoment = 1 Then
                 ' For Chart1 at (12, 12), the form's left edge goes to -8 - 12 = -20 and its top
                 ' to -31 - 12 = -43, which puts the chart's corner at screen (0, 0).
-                Me.SetBounds(0 - ClientLenght - Chart1.Location.X, 0 - ClientHeight - Chart1.Location.Y, Me.Width, Me.Height)
+                Me.SetBounds(0 - ClientLength - Chart1.Location.X, 0 - ClientHeight - Chart1.Location.Y, Me.Width, Me.Height)
             ElseIf DisplayShear = 1 Then
-                Me.SetBounds(0 - ClientLenght - Chart2.Location.X, 0 - ClientHeight - Chart2.Location.Y, Me.Width, Me.Height)
+                Me.SetBounds(0 - ClientLength - Chart2.Location.X, 0 - ClientHeight - Chart2.Location.Y, Me.Width, Me.Height)
             ElseIf DisplayTorsion = 1 Then
-                Me.SetBounds(0 - ClientLenght - Chart3.Location.X, 0 - ClientHeight - Chart3.Location.Y, Me.Width, Me.Height)
+                Me.SetBounds(0 - ClientLength - Chart3.Location.X, 0 - ClientHeight - Chart3.Location.Y, Me.Width, Me.Height)
             ElseIf DisplayTorsion = 1 Then
-                Me.SetBounds(0 - ClientLenght - Chart4.Location.X, 0 - ClientHeight - Chart4.Location.Y, Me.Width, Me.Height)
+                Me.SetBounds(0 - ClientLength - Chart4.Location.X, 0 - ClientHeight - Chart4.Location.Y, Me.Width, Me.Height)
             ElseIf DisplayTorsion = 1 Then
-                Me.SetBounds(0 - ClientLenght - Chart5.Location.X, 0 - ClientHeight - Chart5.Location.Y, Me.Width, Me.Height)
+                Me.SetBounds(0 - ClientLength - Chart5.Location.X, 0 - ClientHeight - Chart5.Location.Y, Me.Width, Me.Height)
             End If
 
             If DisplayMoment = 1 Then
