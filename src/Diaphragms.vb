@@ -185,7 +185,7 @@ Public Class Diaphragms
             Try
                 While i < Ndiaphragms(ordenNdiaphg)
                     DataGridView2.Item(1, i).Value = Variables.Diaphragms(ordenNdiaphg, i)
-                    DataGriDview2.Item(2, i).Value = Diaphragms_Thickness(ordenNdiaphg, i)
+                    DataGridView2.Item(2, i).Value = Diaphragms_Thickness(ordenNdiaphg, i)
                     i += 1
                 End While
             Catch ex As Exception
