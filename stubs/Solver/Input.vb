@@ -6,7 +6,7 @@ Module Model
     Public Sec As New Dictionary(Of String, List(Of Double))
 
     ' The numbers of one section, read in order; a section shorter than its own counts is an input error.
-    Public Class Q
+    Public Class SectionReader
         Private Vals As List(Of Double), Pos As Integer, Name As String
         Sub New(nm As String)
             Name = nm
@@ -73,47 +73,47 @@ Module Model
         Next
         If Not ended Then Throw New InvalidDataException("no END line: the input file is incomplete")
 
-        Dim q = New Q("RADIUS")
-        Curved = New Q("ISCURVED").Int() = 1
+        Dim q = New SectionReader("RADIUS")
+        Curved = New SectionReader("ISCURVED").Int() = 1
         If q.Count >= 2 Then Rad = q.Num() : Orient = q.Int()
         If Rad <= 0 Then Curved = False
-        NG = New Q("NGIRDERS").Int()
-        q = New Q("SPACING") ' value k is the bay between girders k and k+1; the first is always 0
+        NG = New SectionReader("NGIRDERS").Int()
+        q = New SectionReader("SPACING") ' value k is the bay between girders k and k+1; the first is always 0
         Dim spv = If(q.Count >= NG, q.Take(NG), New Double(NG - 1) {})
         ReDim Offs(NG - 1)
         For k = 1 To NG - 1 : Offs(k) = Offs(k - 1) + spv(k) : Next
-        q = New Q("DECK") : q.Num() : DeckT = q.Num() : OverL = q.Num() : OverR = q.Num()
-        q = New Q("MATERIAL") : Es = q.Num() : Nu = q.Num() : GamS = q.Num() : q.Num() : q.Num() : GamC = q.Num()
-        q = New Q("SUPPORTS") : Sups = q.Recs(q.Int(), 3)
-        q = New Q("TEMPORARY SUPPORTS") : TSups = q.Recs(q.Int(), 4)
+        q = New SectionReader("DECK") : q.Num() : DeckT = q.Num() : OverL = q.Num() : OverR = q.Num()
+        q = New SectionReader("MATERIAL") : Es = q.Num() : Nu = q.Num() : GamS = q.Num() : q.Num() : q.Num() : GamC = q.Num()
+        q = New SectionReader("SUPPORTS") : Sups = q.Recs(q.Int(), 3)
+        q = New SectionReader("TEMPORARY SUPPORTS") : TSups = q.Recs(q.Int(), 4)
         ReDim FrA(1, 5)
         Frames = New List(Of Double())
         For f = 0 To 1
-            q = New Q(If(f = 0, "K-FRAMES", "X-FRAMES"))
+            q = New SectionReader(If(f = 0, "K-FRAMES", "X-FRAMES"))
             For Each r In q.Recs(q.Int(), 4) : Frames.Add({r(0), r(1), r(2), r(3), f + 1}) : Next
             For a = 0 To 5 : FrA(f, a) = q.Num() : Next ' top, top at supports, bottom, bottom sup., diagonal, diagonal sup.
         Next
-        q = New Q("EXTERNAL-K-FRAMES")
+        q = New SectionReader("EXTERNAL-K-FRAMES")
         Dim nx = q.Int(), locs = q.Take(2 * nx)
         ExtK = New List(Of Double())
         For i = 0 To nx - 1 : ExtK.Add({locs(2 * i), locs(2 * i + 1), 0, 0}) : Next
         For i = 0 To nx - 1 : ExtK(i)(2) = q.Num() : Next
         For i = 0 To nx - 1 : ExtK(i)(3) = q.Num() : Next
         ExtA = q.Take(6)
-        q = New Q("LATERAL TRUSSES") : LTs = q.Recs(q.Int(), 4) : LTA = q.Num()
-        q = New Q("STRUTS") : Struts = q.Recs(q.Int(), 2) : StrutA = q.Num()
+        q = New SectionReader("LATERAL TRUSSES") : LTs = q.Recs(q.Int(), 4) : LTA = q.Num()
+        q = New SectionReader("STRUTS") : Struts = q.Recs(q.Int(), 2) : StrutA = q.Num()
 
-        q = New Q("KEY POINTS") : q.Num()
+        q = New SectionReader("KEY POINTS") : q.Num()
         ReDim KP(NG - 1), MeshV(NG - 1), Elev(NG - 1), SegPf(NG - 1)
         For k = 0 To NG - 1
             KP(k) = q.Take(q.Int())
             For i = 0 To KP(k).Length - 1 : KP(k)(i) *= 12 : Next ' key points are in feet
         Next
-        q = New Q("MESH") : NWeb = q.Int() : NBF = q.Int()
+        q = New SectionReader("MESH") : NWeb = q.Int() : NBF = q.Int()
         For k = 0 To NG - 1 : MeshV(k) = q.Take(KP(k).Length - 1) : Next
-        q = New Q("ELEVATION")
+        q = New SectionReader("ELEVATION")
         For k = 0 To NG - 1 : Elev(k) = q.Take(2 * (KP(k).Length - 1)) : Next
-        q = New Q("CROSS-SECTIONAL PROFILES")
+        q = New SectionReader("CROSS-SECTIONAL PROFILES")
         Dim np = q.Int()
         ReDim Pf(np - 1, 7) ' bfw, bft, wd, wt, tfw, tft, tw (top width), ratio
         For f = 0 To 7
@@ -124,25 +124,25 @@ Module Model
             For i = 0 To KP(k).Length - 2 : SegPf(k)(i) = Math.Max(0, Math.Min(np - 1, q.Int() - 1)) : Next
         Next
 
-        q = New Q("POINT LOADS") : PLs = q.Recs(q.Int(), 5)
+        q = New SectionReader("POINT LOADS") : PLs = q.Recs(q.Int(), 5)
         For Each r In PLs : r(1) *= 12 : Next ' point-load stations are written in feet
-        q = New Q("UNIFORM LOADS") : ULs = q.Recs(q.Int(), 5)
-        q = New Q("SPRINGS") : Sprs = q.Recs(q.Int(), 5)
-        q = New Q("GENERAL BOUNDARY CONDITIONS") : BCs = q.Recs(q.Int(), 5)
-        q = New Q("WIND LOADS")
+        q = New SectionReader("UNIFORM LOADS") : ULs = q.Recs(q.Int(), 5)
+        q = New SectionReader("SPRINGS") : Sprs = q.Recs(q.Int(), 5)
+        q = New SectionReader("GENERAL BOUNDARY CONDITIONS") : BCs = q.Recs(q.Int(), 5)
+        q = New SectionReader("WIND LOADS")
         Dim nw = q.Int()
         Winds = New List(Of Double())
         For i = 0 To nw - 1 : Winds.Add(q.Take(3)) : Next
-        q = New Q("THERMAL LOADS") : q.Num() : NTherm = q.Int()
+        q = New SectionReader("THERMAL LOADS") : q.Num() : NTherm = q.Int()
 
-        q = New Q("SEQUENCE") : Nan = q.Int()
+        q = New SectionReader("SEQUENCE") : Nan = q.Int()
         Dim nd = q.Int()
         ReDim Starts(Math.Max(Nan, 1) - 1, nd, NG - 1), Ends(Math.Max(Nan, 1) - 1, nd, NG - 1)
         For i = 0 To Nan - 1
             For j = 0 To nd : For k = 0 To NG - 1 : Starts(i, j, k) = q.Num() : Next : Next
             For j = 0 To nd : For k = 0 To NG - 1 : Ends(i, j, k) = q.Num() : Next : Next
         Next
-        q = New Q("DECK_PLACEMENT_ANALYSIS") : Npo = q.Int() : q.Take(Npo)
+        q = New SectionReader("DECK_PLACEMENT_ANALYSIS") : Npo = q.Int() : q.Take(Npo)
         ReDim Pours(NG - 1, Math.Max(Npo, 1) - 1, 1)
         For k = 0 To NG - 1
             q.Num()
@@ -150,17 +150,17 @@ Module Model
         Next
         NSt = Nan + Npo
         Dim nl = PLs.Count + Winds.Count + ULs.Count + NTherm
-        q = New Q("LOAD COMBINATIONS")
+        q = New SectionReader("LOAD COMBINATIONS")
         ReDim Comb(NSt - 1, nl)
         For i = 0 To NSt - 1
             For j = 0 To nl : Comb(i, j) = q.Num() * q.Num() : Next ' coefficient times active flag
         Next
-        q = New Q("SPRINGS_ACTIVATION")
+        q = New SectionReader("SPRINGS_ACTIVATION")
         ReDim SprC(NSt - 1, Math.Max(Sprs.Count, 1) - 1)
         For i = 0 To NSt - 1
             For j = 0 To Sprs.Count - 1 : SprC(i, j) = q.Num() * q.Num() : Next
         Next
-        q = New Q("ACTIVATION OF TEMPORARY SUPPORTS")
+        q = New SectionReader("ACTIVATION OF TEMPORARY SUPPORTS")
         ReDim TSAct(Math.Max(NSt, 1) - 1, Math.Max(TSups.Count, 1) - 1) ' pour steps keep no temporary support
         For i = 0 To Nan - 1
             For j = 0 To TSups.Count - 1 : TSAct(i, j) = q.Num() : Next
@@ -168,18 +168,18 @@ Module Model
 
         HasBuck = Sec.ContainsKey("ANALYSIS")
         If HasBuck Then
-            q = New Q("ANALYSIS") : BuckAdv = q.Int() : BuckM0 = q.Int()
+            q = New SectionReader("ANALYSIS") : BuckAdv = q.Int() : BuckM0 = q.Int()
             BuckRun = q.Take(NSt) : BuckMin = q.Take(NSt) : BuckMax = q.Take(NSt)
         End If
         HasDyn = Sec.ContainsKey("DYNAMIC")
         If HasDyn Then
-            q = New Q("DYNAMIC") : DynAdv = q.Int() : DynM0 = q.Int()
+            q = New SectionReader("DYNAMIC") : DynAdv = q.Int() : DynM0 = q.Int()
             If q.Count = 3 + 3 * NSt Then q.Num() ' consistent or lumped mass: both give the same beam modes here
             DynRun = q.Take(NSt) : DynMin = q.Take(NSt) : DynMax = q.Take(NSt)
         End If
         HasLD = Sec.ContainsKey("LARGE DISPLACEMENT ANALYSIS")
         If HasLD Then
-            q = New Q("LARGE DISPLACEMENT ANALYSIS") : NInc = Math.Max(1, q.Int()) : q.Num() : q.Num()
+            q = New SectionReader("LARGE DISPLACEMENT ANALYSIS") : NInc = Math.Max(1, q.Int()) : q.Num() : q.Num()
             LDRun = q.Take(NSt) : TrGL = q.Int() : TrackY = q.Num() * 12 : TrXS = q.Int() : TrDOF = q.Int()
         End If
     End Sub
