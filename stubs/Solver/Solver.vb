@@ -229,7 +229,7 @@ Module Solver
             Dim j = js(i), pr = PropC(Prof(k, j)), d = pr(7) - pr(8), p = Prof(k, j)
             Dv(k)(j) = v(i) : Dth(k)(j) = th(i) : Mo(k)(j) = mm(i) : Sh(k)(j) = vv(i)
             Ul(k)(j) = u(i) : Ml(k)(j) = mu(i) : Tq(k)(j) = tt(i) : Tw(k)(j) = phi(i)
-            Dim radial = If(Curved, mm(i) * BraceGap0(k, s) ^ 2 / (10 * rg * d), 0)
+            Dim radial = If(Curved, mm(i) * MeanFrameSpacing(k, s) ^ 2 / (10 * rg * d), 0)
             Mlt(k)(j) = mu(i) * Pf(p, 5) * Pf(p, 4) ^ 3 / 12 / pr(3) + radial / 2
             Mlb(k)(j) = mu(i) * Pf(p, 1) * Pf(p, 0) ^ 3 / 12 / pr(3) - radial
             If rv(i) > 0 OrElse rl(i) > 0 Then
@@ -241,7 +241,7 @@ Module Solver
     End Sub
 
     ' Mean spacing of the internal frames of girder k, or the piece length when it has none.
-    Function BraceGap0(k As Integer, s() As Double) As Double
+    Function MeanFrameSpacing(k As Integer, s() As Double) As Double
         Dim nf = Frames.Where(Function(f) CInt(f(1)) = k + 1).Count()
         Return (s(s.Length - 1) - s(0)) / (nf + 1)
     End Function
