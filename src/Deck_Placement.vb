@@ -189,15 +189,14 @@ Public Class Deck_Placement
             ' This runs whenever the pour times pass the check, which includes each edit of a pour
             ' time (DataGridView2_CellEndEdit) and each change of the pour count
             ' (NumericUpDown1_Validated).
-            Dim oldPour As Array = Pour
+            Dim oldPour(,,) As Double = Pour
             ReDim Pour(Ngirders - 1, Npours - 1, 1)
             If oldPour IsNot Nothing Then
-                Dim gi, pj, se As Integer
+                Dim gi, pj As Integer
                 For gi = 0 To Math.Min(oldPour.GetUpperBound(0), Ngirders - 1)
                     For pj = 0 To Math.Min(oldPour.GetUpperBound(1), Npours - 1)
-                        For se = 0 To Math.Min(oldPour.GetUpperBound(2), 1)
-                            Pour(gi, pj, se) = oldPour.GetValue(gi, pj, se)
-                        Next
+                        Pour(gi, pj, 0) = oldPour(gi, pj, 0)
+                        Pour(gi, pj, 1) = oldPour(gi, pj, 1)
                     Next
                 Next
             End If
