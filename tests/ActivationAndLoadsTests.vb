@@ -207,6 +207,28 @@ Public Class ActivationAndLoadsTests
                      Section(input, "UNIFORM LOADS", "SPRINGS"))
     End Sub
 
+    <Fact>
+    Public Sub LoadsSavedBeforeTheCombinationsAreWrittenInactive()
+        ' The wizard is left at the loads form: the combinations form never sized its arrays.
+        Dim folder = NewModel()
+        Dim form As New UniformLoads()
+        form.Show()
+        Assert.Empty(FormDriver.Press(form, "Button5_Click"))
+
+        ' Each step activates the self-weight, as before, and the two loads stay off.
+        Dim file = Path.Combine(folder, "Model.fenritec")
+        IO.VB.SaveFile(file)
+        IO.VB.ReadFile(file)
+        Assert.Equal({1.0, 0.0, 0.0}, Enumerable.Range(0, 3).Select(Function(row) CDbl(Coefficients(row, 2))))
+
+        Coefficients = Nothing : ActivateLoad = Nothing
+        NewOrExisting = 2
+        Dim input = Path.Combine(folder, "INPUT_PRO.in")
+        IO.VB.InputFileMain(input)
+        Assert.Equal({"LOAD COMBINATIONS", "   step 1", "   1", "   1", "   0", "   0", "   0", "   0"},
+                     Section(input, "LOAD COMBINATIONS", "   step 2"))
+    End Sub
+
     <Theory>
     <InlineData("1", "0", "250", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>
     <InlineData("1", "120", "50", "1", "-0.05", "The uniform loads must start and end between the ends of the girder, and end after they start")>

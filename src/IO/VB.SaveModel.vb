@@ -690,14 +690,13 @@ Partial Module VB
         Try
             Dim acg As Integer
 
-            ' When no combinations exist, a single row of size Nanalyses + Npours is created, with
-            ' coefficient 1 and activation 1 for every step. LOAD COMBINATIONS also reads rows 1
-            ' .. NpointloadsAll + NWindLoads + NuniformLoadsAll + NThermalLoads. So this default
-            ' covers only a model with none of those loads; otherwise Coefficients and
-            ' ActivateLoad must already have those rows.
+            ' When no combinations exist, the self-weight row gets coefficient 1 and activation 1
+            ' for every step, and rows 1 .. NpointloadsAll + NWindLoads + NuniformLoadsAll +
+            ' NThermalLoads, which LOAD COMBINATIONS also reads, stay 0 as the combinations form
+            ' starts them.
             If Coefficients Is Nothing Then
-                ReDim Coefficients(0, Nanalyses + Npours - 1)
-                ReDim ActivateLoad(0, Nanalyses + Npours - 1)
+                ReDim Coefficients(NpointloadsAll + NWindLoads + NuniformLoadsAll + NThermalLoads, Nanalyses + Npours - 1)
+                ReDim ActivateLoad(NpointloadsAll + NWindLoads + NuniformLoadsAll + NThermalLoads, Nanalyses + Npours - 1)
                 For acg = 0 To Nanalyses + Npours - 1
                     Coefficients(0, acg) = 1
                     ActivateLoad(0, acg) = 1

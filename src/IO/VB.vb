@@ -1293,14 +1293,15 @@ Partial Module VB
             End Try
         End If
 
-        ' If no load combination was set, a single row of ones is created for every analysis step
-        ' and every pour, with each entry active. Example: Nanalyses 3 and Npours 2 give five
-        ' columns, each holding coefficient 1 and flag 1. An array that already exists is kept at
-        ' whatever size it has.
+        ' If no load combination was set, the self-weight row gets ones for every analysis step
+        ' and every pour, with each entry active, and each load's row stays 0, as the combinations
+        ' form starts it. Example: Nanalyses 3 and Npours 2 give five columns, the self-weight
+        ' holding coefficient 1 and flag 1. An array that already exists is kept at whatever size
+        ' it has.
         Try
             If Coefficients Is Nothing Then
-                ReDim Coefficients(0, Nanalyses + Npours - 1)
-                ReDim ActivateLoad(0, Nanalyses + Npours - 1)
+                ReDim Coefficients(NpointloadsAll + NWindLoads + NuniformLoadsAll + NThermalLoads, Nanalyses + Npours - 1)
+                ReDim ActivateLoad(NpointloadsAll + NWindLoads + NuniformLoadsAll + NThermalLoads, Nanalyses + Npours - 1)
                 Dim dxy As Integer
                 For dxy = 0 To Nanalyses + Npours - 1
                     Coefficients(0, dxy) = 1
