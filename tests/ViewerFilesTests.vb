@@ -91,10 +91,10 @@ Public Class ViewerFilesTests
         ' The support pyramid goes with the deflected shape as with the geometry.
         Assert.Equal(12, total.Where(Function(r) r(0) = "s3").Count())
         ' A component is coloured by its place between the step's least and largest value, which
-        ' always include 0; a point with no such component is written as 0, not as that place.
+        ' always include 0; a point with no such component too.
         Dim z = ReadRecords("LINEAR_ELASTIC_SLN_z_scaled-STEP1.txt")
         Assert.Equal(0.75, Convert.ToDouble(z(0)(4)))
-        Assert.Equal(0.0, Convert.ToDouble(z(2)(4)))
+        Assert.Equal(1.0, Convert.ToDouble(z(2)(4)))
         Assert.Equal(-4.0F, uv3min(0))
         Assert.Equal(0.0F, uv3max(0))
     End Sub
@@ -212,6 +212,7 @@ Public Class ViewerFilesTests
         Dim total = ReadRecords("NL_SLN_scaled-STEP1-INCR2.txt")
         Assert.Equal({30.0, 20.0, -40.0, 1.0}, Numbers(total(3), 1, 4))
         Assert.Equal(5.0F, uvmax(0))
+        Assert.Equal(1.0, Convert.ToDouble(ReadRecords("NL_SLN_z_scaled-STEP1-INCR2.txt")(2)(4)))
     End Sub
 
 End Class

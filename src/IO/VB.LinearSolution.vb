@@ -351,11 +351,11 @@ Partial Module VB
 
         ' Rows 0 to dum1 - 1 hold the v/vst/t records, and each line's tag comes from the flag.
         For i = 0 To dum1 - 1
-            ' The nonzero guard keeps the divisor from being zero. The range always contains 0, so
-            ' a nonzero value makes max - min strictly positive. Worked example: x components -2,
-            ' 1 and 3 give min -2 and max 3, so 1 maps to (1 + 2) / 5 = 0.6, -2 maps to 0 and 3
-            ' maps to 1.
-            If uv1(i) <> 0.0F Then
+            ' The guard keeps the divisor from being zero: the range always contains 0, so it is
+            ' empty only when every x component is 0. Worked example: x components -2, 0, 1 and 3
+            ' give min -2 and max 3, so 1 maps to (1 + 2) / 5 = 0.6, 0 maps to 0.4, -2 maps to 0
+            ' and 3 maps to 1.
+            If uv1max(analysis - 1) <> uv1min(analysis - 1) Then
                 If dum(i) = 1 Then
                     ' "######0.###" writes at most three decimals and at least one integer digit.
                     ' For example, 12.34567 becomes "12.346" and 3 becomes "3". The value column
@@ -368,9 +368,8 @@ Partial Module VB
 
                 End If
             Else
-                ' A component of exactly zero is written as 0, not as its place in the min-max
-                ' range. With min -2 and max 3 the formula would give (0 + 2) / 5 = 0.4, but this
-                ' branch writes 0. CStr(0.0F) produces "0".
+                ' With every x component 0 there is no range, and each point is written as 0.
+                ' CStr(0.0F) produces "0".
                 If dum(i) = 1 Then
                     line21.WriteLine("v" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr(0.0F)))
 
@@ -385,7 +384,7 @@ Partial Module VB
 
         ' These rows are always written with the l tag. The flag is not consulted.
         For i = dum1 To dum1 + dum2 - 1
-            If uv1(i) <> 0.0F Then
+            If uv1max(analysis - 1) <> uv1min(analysis - 1) Then
                 line21.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr((uv1(i) - uv1min(analysis - 1)) / (uv1max(analysis - 1) - uv1min(analysis - 1)))))
             Else
                 line21.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr(0.0F)))
@@ -538,9 +537,9 @@ Partial Module VB
         line22 = New System.IO.StreamWriter(Directory & "\LINEAR_ELASTIC_SLN_y_scaled-STEP" + Convert.ToString(analysis) + ".txt")
 
         For i = 0 To dum1 - 1
-            ' The guard works as in the x file: a nonzero y component means uv2max - uv2min is
-            ' above zero.
-            If uv2(i) <> 0.0F Then
+            ' The guard works as in the x file: uv2max - uv2min is zero only when every y
+            ' component is 0.
+            If uv2max(analysis - 1) <> uv2min(analysis - 1) Then
                 If dum(i) = 1 Then
                     line22.WriteLine("v" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + CStr((uv2(i) - uv2min(analysis - 1)) / (uv2max(analysis - 1) - uv2min(analysis - 1))))
 
@@ -550,7 +549,7 @@ Partial Module VB
                 End If
             Else
                 If dum(i) = 1 Then
-                    ' A zero y component is written as 0, as in the x file.
+                    ' With no y range each point is written as 0, as in the x file.
                     line22.WriteLine("v" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + CStr(0.0F))
 
                 ElseIf dum(i) = 2 Then
@@ -563,7 +562,7 @@ Partial Module VB
 
         ' Line rows are again tagged by position, not by flag.
         For i = dum1 To dum1 + dum2 - 1
-            If uv2(i) <> 0.0F Then
+            If uv2max(analysis - 1) <> uv2min(analysis - 1) Then
                 line22.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr((uv2(i) - uv2min(analysis - 1)) / (uv2max(analysis - 1) - uv2min(analysis - 1)))))
             Else
                 line22.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr(0.0F)))
@@ -698,8 +697,8 @@ Partial Module VB
         line23 = New System.IO.StreamWriter(Directory & "\LINEAR_ELASTIC_SLN_z_scaled-STEP" + Convert.ToString(analysis) + ".txt")
 
         For i = 0 To dum1 - 1
-            ' A nonzero z component guarantees uv3max - uv3min is above zero.
-            If uv3(i) <> 0.0F Then
+            ' The guard keeps uv3max - uv3min above zero, as in the x file.
+            If uv3max(analysis - 1) <> uv3min(analysis - 1) Then
                 If dum(i) = 1 Then
                     line23.WriteLine("v" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + CStr((uv3(i) - uv3min(analysis - 1)) / (uv3max(analysis - 1) - uv3min(analysis - 1))))
 
@@ -711,7 +710,7 @@ Partial Module VB
             Else
 
                 If dum(i) = 1 Then
-                    ' A zero z component is written as 0.
+                    ' With no z range each point is written as 0.
                     line23.WriteLine("v" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr(0.0F)))
 
                 ElseIf dum(i) = 2 Then
@@ -724,7 +723,7 @@ Partial Module VB
         Next
 
         For i = dum1 To dum1 + dum2 - 1
-            If uv3(i) <> 0.0F Then
+            If uv3max(analysis - 1) <> uv3min(analysis - 1) Then
                 line23.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr((uv3(i) - uv3min(analysis - 1)) / (uv3max(analysis - 1) - uv3min(analysis - 1)))))
             Else
                 line23.WriteLine("l" + "    " + Format(verts1(i, 0), "######0.###") + "    " + Format(verts1(i, 1), "######0.###") + "    " + Format(verts1(i, 2), "######0.###") + "    " + (CStr(0.0F)))

@@ -147,8 +147,8 @@ Partial Module VB
         tricount = 0
         ' The ranges start at 0, not at the first value read, so every min is at most 0 and every
         ' max at least 0. Hence max - min is 0 only when every component read was exactly 0. In
-        ' that case every node takes the "= 0" branch in the write loops and the division is never
-        ' reached. Only the entry at analysis - 1 is reset, so analysis is used as a 1-based index
+        ' that case every node takes the "no range" branch in the write loops and the division is
+        ' never reached. Only the entry at analysis - 1 is reset, so analysis is used as a 1-based index
         ' here.
         uvmax(analysis - 1) = 0
         uv1max(analysis - 1) = 0
@@ -345,10 +345,9 @@ Partial Module VB
 
         'Write all the GEOMETRY information to the file in array form
         For k = 0 To line1count - 1
-            ' An X displacement of exactly 0 is written as 0 rather than its normalised position,
-            ' which would be 0.4 for the range -2 to 3. This branch also covers the all-zero case,
-            ' where max - min is 0.
-            If uv1(k) <> 0 Then
+            ' An X displacement of exactly 0 gets its normalised position, 0.4 for the range -2 to
+            ' 3. Only the all-zero case, where max - min is 0, is written as 0.
+            If uv1max(analysis - 1) <> uv1min(analysis - 1) Then
                 If label(k) = 1 Then
                     ' The value is appended with & rather than Format, so it keeps its full
                     ' default string form instead of the three-decimal rounding used for
@@ -371,7 +370,7 @@ Partial Module VB
 
         ' The second block is always tagged "l", whatever the label of the row.
         For k = line1count To line1count + line2count - 1
-            If uv1(k) <> 0 Then
+            If uv1max(analysis - 1) <> uv1min(analysis - 1) Then
                 bx.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & (uv1(k) - uv1min(analysis - 1)) / (uv1max(analysis - 1) - uv1min(analysis - 1)))
             Else
                 bx.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & 0)
@@ -474,8 +473,8 @@ Partial Module VB
         'Write all the GEOMETRY information to the file in array form
         For k = 0 To line1count - 1
             ' Y file: same layout as the X file, with the value normalised by uv2min and uv2max.
-            ' Components -1, 0.5 and 1 give 0, 0.75 and 1, and an exact 0 is written as 0.
-            If uv2(k) <> 0 Then
+            ' Components -1, 0, 0.5 and 1 give 0, 0.5, 0.75 and 1.
+            If uv2max(analysis - 1) <> uv2min(analysis - 1) Then
                 If label(k) = 1 Then
                     sy.WriteLine("v    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & (uv2(k) - uv2min(analysis - 1)) / (uv2max(analysis - 1) - uv2min(analysis - 1)))
                 ElseIf label(k) = 2 Then
@@ -492,7 +491,7 @@ Partial Module VB
 
         ' Line nodes use the Y range and the same zero rule.
         For k = line1count To line1count + line2count - 1
-            If uv2(k) <> 0 Then
+            If uv2max(analysis - 1) <> uv2min(analysis - 1) Then
                 sy.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & (uv2(k) - uv2min(analysis - 1)) / (uv2max(analysis - 1) - uv2min(analysis - 1)))
             Else
                 sy.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & 0)
@@ -567,7 +566,7 @@ Partial Module VB
         'Write all the GEOMETRY information to the file in array form
         For k = 0 To line1count - 1
             ' Z file: same layout again, with the value normalised by uv3min and uv3max.
-            If uv3(k) <> 0 Then
+            If uv3max(analysis - 1) <> uv3min(analysis - 1) Then
                 If label(k) = 1 Then
                     sz.WriteLine("v    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & (uv3(k) - uv3min(analysis - 1)) / (uv3max(analysis - 1) - uv3min(analysis - 1)))
                 ElseIf label(k) = 2 Then
@@ -584,7 +583,7 @@ Partial Module VB
 
         ' Line nodes use the Z range and the same zero rule.
         For k = line1count To line1count + line2count - 1
-            If uv3(k) <> 0 Then
+            If uv3max(analysis - 1) <> uv3min(analysis - 1) Then
                 sz.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & (uv3(k) - uv3min(analysis - 1)) / (uv3max(analysis - 1) - uv3min(analysis - 1)))
             Else
                 sz.WriteLine("l    " & Format(tri(k, 0), "######0.###") & "    " & Format(tri(k, 1), "######0.###") & "    " & Format(tri(k, 2), "######0.###") & "    " & 0)
