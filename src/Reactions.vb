@@ -20,8 +20,7 @@ Public Class Reactions
         End If
         Label1.Text = "Construction step: " & Convert.ToString(Variables.analysis)
 
-        ' ReadReactions keeps the previous list when the file cannot be read, so it is cleared
-        ' first.
+        ' ReadReactions leaves the list empty when the file cannot be read.
         Variables.Nreactions = 0
         IO.VB.ReadReactions()
 

@@ -304,6 +304,14 @@ Public Class ActivationAndLoadsTests
         Assert.Equal(120.25F, CSng(list.Item(6, 0).Value))
         Assert.Equal(3.0F, CSng(list.Item(7, 1).Value))
         Assert.Equal("Construction step: 2", form.Controls("Label1").Text)
+
+        ' The Viewer reads the reactions of each step it moves to; step 1 has none to draw.
+        Dim viewer As New Viewer()
+        Dim steps = CType(viewer.Controls.Find("NumericUpDown2", True)(0), NumericUpDown)
+        steps.Value = 2
+        Assert.Equal(2, Variables.Nreactions)
+        steps.Value = 1
+        Assert.Equal(0, Variables.Nreactions)
     End Sub
 
     <Fact>

@@ -97,7 +97,7 @@ Module VB
             Variables.Nreactions = index
             End Using
         Catch ex As Exception
-
+            Variables.Nreactions = 0
         End Try
     End Sub
 
