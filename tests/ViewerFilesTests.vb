@@ -124,11 +124,15 @@ Public Class ViewerFilesTests
         WriteResult("VM-STEP1.txt", {"v 1 2 3", "v 2 4 6", "v 4 8 12", "v 0 0 0", "l 1 1 1", "l 2 2 2"})
         WriteResult("SIGYY-STEP1.txt", {"v 1 2 3", "v 2 4 6", "v 4 8 12", "v 0 0 0", "l 1 1 1", "l 2 2 2"})
 
-        IO.VB.WriteVonMisesStress()
-        IO.VB.WriteSyyStress()
+        Dim viewer As New Viewer()
+
+        ' Von Mises, then Sigma,yy: each view says that the step has no solution to draw on.
+        Dim messages = Press(viewer, "RadioButton4_CheckedChanged").Concat(Press(viewer, "RadioButton7_CheckedChanged")).ToList()
 
         Assert.False(File.Exists(Variables.Directory & "\VM_scaled_bottom-STEP1.txt"))
         Assert.False(File.Exists(Variables.Directory & "\SIGYY_scaled_bottom-STEP1.txt"))
+        Assert.Equal(4, messages.Count)
+        Assert.All(messages, Sub(m) Assert.Contains("LINEAR_ELASTIC_SLN", m))
     End Sub
 
     <Fact>

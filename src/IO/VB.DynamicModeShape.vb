@@ -6,7 +6,7 @@ Partial Module VB
 
     Sub WriteScaledModeShapeDyn()
 
-        ' Any exception ends the method with no message. Causes include a missing file, a blank
+        ' Any exception ends the method with its message. Causes include a missing file, a blank
         ' line (Split then returns no entries, so index 0 fails), a file without the " END" line
         ' (ReadLine returns Nothing), or more mode entries than geometry rows. The output file may
         ' then be incomplete or empty.
@@ -262,7 +262,7 @@ Partial Module VB
             DatStream.WriteLine(" END")
             DatStream.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             If DatStreamRead1 IsNot Nothing Then DatStreamRead1.Close()
             If DatStreamRead2 IsNot Nothing Then DatStreamRead2.Close()

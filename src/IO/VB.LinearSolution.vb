@@ -1014,7 +1014,7 @@ Partial Module VB
             If file2 IsNot Nothing Then file2.Dispose()
         End Try
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -1103,7 +1103,7 @@ Partial Module VB
         file2.WriteLine(" END")
         file2.Close()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Module

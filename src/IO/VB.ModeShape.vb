@@ -553,6 +553,7 @@ Partial Module VB
             writer.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             If reader1 IsNot Nothing Then reader1.Close()
             If reader2 IsNot Nothing Then reader2.Close()

@@ -7,7 +7,7 @@ Partial Module VB
     ''' <summary>
     ''' Copies each node row of the scaled solution file for this step into three files (bottom,
     ''' top, envelope), each row with its Sxy value mapped to the step's range. Any failure ends the
-    ''' method silently through the catch below.
+    ''' method with its message through the catch below.
     ''' </summary>
     Public Sub WriteSxyStress()
         'let's write a program that scales sxy stresses
@@ -186,6 +186,7 @@ Partial Module VB
             sxyEnvelopeScaled.Close()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             If Nodereader IsNot Nothing Then Nodereader.Close()
             If Sxyreader IsNot Nothing Then Sxyreader.Close()

@@ -11,7 +11,7 @@ Partial Module VB
     ''                    WRITE SYY STRESS FILES                          ''
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     Public Sub WriteSyyStress()
-        ' Exceptions from any step end the method here without a message.
+        ' Exceptions from any step end the method here with their message.
         Dim myIOB As System.IO.StreamReader = Nothing
         Dim myIOB2 As System.IO.StreamReader = Nothing
         Dim myIOB3 As System.IO.StreamReader = Nothing
@@ -211,7 +211,7 @@ Partial Module VB
             myOB3.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             If myIOB IsNot Nothing Then myIOB.Close()
             If myIOB2 IsNot Nothing Then myIOB2.Close()

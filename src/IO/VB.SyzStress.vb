@@ -21,8 +21,8 @@ Partial Module VB
         Dim SigTopArray(,) As Single
         Dim ex As System.Exception
 
-        ' Any exception ends the routine without a message, so the caller gets no error and output
-        ' files may hold only part of their rows.
+        ' Any exception ends the routine with its message, and output files may hold only part of
+        ' their rows.
         Try
             fileReader = New System.IO.StreamReader(Variables.Directory + "\LINEAR_ELASTIC_SLN_scaled-STEP" & Convert.ToString(analysis) & ".txt")
             fileReader_final = New System.IO.StreamReader(Variables.Directory + "\SIGYZ-STEP" & Convert.ToString(analysis) & ".txt")
@@ -201,6 +201,7 @@ Partial Module VB
             streamOut_SYZ_Env.Close()
 
         Catch ex
+            MessageBox.Show(ex.Message)
         Finally
             If fileReader IsNot Nothing Then fileReader.Close()
             If fileReader_final IsNot Nothing Then fileReader_final.Close()

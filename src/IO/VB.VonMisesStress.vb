@@ -10,7 +10,7 @@ Partial Module VB
     ''' </summary>
     Public Sub WriteVonMisesStress()
 
-        ' Any exception ends the method without a message, so a missing file or a malformed line
+        ' Any exception ends the method with its message, so a missing file or a malformed line
         ' leaves the outputs as far as they got.
         Dim Reader, Reader2, Reader3 As StreamReader
         Dim Writer, Writer2, Writer3 As StreamWriter
@@ -165,7 +165,7 @@ Partial Module VB
             Writer3.Close()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         Finally
             If Reader IsNot Nothing Then Reader.Close()
             If Reader2 IsNot Nothing Then Reader2.Close()
