@@ -214,7 +214,7 @@ Public Class BraceForces
 
                     ' Bay n is grid row n - 1. A bay number outside 1 to Ngirders - 1 throws and
                     ' ends the refresh.
-                    If DataGridView1.Item(1, Convert.ToInt32(substrings(10)) - 1).Value = 1 And DataGridView2.Item(1, 2).Value = 1 Then
+                    If DataGridView1.Item(1, Convert.ToInt32(substrings(10)) - 1).Value = 1 And DataGridView2.Item(1, 3).Value = 1 Then
 
                         Try
                             ' Series.Add throws when the name already exists, and the Try absorbs
@@ -234,7 +234,7 @@ Public Class BraceForces
                                 count1 = 1
                             ElseIf Convert.ToString(substrings(10)) = "7" Then
                                 count1 = 1
-                            ElseIf Convert.ToString(substrings(10)) = "8" Then
+                            ElseIf Convert.ToInt32(substrings(10)) >= 8 Then
                                 count1 = 1
                             End If
                             Chart1.Series("Bay " & Convert.ToString(substrings(10)) & " - X-frames bottom chords").ChartType = DataVisualization.Charting.SeriesChartType.Line
@@ -256,7 +256,7 @@ Public Class BraceForces
                         count1 = count1 + 1
                     End If
                 ElseIf substrings(0) = "xf" And substrings(2) = "2" Then
-                    If DataGridView1.Item(1, Convert.ToInt32(substrings(10)) - 1).Value = 1 And DataGridView2.Item(1, 3).Value = 1 Then
+                    If DataGridView1.Item(1, Convert.ToInt32(substrings(10)) - 1).Value = 1 And DataGridView2.Item(1, 2).Value = 1 Then
 
                         Try
                             Chart1.Series.Add("Bay " & Convert.ToString(substrings(10)) & " - X-frames top chords")
@@ -272,7 +272,7 @@ Public Class BraceForces
                                 count2 = 1
                             ElseIf Convert.ToString(substrings(10)) = "7" Then
                                 count2 = 1
-                            ElseIf Convert.ToString(substrings(10)) = "8" Then
+                            ElseIf Convert.ToInt32(substrings(10)) >= 8 Then
                                 count2 = 1
                             End If
                             Chart1.Series("Bay " & Convert.ToString(substrings(10)) & " - X-frames top chords").ChartType = DataVisualization.Charting.SeriesChartType.Line
@@ -310,7 +310,7 @@ Public Class BraceForces
                                 count3 = 1
                             ElseIf Convert.ToString(substrings(10)) = "7" Then
                                 count3 = 1
-                            ElseIf Convert.ToString(substrings(10)) = "8" Then
+                            ElseIf Convert.ToInt32(substrings(10)) >= 8 Then
                                 count3 = 1
                             End If
                             Chart1.Series("Bay " & Convert.ToString(substrings(10)) & " - X-frames diagonals - Direction 1").ChartType = DataVisualization.Charting.SeriesChartType.Line
@@ -347,7 +347,7 @@ Public Class BraceForces
                                 count4 = 1
                             ElseIf Convert.ToString(substrings(10)) = "7" Then
                                 count4 = 1
-                            ElseIf Convert.ToString(substrings(10)) = "8" Then
+                            ElseIf Convert.ToInt32(substrings(10)) >= 8 Then
                                 count4 = 1
                             End If
                             Chart1.Series("Bay " & Convert.ToString(substrings(10)) & " - X-frames diagonals - Direction 2").ChartType = DataVisualization.Charting.SeriesChartType.Line

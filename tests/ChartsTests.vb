@@ -235,6 +235,28 @@ Public Class ChartsTests
     End Sub
 
     <Fact>
+    Public Sub CrossFrameForcesFollowEachMemberTypeToggleAndNumberEachBayFromOne()
+        NewRun(4)
+        Ngirders = 10
+        ' Sub-type 1 is the bottom chord, 2 the top chord and 3 the first diagonal.
+        WriteResult("CROSS-FRAME-FORCES-STEP1.txt", {
+            Member("xf", 1, -1, 1), Member("xf", 2, 2, 1), Member("xf", 3, 3, 1), Member("xf", 3, 4, 1),
+            Member("xf", 3, 5, 9), Member("xf", 3, 6, 9), " END"})
+
+        Dim form As New BraceForces()
+        form.Show()
+
+        ' Bay 9's cross-frames are numbered from 1 again, as bay 1's are.
+        Assert.Equal(New Double()() {New Double() {1, 5}, New Double() {2, 6}}, Points(form.Chart1, "Bay 9 - X-frames diagonals - Direction 1"))
+
+        ' The top chords left out: the bottom chords stay.
+        form.DataGridView2.Item(1, 2).Value = "0"
+        Press(form, "Button1_Click")
+        Assert.Equal({"Bay 1 - X-frames bottom chords", "Bay 1 - X-frames diagonals - Direction 1", "Bay 9 - X-frames diagonals - Direction 1"}, SeriesNames(form.Chart1))
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub TrackedDofPlotsLoadRatioAgainstDisplacementOfTheChosenStep()
         NewRun(4)
         Nanalyses = 2
