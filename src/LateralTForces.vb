@@ -139,10 +139,10 @@ Public Class LateralTForces
                         ' series; later rows go straight to the AddXY.
                         Try
                             Chart1.Series.Add("Girder " + Convert.ToString(split(10)) + " - Lateral trusses - Direction 1")
-                            ' The shared counter restarts when girder 2's series is first created,
-                            ' so girder 2's members are numbered from 1 again and sit on the same
-                            ' x positions as girder 1's.
-                            If Convert.ToString(split(10)) = "2" Then count1 = 1
+                            ' The shared counter restarts when the series of girder 2 or a later
+                            ' girder is first created, so each girder's members are numbered from
+                            ' 1 again and sit on the same x positions as girder 1's.
+                            If Convert.ToInt32(split(10)) > 1 Then count1 = 1
 
                             Chart1.Series("Girder " + Convert.ToString(split(10)) + " - Lateral trusses - Direction 1").ChartType = DataVisualization.Charting.SeriesChartType.Line
                         Catch ex As Exception
@@ -158,7 +158,7 @@ Public Class LateralTForces
                     ElseIf (DataGridView1.Item(1, Convert.ToInt32(split(10)) - 1).Value = 1 And split(11) = "2") And DataGridView2.Item(1, 1).Value = 1 Then
                         Try
                             Chart1.Series.Add("Girder " + Convert.ToString(split(10)) + " - Lateral trusses - Direction 2")
-                            If Convert.ToString(split(10)) = "2" Then count2 = 1
+                            If Convert.ToInt32(split(10)) > 1 Then count2 = 1
 
                             Chart1.Series("Girder " + Convert.ToString(split(10)) + " - Lateral trusses - Direction 2").ChartType = DataVisualization.Charting.SeriesChartType.Line
                         Catch ex As Exception
@@ -177,7 +177,7 @@ Public Class LateralTForces
                     If DataGridView1.Item(1, Convert.ToInt32(split(10)) - 1).Value = 1 And DataGridView2.Item(1, 2).Value = 1 Then
                         Try
                             Chart1.Series.Add("Girder " + Convert.ToString(split(10)) + " - Struts")
-                            If Convert.ToString(split(10)) = "2" Then count3 = 1
+                            If Convert.ToInt32(split(10)) > 1 Then count3 = 1
                             Chart1.Series("Girder " + Convert.ToString(split(10)) + " - Struts").ChartType = DataVisualization.Charting.SeriesChartType.Line
                         Catch ex As Exception
 
@@ -194,7 +194,7 @@ Public Class LateralTForces
                     If (DataGridView1.Item(1, Convert.ToInt32(split(10)) - 1).Value = 1 And split(2) = "3") And DataGridView2.Item(1, 3).Value = 1 Then
                         Try
                             Chart1.Series.Add("Girder " + Convert.ToString(split(10)) + " - X-frames diagonals - Direction 1")
-                            If Convert.ToString(split(10)) = "2" Then count4 = 1
+                            If Convert.ToInt32(split(10)) > 1 Then count4 = 1
                             Chart1.Series("Girder " + Convert.ToString(split(10)) + " - X-frames diagonals - Direction 1").ChartType = DataVisualization.Charting.SeriesChartType.Line
                         Catch ex As Exception
 
@@ -208,7 +208,7 @@ Public Class LateralTForces
                     ElseIf (DataGridView1.Item(1, Convert.ToInt32(split(10)) - 1).Value = 1 And split(2) = "4") And DataGridView2.Item(1, 4).Value = 1 Then
                         Try
                             Chart1.Series.Add("Girder " + Convert.ToString(split(10)) + " - X-frames diagonals - Direction 2")
-                            If Convert.ToString(split(10)) = "2" Then count5 = 1
+                            If Convert.ToInt32(split(10)) > 1 Then count5 = 1
                             Chart1.Series("Girder " + Convert.ToString(split(10)) + " - X-frames diagonals - Direction 2").ChartType = DataVisualization.Charting.SeriesChartType.Line
                         Catch ex As Exception
 

@@ -235,6 +235,21 @@ Public Class ChartsTests
     End Sub
 
     <Fact>
+    Public Sub BraceForcesNumberTheMembersOfEveryGirderFromOne()
+        NewRun(4)
+        Ngirders = 3
+        WriteResult("CROSS-FRAME-FORCES-STEP1.txt", {
+            Member("st", 2, 1, 1), Member("st", 2, 2, 1), Member("st", 2, 3, 2), Member("st", 2, 4, 3), Member("st", 2, 5, 3), " END"})
+
+        Dim form As New LateralTForces()
+        form.Show()
+
+        Assert.Equal(New Double()() {New Double() {1, 4}, New Double() {2, 5}}, Points(form.Chart1, "Girder 3 - Struts"))
+        Assert.Equal(2.0, form.Chart1.ChartAreas(0).AxisX.Maximum)
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub CrossFrameForcesFollowEachMemberTypeToggleAndNumberEachBayFromOne()
         NewRun(4)
         Ngirders = 10
