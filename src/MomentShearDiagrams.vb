@@ -154,13 +154,14 @@ Public Class MomentShearDiagrams
                 If Tokens(1) < MinMomentDistance Then
                     MinMomentDistance = Tokens(1)
                 End If
-                ' The tokens are strings and are converted to Double for these comparisons. The
-                ' bounds start at 0 (Nothing), so the maximum is never below 0 and the minimum
-                ' never above 0, which keeps 0 inside the Y axis range.
-                If Tokens(2) > MaxMoment Then
+                ' The tokens are strings and are converted to Double for these comparisons; a
+                ' "D-ZONE" value is left out of them. The bounds start at 0 (Nothing), so the
+                ' maximum is never below 0 and the minimum never above 0, which keeps 0 inside the
+                ' Y axis range.
+                If Tokens(2) <> "D-ZONE" AndAlso Tokens(2) > MaxMoment Then
                     MaxMoment = Tokens(2)
                 End If
-                If Tokens(2) < MinShear Then
+                If Tokens(2) <> "D-ZONE" AndAlso Tokens(2) < MinShear Then
                     MinShear = Tokens(2)
                 End If
 

@@ -191,6 +191,19 @@ Public Class ChartsTests
         form.Close()
     End Sub
 
+    <Fact>
+    Public Sub MomentDiagramLeavesTheDappedZoneOutOfItsRange()
+        NewRun(4)
+        WriteResult("CHARTS-MOMENT-1.txt", {"1 0.000000 0.000000", "1 60.000000 D-ZONE", "1 120.000000 -30.000000"})
+
+        Dim form As New MomentShearDiagrams()
+        form.Show()
+
+        Assert.Equal(New Double()() {New Double() {0, 0}, New Double() {1, -30}}, Points(form.Chart1, "Girder 1"))
+        Assert.Equal(-30.0, form.Chart1.ChartAreas(0).AxisY.Minimum)
+        form.Close()
+    End Sub
+
     ' Cross-frame force records as the solver writes them: kind, member, sub-type, the two end points,
     ' the axial force, the girder and, for lateral trusses, the direction.
     Private Shared Function Member(kind As String, subType As Integer, force As Double, girder As Integer, Optional direction As String = "") As String
