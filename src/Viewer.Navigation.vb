@@ -86,14 +86,16 @@ Partial Public Class Viewer
                 End If
 
                 'For the zoom, zoom is a scaling factor for the zoom between two corners (taking a section of the visible area and zooming to it)
-                ortho(0) = ortho(0) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
-                ' The box's height is ignored. Example: a 200 px wide box in an 800 px control
-                ' gives 0.25^0.75 ≈ 0.354, not 0.25. A box whose two corners share an X gives a
-                ' factor of 0, which sets all four bounds to 0, and no later multiply can bring
-                ' them back.
-                ortho(1) = ortho(1) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
-                ortho(2) = ortho(2) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
-                ortho(3) = ortho(3) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
+                ' A box whose two corners share an X would give a factor of 0 and set all four
+                ' bounds to 0, so it keeps the bounds as they are.
+                If SecondCorner(0) <> FirstCorner(0) Then
+                    ortho(0) = ortho(0) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
+                    ' The box's height is ignored. Example: a 200 px wide box in an 800 px control
+                    ' gives 0.25^0.75 ≈ 0.354, not 0.25.
+                    ortho(1) = ortho(1) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
+                    ortho(2) = ortho(2) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
+                    ortho(3) = ortho(3) * (Abs(SecondCorner(0) - FirstCorner(0)) / GlControl1.Width) ^ 0.75
+                End If
                 CountClick = 0
             Else
                 ' Any CountClick other than 0 or 1 restarts the box and clears both corners.

@@ -205,6 +205,22 @@ Public Class ViewerFilesTests
     End Sub
 
     <Fact>
+    Public Sub ZoomToABoxWithNoWidthKeepsTheViewBounds()
+        NewResults()
+        ortho = {-400.0F, 400.0F, -300.0F, 300.0F}
+        FirstCorner = New Integer(1) {} : SecondCorner = New Integer(1) {}
+        Dim viewer As New Viewer()
+        Press(viewer, "Button22_Click")
+        Dim click = viewer.GetType().GetMethod("GlControl1_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
+        ' Two clicks at the same horizontal pixel.
+        click.Invoke(viewer, {viewer, New MouseEventArgs(MouseButtons.Left, 1, 100, 50, 0)})
+        click.Invoke(viewer, {viewer, New MouseEventArgs(MouseButtons.Left, 1, 100, 80, 0)})
+
+        Assert.Equal({-400.0F, 400.0F, -300.0F, 300.0F}, ortho)
+    End Sub
+
+    <Fact>
     Public Sub LoadIncrementIsScaledIntoItsOwnFile()
         NewResults()
         loadIncr = 2
