@@ -255,8 +255,9 @@ Public Class Supports
             End Try
             'Save new information to Nsupports, Supports, and SupportsType arrays
             Button3_Click(New Object(), New EventArgs())
-            'Copy information to all girders
-            Button6_Click(New Object(), New EventArgs())
+            ' Girder 1's layout is copied to all girders only when girder 1 is the one edited, so
+            ' another girder keeps the layout just made for its own length.
+            If tabind = 0 Then Button6_Click(New Object(), New EventArgs())
         End If ' If (hasError1=0) Then
     End Sub
 #End Region
@@ -511,8 +512,8 @@ Public Class Supports
         MessageBox.Show("For pinned supports, select '1'; for roller supports, select '0'. More accurate restrain conditions may be specified by defining springs in a later form.", "UT Bridge", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
     ''' <summary>
-    ''' Editing a count rebuilds the selected girder's rows with a default layout. Through Button6
-    ''' it also copies girder 1's locations and types to every other girder.
+    ''' Editing a count rebuilds the selected girder's rows with a default layout. On girder 1's tab
+    ''' it also copies girder 1's locations and types to every other girder, through Button6.
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.CellEndEdit
         'This function modifies the table

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' K-frame activation steps and uniform loads entered through their forms reach the model file and
 ''' the solver input; the large displacement form stores its settings; the reactions form lists a
-''' step's reactions file. Wrong entries are refused with a message.
+''' step's reactions file. Wrong entries are refused with a message. Supports, springs and point
+''' loads counted on a girder keep that girder's own defaults.
 ''' </summary>
 Public Class ActivationAndLoadsTests
     Inherits ModelTest
@@ -337,6 +338,24 @@ Public Class ActivationAndLoadsTests
         tabs.SelectedIndex = 1
         tabs.SelectedIndex = 0
         Assert.Equal(New Double() {3, 3}, {ActivateXFGirder(0, 0), ActivateXFGirder(0, 1)})
+    End Sub
+
+    <Fact>
+    Public Sub SupportCountEditedOnGirderTwosTabKeepsItsOwnLayout()
+        NewModel()
+        Dim form As New Supports()
+        form.Show()
+        Dim tabs = CType(form.Controls("TabControl1"), TabControl)
+        tabs.SelectedIndex = 1
+        Grid(form, "DataGridView1").Item(1, 1).Value = "3"
+        Assert.Empty(FormDriver.Press(form, "DataGridView1_CellEndEdit"))
+
+        ' Back on girder 2's tab, its stored supports are the default layout over its own length.
+        tabs.SelectedIndex = 0
+        tabs.SelectedIndex = 1
+        Dim rows = Grid(form, "DataGridView2")
+        Assert.Equal({"0", "100.75", "201.5"}, Enumerable.Range(0, 3).Select(Function(row) Convert.ToString(rows.Item(1, row).Value)))
+        Assert.Equal({"1", "0", "0"}, Enumerable.Range(0, 3).Select(Function(row) Convert.ToString(rows.Item(2, row).Value)))
     End Sub
 
 End Class
