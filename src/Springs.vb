@@ -475,6 +475,18 @@ Public Class Springs
                     Nsprings(i) = DataGridView1(1, i).Value
 
                 Next
+                ' A count raised on a girder whose tab was not saved covers slots with no spring
+                ' (direction 0); they get the default spring at that girder's midspan.
+                For i = 0 To Ngirders - 1
+                    For k As Integer = 0 To Nsprings(i) - 1
+                        If Variables.Springs(i, k, 3) = 0 Then
+                            Variables.Springs(i, k, 0) = Lengths(i) / 2
+                            Variables.Springs(i, k, 1) = 5
+                            Variables.Springs(i, k, 2) = 1.0
+                            Variables.Springs(i, k, 3) = 1
+                        End If
+                    Next
+                Next
             Catch ex As Exception
             End Try
 

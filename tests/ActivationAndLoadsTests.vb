@@ -358,4 +358,28 @@ Public Class ActivationAndLoadsTests
         Assert.Equal({"1", "0", "0"}, Enumerable.Range(0, 3).Select(Function(row) Convert.ToString(rows.Item(2, row).Value)))
     End Sub
 
+    ''' <summary>
+    ''' Girder 1's default row is saved on its tab; girder 2, never shown, is then given two rows.
+    ''' </summary>
+    Private Shared Sub SaveWithTwoRowsOnGirderTwo(form As Form)
+        Assert.Empty(FormDriver.Press(form, "DataGridView2_CellEndEdit"))
+        Grid(form, "DataGridView1").Item(1, 1).Value = "2"
+        Assert.Empty(FormDriver.Press(form, "DataGridView1_CellEndEdit"))
+        Assert.Empty(FormDriver.Press(form, "DataGridView2_CellEndEdit"))
+    End Sub
+
+    <Fact>
+    Public Sub SpringsCountedOnAGirderNeverShownGetTheDefaultSpring()
+        NewModel()
+        Dim form As New Springs()
+        form.Show()
+        SaveWithTwoRowsOnGirderTwo(form)
+
+        Assert.Equal(New Integer() {1, 2, 2}, Springs_GL)
+        Assert.Equal(New Double() {100.0, 100.75, 100.75}, Springs_Y)
+        Assert.Equal(New Integer() {5, 5, 5}, Springs_XS)
+        Assert.Equal(New Double() {1.0, 1.0, 1.0}, Springs_MAG)
+        Assert.Equal(New Integer() {1, 1, 1}, Springs_DIR)
+    End Sub
+
 End Class
