@@ -396,6 +396,18 @@ Public Class PointLoads
                     ' girder's loads are written below.
                     NpointLoads(i) = DataGridView1.Item(1, i).Value 'DataGridView1: girder number followed by the number of point loads
                 Next
+                ' A count raised on a girder whose tab was not saved covers slots with no load
+                ' (direction 0); they get the default load at that girder's midspan.
+                For i As Integer = 0 To Ngirders - 1
+                    For k As Integer = 0 To NpointLoads(i) - 1
+                        If Variables.PointLoads(i, k, 3) = 0 Then
+                            Variables.PointLoads(i, k, 0) = Lengths(i) / 2
+                            Variables.PointLoads(i, k, 1) = 5
+                            Variables.PointLoads(i, k, 2) = -1.0
+                            Variables.PointLoads(i, k, 3) = 3
+                        End If
+                    Next
+                Next
             Catch ex As Exception
             End Try
 

@@ -382,4 +382,20 @@ Public Class ActivationAndLoadsTests
         Assert.Equal(New Integer() {1, 1, 1}, Springs_DIR)
     End Sub
 
+    <Fact>
+    Public Sub PointLoadsCountedOnAGirderNeverShownGetTheDefaultLoad()
+        NewModel()
+        Dim form As New PointLoads()
+        form.Show()
+        SaveWithTwoRowsOnGirderTwo(form)
+
+        ' Girder 2's tab shows two default loads at its midspan, and its check passes.
+        CType(form.Controls("TabControl1"), TabControl).SelectedIndex = 1
+        Dim rows = Grid(form, "DataGridView2")
+        For row As Integer = 0 To 1
+            Assert.Equal({"100.75", "5", "-1", "3"}, Enumerable.Range(1, 4).Select(Function(c) Convert.ToString(rows.Item(c, row).Value)))
+        Next
+        Assert.Empty(FormDriver.Press(form, "Button9_Click"))
+    End Sub
+
 End Class
