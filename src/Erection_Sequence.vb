@@ -151,8 +151,9 @@ Public Class Erection_Sequence
         NdroppedInMembers = Convert.ToInt32(NumericUpDown2.Value)
 
         ' ReDim without Preserve throws away every stored start and end, and the spinners call
-        ' this on every key-up and validation, so any change to the counts clears all steps. Each
-        ' dimension gets one spare slot, because the bounds given are upper bounds.
+        ' this on a key-up or validation that finds a count changed, so any change to the counts
+        ' clears all steps. Each dimension gets one spare slot, because the bounds given are upper
+        ' bounds.
         ReDim Starts(Nanalyses, Ngirders, NdroppedInMembers)
         ReDim Ends(Nanalyses, Ngirders, NdroppedInMembers)
 
@@ -354,6 +355,9 @@ Public Class Erection_Sequence
 
         End Try
 
+        ' The copies are set in code, which raises no CellEndEdit, so they are checked and saved
+        ' here.
+        Button2_Click(New Object(), New EventArgs())
 
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -373,7 +377,7 @@ Public Class Erection_Sequence
                     ' A pair is valid only when 0 <= start <= end <= the girder's length. A cell
                     ' that throws on comparison counts as an error and ends the check.
                     If ((DataGridView1.Item(1 + J1, J).Value >= 0 And DataGridView1.Item(1 + J1, J).Value <= Lengths(J)) And
-                        (DataGridView1.Item(2 + J1, J).Value >= 0 And DataGridView1.Item(2 + J1, J).Value <= Lengths(J)) And (DataGridView1.Item(2 + J1, J).Value >= DataGridView1.Item(1 + J1, J).Value)) Then
+                        (DataGridView1.Item(2 + J1, J).Value >= 0 And DataGridView1.Item(2 + J1, J).Value <= Lengths(J)) And (Convert.ToDouble(DataGridView1.Item(2 + J1, J).Value) >= Convert.ToDouble(DataGridView1.Item(1 + J1, J).Value))) Then
 
                     Else
                         hasError = hasError + 1
@@ -658,16 +662,18 @@ Public Class Erection_Sequence
         If Nanalyses <> NumericUpDown1.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     ''' <summary>
-    ''' Any key, including the arrows, rebuilds everything and clears the stored positions.
+    ''' A key that leaves a changed count, such as an arrow or the Tab after a typed count, rebuilds
+    ''' everything and clears the stored positions. A key that changes neither count, such as Tab
+    ''' passing through, keeps them.
     ''' </summary>
     Private Sub NumericUpDown1_KeyUp(sender As Object, e As EventArgs) Handles NumericUpDown1.KeyUp
-        Button1_Click(New Object(), New EventArgs())
+        If Nanalyses <> NumericUpDown1.Value Or NdroppedInMembers <> NumericUpDown2.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     Private Sub NumericUpDown2_Validated(sender As Object, e As EventArgs) Handles NumericUpDown2.Validated
         If NdroppedInMembers <> NumericUpDown2.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     Private Sub NumericUpDown2_KeyUp(sender As Object, e As EventArgs) Handles NumericUpDown2.KeyUp
-        Button1_Click(New Object(), New EventArgs())
+        If Nanalyses <> NumericUpDown1.Value Or NdroppedInMembers <> NumericUpDown2.Value Then Button1_Click(New Object(), New EventArgs())
     End Sub
     Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
 
@@ -682,7 +688,7 @@ Public Class Erection_Sequence
             For K = 0 To NdroppedInMembers
                 For J = 0 To Ngirders - 1
                     If Not ((DataGridView1.Item(1 + J1, J).Value >= 0 And DataGridView1.Item(1 + J1, J).Value <= Lengths(J)) And
-                        (DataGridView1.Item(2 + J1, J).Value >= 0 And DataGridView1.Item(2 + J1, J).Value <= Lengths(J)) And (DataGridView1.Item(2 + J1, J).Value >= DataGridView1.Item(1 + J1, J).Value)) Then
+                        (DataGridView1.Item(2 + J1, J).Value >= 0 And DataGridView1.Item(2 + J1, J).Value <= Lengths(J)) And (Convert.ToDouble(DataGridView1.Item(2 + J1, J).Value) >= Convert.ToDouble(DataGridView1.Item(1 + J1, J).Value))) Then
 
                         hasError = hasError + 1
 
@@ -706,6 +712,7 @@ Public Class Erection_Sequence
     Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         If (e.Control AndAlso e.KeyCode = Keys.V) Then
             PasteClipboard()
+            Button2_Click(New Object(), New EventArgs())
         End If
     End Sub
     Private Sub PasteClipboard()
@@ -742,8 +749,8 @@ Public Class Erection_Sequence
                                 Exit Sub
                             Else
                                 With DataGridView1.Item(j, rowIndex)
-                                    ' Setting Value in code does not raise CellEndEdit, so pasted
-                                    ' values are stored only at a later save.
+                                    ' Setting Value in code does not raise CellEndEdit, so the
+                                    ' paste is checked and saved once it ends, in the key handler.
                                     .Value = sCells(k).TrimStart
                                 End With
                                 j += 1

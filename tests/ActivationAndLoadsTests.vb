@@ -398,4 +398,59 @@ Public Class ActivationAndLoadsTests
         Assert.Empty(FormDriver.Press(form, "Button9_Click"))
     End Sub
 
+    ''' <summary>
+    ''' The erection sequence form reopened on NewModel's three steps, girder 1 erected to 100 ft in
+    ''' step 1 and whole in step 2.
+    ''' </summary>
+    Private Shared Function NewErectionForm() As Erection_Sequence
+        NewModel()
+        SaveErection = 1
+        Ends(0, 0, 0) = 100.0 : Ends(1, 0, 0) = 200.0
+        Dim form As New Erection_Sequence()
+        form.Show()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub ErectionStepsAreKeptWhenAKeyLeavesTheCountsAsTheyWere()
+        Dim form = NewErectionForm()
+        ' Tab released on each spinner, as focus passes through it.
+        FormDriver.Press(form, "NumericUpDown1_KeyUp")
+        FormDriver.Press(form, "NumericUpDown2_KeyUp")
+        Assert.Equal(3, form.TabControl1.TabCount)
+        Assert.Equal({100.0, 200.0}, {Ends(0, 0, 0), Ends(1, 0, 0)})
+
+        ' A count typed in the first spinner still rebuilds when Tab lands on the second.
+        form.NumericUpDown1.Value = 2
+        FormDriver.Press(form, "NumericUpDown2_KeyUp")
+        Assert.Equal(2, form.TabControl1.TabCount)
+    End Sub
+
+    <Fact>
+    Public Sub ErectionEndTypedWithMoreDigitsThanItsStartIsSaved()
+        Dim form = NewErectionForm()
+        form.DataGridView1.Item(1, 0).Value = "9" : form.DataGridView1.Item(2, 0).Value = "10"
+        Assert.Empty(FormDriver.Press(form, "Button9_Click"))
+        FormDriver.Press(form, "DataGridView1_CellEndEdit")
+        Assert.Equal({9.0, 10.0}, {Starts(0, 0, 0), Ends(0, 0, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub ErectionValuesPastedOrCopiedDownAreKeptOnATabChange()
+        Dim form = NewErectionForm()
+        Dim grid = form.DataGridView1
+        grid.CurrentCell = grid.Item(1, 0)
+        Clipboard.SetText("20" & vbTab & "150")
+        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        form.TabControl1.SelectedIndex = 1
+        form.TabControl1.SelectedIndex = 0
+        Assert.Equal({20.0, 150.0}, {Starts(0, 0, 0), Ends(0, 0, 0)})
+
+        ' Uniform copies girder 1's pair to girder 2.
+        FormDriver.Press(form, "Button3_Click")
+        form.TabControl1.SelectedIndex = 1
+        form.TabControl1.SelectedIndex = 0
+        Assert.Equal({20.0, 150.0}, {Starts(0, 1, 0), Ends(0, 1, 0)})
+    End Sub
+
 End Class
