@@ -61,6 +61,7 @@ Partial Class Deck_Placement
         '
         Me.NumericUpDown1.Location = New System.Drawing.Point(169, 11)
         Me.NumericUpDown1.Maximum = New Decimal(New Integer() {20, 0, 0, 0})
+        Me.NumericUpDown1.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NumericUpDown1.Name = "NumericUpDown1"
         Me.NumericUpDown1.Size = New System.Drawing.Size(47, 20)
         Me.NumericUpDown1.TabIndex = 1

@@ -18,7 +18,7 @@ Public Class Deck_Placement
             'Recover previously entered information
             'Number of pours
             Try
-                ' A value outside the up-down's range of 0 to 20 throws, and the Catch leaves the
+                ' A value outside the up-down's range of 1 to 20 throws, and the Catch leaves the
                 ' current value in place.
                 NumericUpDown1.Value = Npours
             Catch ex As Exception
@@ -371,7 +371,8 @@ Public Class Deck_Placement
 
         If hasError1 = 0 And hasError2 = 0 Then
             Try
-                ' Zero pours turns the placement analysis off, and any other count turns it on.
+                ' Zero pours would turn the placement analysis off, but the up-down's minimum is 1,
+                ' so a saved placement always turns it on.
                 If NumericUpDown1.Value = 0 Then
                     RunPlacementAnalysis = 0
                     IsPlacementAnalysis = 0

@@ -85,4 +85,20 @@ Public Class DeckPlacementTests
         Assert.Equal(50.0, form.DataGridView1.Item(1, 1).Value)
     End Sub
 
+    ''' <summary>
+    ''' Zero typed as the pour count and left is raised to one pour, whose tab the form keeps.
+    ''' </summary>
+    <Fact>
+    Public Sub ZeroPoursTypedIsRaisedToOnePour()
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        form.NumericUpDown1.Text = "0"
+        Press(form, "NumericUpDown1_Validated")
+        Assert.Equal(1D, form.NumericUpDown1.Value)
+        Assert.Equal(1, form.TabControl1.TabCount)
+        Assert.Equal(1, Npours)
+    End Sub
+
 End Class
