@@ -289,11 +289,12 @@ Public Class Deck_Placement
         Dim i As Integer
         ' Girder 1's row is the template. With one girder or none, the loop does nothing.
         For i = 1 To Ngirders - 1
-            ' Values set in code do not raise CellEndEdit, so the copies reach Pour only when
-            ' Button3_Click next runs (on hover, Back or Next).
+            ' Values set in code do not raise CellEndEdit, so the copies are saved into Pour by
+            ' the Button3_Click below.
             DataGridView1.Item(1, i).Value = DataGridView1.Item(1, 0).Value
             DataGridView1.Item(2, i).Value = DataGridView1.Item(2, 0).Value
         Next
+        Button3_Click(New Object(), New EventArgs)
 
     End Sub
 
@@ -985,6 +986,7 @@ Public Class Deck_Placement
         'Create a paste method using CTRL-V
         If e.Control = True AndAlso e.KeyCode = Keys.V Then
             PasteClipboard()
+            Button3_Click(New Object(), New EventArgs)
         End If
 
     End Sub
@@ -1003,7 +1005,7 @@ Public Class Deck_Placement
             Dim line As Integer
             Dim cell As Integer
             ' With no selected cell this throws and the Catch drops the whole paste. Pasted values
-            ' do not raise CellEndEdit, so they reach Pour only when Button3_Click next runs.
+            ' do not raise CellEndEdit, so the key handler saves them with Button3_Click.
             row = DataGridView1.SelectedCells.Item(0).RowIndex
             col = DataGridView1.SelectedCells.Item(0).ColumnIndex
             For line = 0 To UBound(lines)

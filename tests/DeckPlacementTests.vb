@@ -101,4 +101,27 @@ Public Class DeckPlacementTests
         Assert.Equal(1, Npours)
     End Sub
 
+    ''' <summary>
+    ''' A girder row pasted on pour 1, then copied to girder 2 with Uniform, is kept when another pour's
+    ''' tab is chosen without the hover that saves.
+    ''' </summary>
+    <Fact>
+    Public Sub PastedAndCopiedDownPoursAreKeptOnATabChange()
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
+        Clipboard.SetText("0" & vbTab & "60")
+        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        form.TabControl1.SelectedIndex = 1
+        form.TabControl1.SelectedIndex = 0
+        Assert.Equal(60.0, Pour(0, 0, 1))
+
+        Press(form, "Button2_Click")
+        form.TabControl1.SelectedIndex = 1
+        form.TabControl1.SelectedIndex = 0
+        Assert.Equal(60.0, Pour(1, 0, 1))
+    End Sub
+
 End Class
