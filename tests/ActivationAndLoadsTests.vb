@@ -2,7 +2,8 @@
 ''' K-frame activation steps and uniform loads entered through their forms reach the model file and
 ''' the solver input; the large displacement form stores its settings; the reactions form lists a
 ''' step's reactions file. Wrong entries are refused with a message. Supports, springs and point
-''' loads counted on a girder keep that girder's own defaults.
+''' loads counted on a girder keep that girder's own defaults, and the erection sequence keeps the
+''' positions typed, pasted or copied down.
 ''' </summary>
 Public Class ActivationAndLoadsTests
     Inherits ModelTest
