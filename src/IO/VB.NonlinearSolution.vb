@@ -148,8 +148,8 @@ Partial Module VB
         ' The ranges start at 0, not at the first value read, so every min is at most 0 and every
         ' max at least 0. Hence max - min is 0 only when every component read was exactly 0. In
         ' that case every node takes the "no range" branch in the write loops and the division is
-        ' never reached. Only the entry at analysis - 1 is reset, so analysis is used as a 1-based index
-        ' here.
+        ' never reached. Only the entry at analysis - 1 is reset, so analysis is used as a 1-based
+        ' index here.
         uvmax(analysis - 1) = 0
         uv1max(analysis - 1) = 0
         uv1min(analysis - 1) = 0
