@@ -441,8 +441,7 @@ Public Class ActivationAndLoadsTests
         Dim form = NewErectionForm()
         Dim grid = form.DataGridView1
         grid.CurrentCell = grid.Item(1, 0)
-        Clipboard.SetText("20" & vbTab & "150")
-        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        FormDriver.Paste(form, "20" & vbTab & "150")
         form.TabControl1.SelectedIndex = 1
         form.TabControl1.SelectedIndex = 0
         Assert.Equal({20.0, 150.0}, {Starts(0, 0, 0), Ends(0, 0, 0)})

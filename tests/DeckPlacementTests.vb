@@ -79,8 +79,7 @@ Public Class DeckPlacementTests
         form.Show()
         form.DataGridView1.Item(1, 1).Value = 50.0
         form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
-        Clipboard.SetText("0" & vbTab & "60" & vbCrLf)
-        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        FormDriver.Paste(form, "0" & vbTab & "60" & vbCrLf)
         Assert.Equal("60", form.DataGridView1.Item(2, 0).Value)
         Assert.Equal(50.0, form.DataGridView1.Item(1, 1).Value)
     End Sub
@@ -112,8 +111,7 @@ Public Class DeckPlacementTests
         Dim form As New Deck_Placement()
         form.Show()
         form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
-        Clipboard.SetText("0" & vbTab & "60")
-        form.GetType().GetMethod("DataGridView1_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+        FormDriver.Paste(form, "0" & vbTab & "60")
         form.TabControl1.SelectedIndex = 1
         form.TabControl1.SelectedIndex = 0
         Assert.Equal(60.0, Pour(0, 0, 1))

@@ -34,6 +34,14 @@ Public Module FormDriver
         Return messages
     End Function
 
+    ''' <summary>
+    ''' Puts text on the clipboard and presses Ctrl+V in the form's DataGridView1, as a user pastes.
+    ''' </summary>
+    Public Sub Paste(form As Form, text As String)
+        Clipboard.SetText(text)
+        form.GetType().GetMethod("DataGridView1_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {form, New KeyEventArgs(Keys.Control Or Keys.V)})
+    End Sub
+
 End Module
 
 ''' <summary>
