@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The files the Viewer draws, written by IO.VB from small geometry and result files the test
 ''' writes as the solver does: the scaled geometry with its support pyramids, the deflected shape
-''' and its components, the stress layers drawn on it, a buckling mode and a load increment.
+''' and its components, the stress layers drawn on it, a buckling mode and a load increment, and
+''' the view's export.
 ''' </summary>
 Public Class ViewerFilesTests
     Inherits ModelTest
@@ -218,6 +219,22 @@ Public Class ViewerFilesTests
         click.Invoke(viewer, {viewer, New MouseEventArgs(MouseButtons.Left, 1, 100, 80, 0)})
 
         Assert.Equal({-400.0F, 400.0F, -300.0F, 300.0F}, ortho)
+    End Sub
+
+    <Fact>
+    Public Sub ExportIntoAFolderThatIsGoneSaysWhyAndBringsTheWindowBack()
+        NewResults()
+        ' The geometry view is set after the Viewer is built: its spinners' handlers run there.
+        Dim viewer As New Viewer()
+        Variables.Directory = Path.Combine(Path.GetDirectoryName(Variables.Directory), "gone", "model")
+        viewGeom = 1
+
+        ' The capture moves the window off-screen; a failed save still recentres it.
+        Dim messages = Press(viewer, "Button31_Click")
+
+        Assert.Single(messages)
+        Dim screen = System.Windows.Forms.Screen.GetBounds(viewer)
+        Assert.Equal(New Drawing.Point(screen.Width / 2 - viewer.Width / 2, screen.Height / 2 - viewer.Height / 2), viewer.Location)
     End Sub
 
     <Fact>
