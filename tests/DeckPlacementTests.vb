@@ -4,16 +4,22 @@
 Public Class DeckPlacementTests
     Inherits ModelTest
 
+    ''' <summary>The form shown on a new model of two 200 ft girders.</summary>
+    Private Shared Function ShowOnTwoGirdersOf200Feet() As Deck_Placement
+        StartTwoGirderModel()
+        Lengths(0) = 200.0 : Lengths(1) = 200.0
+        Dim form As New Deck_Placement()
+        form.Show()
+        Return form
+    End Function
+
     ''' <summary>
     ''' Two pours, at 0 and 8 h, over the first and second half of each 200 ft girder: Next closes
     ''' the form, which Mono validates on close, and the reopened form shows the same pours.
     ''' </summary>
     <Fact>
     Public Sub PoursEnteredAreKeptAfterNextAndClose()
-        StartTwoGirderModel()
-        Lengths(0) = 200.0 : Lengths(1) = 200.0
-        Dim form As New Deck_Placement()
-        form.Show()
+        Dim form = ShowOnTwoGirdersOf200Feet()
         form.NumericUpDown1.Value = 2
         Press(form, "NumericUpDown1_Validated")
         form.DataGridView2.Item(1, 1).Value = 8.0
@@ -45,10 +51,7 @@ Public Class DeckPlacementTests
     ''' </summary>
     <Fact>
     Public Sub FirstVisitHasTabsAndGirderRowsForTheDefaultPours()
-        StartTwoGirderModel()
-        Lengths(0) = 200.0 : Lengths(1) = 200.0
-        Dim form As New Deck_Placement()
-        form.Show()
+        Dim form = ShowOnTwoGirdersOf200Feet()
         Assert.Equal(3, form.TabControl1.TabCount)
         Assert.Equal(2, form.DataGridView1.RowCount)
         Dim ends = {0.0, 60.0, 120.0, 200.0}
@@ -73,10 +76,7 @@ Public Class DeckPlacementTests
     ''' </summary>
     <Fact>
     Public Sub PastedRowEndingInALineBreakLeavesTheNextRow()
-        StartTwoGirderModel()
-        Lengths(0) = 200.0 : Lengths(1) = 200.0
-        Dim form As New Deck_Placement()
-        form.Show()
+        Dim form = ShowOnTwoGirdersOf200Feet()
         form.DataGridView1.Item(1, 1).Value = 50.0
         form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
         FormDriver.Paste(form, "0" & vbTab & "60" & vbCrLf)
@@ -89,10 +89,7 @@ Public Class DeckPlacementTests
     ''' </summary>
     <Fact>
     Public Sub ZeroPoursTypedIsRaisedToOnePour()
-        StartTwoGirderModel()
-        Lengths(0) = 200.0 : Lengths(1) = 200.0
-        Dim form As New Deck_Placement()
-        form.Show()
+        Dim form = ShowOnTwoGirdersOf200Feet()
         form.NumericUpDown1.Text = "0"
         Press(form, "NumericUpDown1_Validated")
         Assert.Equal(1D, form.NumericUpDown1.Value)
@@ -106,10 +103,7 @@ Public Class DeckPlacementTests
     ''' </summary>
     <Fact>
     Public Sub PastedAndCopiedDownPoursAreKeptOnATabChange()
-        StartTwoGirderModel()
-        Lengths(0) = 200.0 : Lengths(1) = 200.0
-        Dim form As New Deck_Placement()
-        form.Show()
+        Dim form = ShowOnTwoGirdersOf200Feet()
         form.DataGridView1.CurrentCell = form.DataGridView1.Item(1, 0)
         FormDriver.Paste(form, "0" & vbTab & "60")
         form.TabControl1.SelectedIndex = 1
